@@ -133,10 +133,6 @@ Partial Public Class FmChart
     End Sub
 
 
-    Private Sub FmChart_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-
-    End Sub
-
     Private Sub FmChart_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' While recording, the close is cancelled before any flag or label is reset, so the window
         ' stays fully live.

@@ -1034,4 +1034,9 @@ Partial Public Class FmSegGraph
 
     End Sub
 
+    Public Sub cmbBoxNoFoucus()
+        ' このフォームにTextBox1はないので、フォーカスを外す
+        Me.ActiveControl = Nothing
+    End Sub
+
 End Class

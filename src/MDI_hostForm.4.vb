@@ -342,7 +342,7 @@ Partial Public Class MDI_hostForm
 
     Public bLoadFormChild As Boolean = False
     Public bPowerOn As Boolean = False
-    Private RecordFlg As Boolean = False
+    Public RecordFlg As Boolean = False
     Private gbTriger As Boolean = False
 
     '予測開始時間記録
@@ -351,10 +351,6 @@ Partial Public Class MDI_hostForm
 
 
     ''処理フロー関連
-    Enum etaskNo
-        eTaskNon = 0
-    End Enum
-
     Public pTaskNo As etaskNo = etaskNo.eTaskNon
 
     Public Sub New()
@@ -788,6 +784,9 @@ Partial Public Class MDI_hostForm
         End Try
 
         TempsetFlg = 3
+    End Sub
+
+    Public Sub RGForm()
     End Sub
 
 End Class

@@ -543,8 +543,6 @@ Partial Public Class MDI_hostForm
 
                     Else
                         e.Cancel = True
-                        End
-
                     End If
                 Else
                     cFormChild1 = Nothing
@@ -702,7 +700,7 @@ Partial Public Class MDI_hostForm
         Public bottom As Integer
     End Structure
 
-    Private Enum etaskNo As Integer
+    Public Enum etaskNo As Integer
         eTaskComEnable = 1
         eTaskRead = 2
         eTaskWrite = 3

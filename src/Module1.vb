@@ -52,7 +52,11 @@ Module Module1
     Public pat As String
     Public cursolflg As Integer
 
-    Public AppPath As String
+    ''' <summary>
+    ''' The folder part of AppPath is the base for the default DataBackup and csvData folders.
+    ''' </summary>
+    '開始位置
+    Public AppPath As String = ""
 
     Public bAT_Lamp As Boolean
     Public SSTflg As Boolean = True  'START待ちフラグ

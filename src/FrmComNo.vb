@@ -1,0 +1,3 @@
+Public Class FrmComNo
+    Inherits System.Windows.Forms.Form
+End Class

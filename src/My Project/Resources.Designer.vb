@@ -1,0 +1,26 @@
+Option Strict On
+Option Explicit On
+
+Namespace My.Resources
+
+    '厳密に型指定されたリソース クラス (My Project/Resources.resx)
+    Friend Module Resources
+
+        Private resourceMan As Global.System.Resources.ResourceManager
+
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If Object.ReferenceEquals(resourceMan, Nothing) Then
+                    resourceMan = New Global.System.Resources.ResourceManager("winAppZENTEDEX.Resources", GetType(Resources).Assembly)
+                End If
+                Return resourceMan
+            End Get
+        End Property
+
+        Friend ReadOnly Property DH_Mark() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("DH_Mark"), System.Drawing.Bitmap)
+            End Get
+        End Property
+    End Module
+End Namespace

@@ -1,0 +1,3 @@
+Public Class openForm
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,18 @@
+#!/bin/bash
+# Installs what the build and the tests need, builds the program and its tests, and runs the tests under Xvfb.
+set -e
+cd "$(dirname "$0")"
+SUDO=""; [ "$(id -u)" = 0 ] || SUDO=sudo
+need=""
+for p in mono-devel libmono-system-windows-forms4.0-cil xvfb xauth; do
+    dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
+done
+if [ -n "$need" ]; then
+    $SUDO apt-get update -qq
+    $SUDO env DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $need
+fi
+dotnet build tests/winAppZENTEDEX.Tests.vbproj -nologo -v q
+runner="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
+# The program keeps its settings under $HOME/Ini: the tests get a home of their own.
+export HOME="$(mktemp -d)" MONO_IOMAP=all
+timeout 1800 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" tests/bin/Debug/net48/winAppZENTEDEX.Tests.dll -noshadow "$@"

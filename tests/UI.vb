@@ -1,0 +1,84 @@
+Imports System.Collections.Concurrent
+Imports System.Threading
+
+' All tests share the one UI thread and the one main window, so they run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs test code on one long-lived UI thread: the program's default form instances (My.Forms) are per thread,
+''' so every test must reach the same MDI_hostForm from the same thread.
+''' </summary>
+Public NotInheritable Class UI
+    Private Shared ReadOnly work As New BlockingCollection(Of Action)()
+    Private Shared ReadOnly worker As Thread = StartWorker()
+
+    Private Shared Function StartWorker() As Thread
+        Dim t As New Thread(Sub()
+                                For Each a In work.GetConsumingEnumerable()
+                                    a()
+                                Next
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        Return t
+    End Function
+
+    ''' <summary>Runs the action on the UI thread and rethrows what it threw.</summary>
+    Public Shared Sub Run(action As Action)
+        Dim failure As Exception = Nothing
+        Using finished As New ManualResetEventSlim()
+            work.Add(Sub()
+                         Try
+                             action()
+                         Catch ex As Exception
+                             failure = ex
+                         Finally
+                             finished.Set()
+                         End Try
+                     End Sub)
+            finished.Wait()
+        End Using
+        If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
+    End Sub
+
+    ''' <summary>Pumps the UI thread's messages (timers, events) for the given time; call inside Run.</summary>
+    Public Shared Sub Pump(milliseconds As Integer)
+        Dim until = DateTime.Now.AddMilliseconds(milliseconds)
+        Do
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop While DateTime.Now < until
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next modal dialog that the code under test opens (a MessageBox or a form shown with ShowDialog):
+    ''' the handler gets the dialog, fills it and sets its DialogResult. Call inside Run, before the action that
+    ''' opens it; a Forms timer finds the dialog from within its modal loop.
+    ''' </summary>
+    Public Shared Sub OnNextDialog(handler As Action(Of Form))
+        Dim before As New HashSet(Of Form)()
+        For Each f As Form In Application.OpenForms
+            before.Add(f)
+        Next
+        Dim poll As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler poll.Tick, Sub()
+                                  For Each f As Form In Application.OpenForms
+                                      If f.Modal AndAlso f.Visible AndAlso Not before.Contains(f) Then
+                                          poll.Stop()
+                                          poll.Dispose()
+                                          handler(f)
+                                          Return
+                                      End If
+                                  Next
+                              End Sub
+        poll.Start()
+    End Sub
+
+    ''' <summary>The program's running main window, as the other forms reach it.</summary>
+    Public Shared ReadOnly Property Host As MDI_hostForm
+        Get
+            Return Global.winAppZENTEDEX.My.MyProject.Forms.MDI_hostForm
+        End Get
+    End Property
+End Class
