@@ -15,4 +15,4 @@ dotnet build tests/winAppZENTEDEX.Tests.vbproj -nologo -v q
 runner="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 # The program keeps its settings under $HOME/Ini: the tests get a home of their own.
 export HOME="$(mktemp -d)" MONO_IOMAP=all
-timeout 1800 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" tests/bin/Debug/net48/winAppZENTEDEX.Tests.dll -noshadow "$@"
+timeout 1800 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" tests/bin/Debug/net48/winAppZENTEDEX.Tests.dll -noshadow -noappdomain "$@"

@@ -21,6 +21,12 @@ Public NotInheritable Class UI
         t.SetApartmentState(ApartmentState.STA)
         t.IsBackground = True
         t.Start()
+        ' Forms left to the finalizer crash Mono's X11 driver at exit: dispose them on the UI thread first.
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Run(Sub()
+                                                                     For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+                                                                         f.Dispose()
+                                                                     Next
+                                                                 End Sub)
         Return t
     End Function
 
