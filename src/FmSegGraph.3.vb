@@ -1034,6 +1034,54 @@ Partial Public Class FmSegGraph
 
     End Sub
 
+    '*** ＳＥＧ1段戻る ***
+    Private Sub BtnBackSegment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBackSegment.Click
+        Dim i As Integer
+
+        AutoScroll = False
+
+        ' 現在の単位(5/10/20)で1ページ戻る。パネル配置は同じ単位のまま
+        mPageStr -= mSegUnit
+        If mPageStr <= 0 Then
+            mPageStr = 0
+            mPageCnt = mPageStr + mSegCnt
+            BtnBackSegment.Enabled = False
+        End If
+        BtnNextSegment.Enabled = True
+
+        '** 前のＳＥＧ番号をラベルに貼付
+        For i = 0 To mSegCnt
+            pLabSeg(i).Text = (mPageStr + i).ToString("00")
+            pLabTIM(i).Text = gTIM(mPageStr + i)
+            pLabPID(i).Text = PID_CLAS(mPageStr + i)
+            pLabSS(i).Text = SS_DEG(mPageStr + i)
+            pLabBUZ(i).Text = BUZ_DEG(mPageStr + i)
+        Next
+
+        TempSegGraph(0).reInitial(mSegUnit, 6)
+
+        gCommInitFlag = False
+        Call cumu_data()
+
+        AutoScroll = True
+
+        cmbBoxNoFoucus()
+    End Sub
+
+    '*** 時間・温度目盛りの変更 → メインのTimer1でReRefGraph ***
+    Private Sub CmbTime_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbTime.TextChanged, CmbYmax.TextChanged
+        If CmbTime.Text <> befCmbX Then gXsize_Change = True
+        If CmbYmax.Text <> befCmbY Then gYsize_Change = True
+        If gXsize_Change Or gYsize_Change Then
+            MDI_hostForm.Timer1.Enabled = True
+        End If
+        cmbBoxNoFoucus()
+    End Sub
+
+    Private Sub FmSegGraph_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Click, upPict.MouseClick
+        cmbBoxNoFoucus()
+    End Sub
+
     Public Sub cmbBoxNoFoucus()
         ' このフォームにTextBox1はないので、フォーカスを外す
         Me.ActiveControl = Nothing

@@ -697,6 +697,27 @@ Partial Public Class MDI_hostForm
         End If
     End Sub
 
+    'セグメント単位ﾄﾚﾝﾄﾞグラフの表示
+    Private Sub ﾄﾚﾝﾄﾞ2セグメント単位ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ﾄﾚﾝﾄﾞ2セグメント単位ToolStripMenuItem.Click
+        ToolStripStatusLabelMsg.Text = ""
+        If Sta2Flg Then Return
+        ' ﾄﾚﾝﾄﾞ1と同じ流れ：停止中の初回は開始温度の入力、通信中でステータス受信なしはTMPの応答で開く
+        If MsPort.IsOpen = False And TempsetFlg = 0 Then              '停止中
+            TempsetFlg = 2
+            Try
+                TempSet_Form.ShowDialog()
+            Catch ex As Exception
+                MsgBox(ex.Message, , "データエラー：リトライしてください")
+            End Try
+        ElseIf MsPort.IsOpen And bSTS_StateFlag = False Then          '通信中
+            TempsetFlg = 2
+            bComandFlag = eCmandFlag.bTMP_flag
+            MsPort.Write(ChrW(2) & "TMP" & ChrW(3) & vbCrLf)
+        Else
+            SGForm()
+        End If
+    End Sub
+
     '1時間単位ﾄﾚﾝﾄﾞグラフの表示
     Public Sub GForm()
         '登録する
