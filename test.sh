@@ -4,13 +4,18 @@ set -e
 cd "$(dirname "$0")"
 SUDO=""; [ "$(id -u)" = 0 ] || SUDO=sudo
 need=""
-for p in mono-devel libmono-system-windows-forms4.0-cil xvfb xauth; do
+for p in mono-devel libmono-system-windows-forms4.0-cil xvfb xauth libx11-dev cups printer-driver-cups-pdf; do
     dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
 done
 if [ -n "$need" ]; then
     $SUDO apt-get update -qq
     $SUDO env DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $need
 fi
+# The print tests need a printer: cups-pdf's queue, the default one (a printed page lands as a PDF).
+pgrep -x cupsd >/dev/null || $SUDO cupsd
+for i in $(seq 50); do lpstat -r | grep -q "scheduler is running" && break; sleep 0.2; done
+lpstat -p PDF >/dev/null 2>&1 || $SUDO lpadmin -p PDF -v cups-pdf:/ -E -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd 2>/dev/null
+lpstat -d | grep -q PDF || $SUDO lpadmin -d PDF
 dotnet build tests/winAppZENTEDEX.Tests.vbproj -nologo -v q
 runner="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 # The program keeps its settings under $HOME/Ini: the tests get a home of their own.

@@ -813,10 +813,10 @@ Partial Public Class MDI_hostForm
     Private Sub PrintPreviewDialog1_Load(sender As Object,
                                          e As EventArgs) Handles PrintPreviewDialog1.Load
 
-        ' Controls(1) is cast straight to ToolStrip, so the cast throws if the dialog's control
-        ' order is different.
+        ' Controls(1) is the preview's ToolStrip on .NET; Mono's preview has a ToolBar instead, so
+        ' printToolStrip is Nothing there and only the item removals are skipped.
         Dim printToolStrip As ToolStrip = _
-            CType(Me.PrintPreviewDialog1.Controls(1), ToolStrip)
+            TryCast(Me.PrintPreviewDialog1.Controls(1), ToolStrip)
 
         ' The three blocks run in this order on purpose. The first load strips items, closes the
         ' dialog and sets PrintPreVFlg. The next load strips more and sets PPFlag. The load after
@@ -824,14 +824,14 @@ Partial Public Class MDI_hostForm
         If PPFlag = True Then
             ' RemoveAt shifts later items down, so removing index 1 and then index 2 drops the
             ' items first at positions 1 and 3, not 1 and 2.
-            printToolStrip.Items.RemoveAt(1)
-            printToolStrip.Items.RemoveAt(2)
+            printToolStrip?.Items.RemoveAt(1)
+            printToolStrip?.Items.RemoveAt(2)
             PPFlag = False
         End If
 
         If PrintPreVFlg = True Then
-            printToolStrip.Items.RemoveAt(1)
-            printToolStrip.Items.RemoveAt(2)
+            printToolStrip?.Items.RemoveAt(1)
+            printToolStrip?.Items.RemoveAt(2)
             PrintPreVFlg = False
 
             PrintPreviewDialog1.Close()
@@ -842,10 +842,10 @@ Partial Public Class MDI_hostForm
         If print_toolbar_flg = False Then
             ' Removals shift the indexes, so 0, 2, 3, 4 here drop the items first at positions 0,
             ' 3, 5 and 7.
-            printToolStrip.Items.RemoveAt(0)
-            printToolStrip.Items.RemoveAt(2)
-            printToolStrip.Items.RemoveAt(3)
-            printToolStrip.Items.RemoveAt(4)
+            printToolStrip?.Items.RemoveAt(0)
+            printToolStrip?.Items.RemoveAt(2)
+            printToolStrip?.Items.RemoveAt(3)
+            printToolStrip?.Items.RemoveAt(4)
 
             print_toolbar_flg = True
 
