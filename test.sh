@@ -12,7 +12,7 @@ if [ -n "$need" ]; then
     $SUDO env DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $need
 fi
 # The print tests need a printer: cups-pdf's queue, the default one (a printed page lands as a PDF).
-pgrep -x cupsd >/dev/null || $SUDO cupsd
+lpstat -r | grep -q "scheduler is running" || $SUDO cupsd
 for i in $(seq 50); do lpstat -r | grep -q "scheduler is running" && break; sleep 0.2; done
 lpstat -p PDF >/dev/null 2>&1 || $SUDO lpadmin -p PDF -v cups-pdf:/ -E -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd 2>/dev/null
 lpstat -d | grep -q PDF || $SUDO lpadmin -d PDF
