@@ -130,7 +130,7 @@ End Module
 
 ''' <summary>The furnace and its program memory: 50 patterns of 100 segments of the 17 values the program writes.</summary>
 Public Class Furnace
-    Private Const Room = 25.0, Lag = 120.0, PumpDown = 180.0, Blank = "9999"
+    Private Const Room = 25.0, Lag = 120.0, Cooling = 3600.0, PumpDown = 180.0, Blank = "9999"
     Private ReadOnly names(49) As String
     Private ReadOnly segs(49, 99)() As String
     Public PV As Double = Room
@@ -249,7 +249,7 @@ Public Class Furnace
         End If
     End Sub
 
-    ''' <summary>Lets dt seconds of program time pass: SP along the ramp, segment changes, PV and vacuum following.</summary>
+    ''' <summary>Lets dt seconds of program time pass: SP along the ramp, segment changes, PV following SP (or cooling in standby), vacuum.</summary>
     Public Sub Advance(dt As Double)
         If Running Then
             segT += dt
@@ -265,7 +265,7 @@ Public Class Furnace
                 NextSegment(segT - Duration())
             Loop
         End If
-        PV += (If(Running, SP(), Room) - PV) * (1 - Math.Exp(-dt / Lag))
+        PV += (If(Running, SP(), Room) - PV) * (1 - Math.Exp(-dt / If(Running, Lag, Cooling)))
         If EventOn(0) Then vacuum = Math.Max(1, vacuum * Math.Exp(-dt / PumpDown))
         If EventOn(1) Then vacuum = 9999
     End Sub
