@@ -12,7 +12,10 @@ if [ -n "$need" ]; then
     $SUDO env DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $need
 fi
 dotnet build tests/winAppZENTEDEX.Tests.vbproj -nologo -v q
+# The stand-in controller, started by the tests (tests/ControllerTests.vb), and the shim that lets Mono open its pty.
+dotnet build stubs/controller/Controller.vbproj -nologo -v q
+mkdir -p stubs/bin && gcc -shared -fPIC -O2 -o stubs/bin/libptyshim.so stubs/ptyshim.c -ldl
 runner="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 # The program keeps its settings under $HOME/Ini: the tests get a home of their own.
 export HOME="$(mktemp -d)" MONO_IOMAP=all
-timeout 1800 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" tests/bin/Debug/net48/winAppZENTEDEX.Tests.dll -noshadow -noappdomain "$@"
+timeout 1800 xvfb-run -a -s "-screen 0 1280x1024x24" env LD_PRELOAD="$PWD/stubs/bin/libptyshim.so" mono "$runner" tests/bin/Debug/net48/winAppZENTEDEX.Tests.dll -noshadow -noappdomain "$@"

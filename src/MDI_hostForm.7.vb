@@ -298,6 +298,8 @@ Partial Public Class MDI_hostForm
 
                 FrmComNo.ShowDialog()
                 Try
+                    ' The saved port may have been opened above: SerialPort refuses a PortName change while open.
+                    MsPort.Close()
                     MsPort.PortName = hPortName
                     MsPort.Open()
                     'ツールバー右端表示切替後

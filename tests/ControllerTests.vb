@@ -1,0 +1,175 @@
+Imports System.Diagnostics
+Imports System.Linq
+Imports System.Threading
+
+''' <summary>The stand-in controller (stubs/controller, built by test.sh) linked at a free /dev/ttyUSBn, for one class.</summary>
+Public Class StandInController
+    Implements IDisposable
+    Public ReadOnly Port As String
+    Private ReadOnly proc As Process
+    Private ReadOnly log As New Text.StringBuilder()
+
+    Public Sub New()
+        Dim n = 0
+        Do While File.Exists("/dev/ttyUSB" & n)
+            n += 1
+        Loop
+        Port = "/dev/ttyUSB" & n
+        Dim root = Path.Combine(Path.GetDirectoryName(GetType(StandInController).Assembly.Location), "..", "..", "..", "..")
+        Dim exe = Path.GetFullPath(Path.Combine(root, "stubs", "controller", "bin", "Debug", "net48", "Controller.exe"))
+        proc = Process.Start(New ProcessStartInfo("mono", """" & exe & """ --port " & Port & " --scale 60") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        AddHandler proc.OutputDataReceived, Sub(s, e)
+                                                SyncLock log
+                                                    log.AppendLine(e.Data)
+                                                End SyncLock
+                                            End Sub
+        proc.BeginOutputReadLine()
+        Dim until = DateTime.Now.AddSeconds(20)
+        Do Until File.Exists(Port) OrElse DateTime.Now > until
+            Thread.Sleep(100)
+        Loop
+    End Sub
+
+    ''' <summary>What the stand-in was sent and answered.</summary>
+    Public ReadOnly Property Traffic As String
+        Get
+            SyncLock log
+                Return log.ToString()
+            End SyncLock
+        End Get
+    End Property
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        proc.Kill()
+        proc.WaitForExit(5000)
+        File.Delete(Port)
+    End Sub
+End Class
+
+''' <summary>Data write and data read through the main window's menus against the stand-in controller.</summary>
+Public Class ControllerTests
+    Implements IClassFixture(Of StandInController)
+    Private ReadOnly controller As StandInController
+
+    Public Sub New(controller As StandInController)
+        Me.controller = controller
+    End Sub
+
+    ''' <summary>Pumps until the condition holds or the time is up (call inside UI.Run); tells whether it holds.</summary>
+    Private Shared Function PumpUntil(condition As Func(Of Boolean), seconds As Integer) As Boolean
+        Dim until = DateTime.Now.AddSeconds(seconds)
+        Do Until condition() OrElse DateTime.Now > until
+            UI.Pump(50)
+        Loop
+        Return condition()
+    End Function
+
+    ''' <summary>
+    ''' Shows the main window and connects it to the stand-in through 接続 (ComOpenProc): with no port saved, the
+    ''' port is chosen in FrmComNo, which lists the port names and hands the choice over by SetPortNo.
+    ''' Then clears the table.
+    ''' </summary>
+    Private Sub Connect(host As MDI_hostForm)
+        host.Show()
+        ' Auto-connect on the first showing tries the ports in turn: let it finish.
+        PumpUntil(Function() Not host.Timer2.Enabled, 15)
+        If host.MsPort.IsOpen Then host.通信OFFToolStripMenuItem.PerformClick()
+        File.Delete(Path.Combine(AppPath, "PortNameInit.txt"))
+        Dim listed As String() = Nothing
+        UI.OnNextDialog(Sub(f)
+                            Dim chooser = DirectCast(f, FrmComNo)
+                            listed = chooser.CmbPort.Items.Cast(Of String)().ToArray()
+                            chooser.CmbPort.SelectedItem = controller.Port
+                            chooser.Button1.PerformClick()
+                        End Sub)
+        host.通信ToolStripMenuItem.PerformClick()
+        Assert.Contains(controller.Port, listed)
+        Assert.True(PumpUntil(Function() host.ToolcomStatus.Text = "通信中", 10), controller.Traffic)
+        Assert.Equal(controller.Port, host.MsPort.PortName)
+        host.全てクリアToolStripMenuItem.PerformClick()
+    End Sub
+
+    ''' <summary>Answers PinForm with a pattern number, then (reading) the question whether the old table may go.</summary>
+    Private Shared Sub AnswerPinForm(pattern As String, Optional confirmed As Action = Nothing)
+        UI.OnNextDialog(Sub(f)
+                            Dim pin = DirectCast(f, PinForm)
+                            pin.CmbPROG_No.Text = pattern
+                            If confirmed IsNot Nothing Then UI.OnNextDialog(Sub(q)
+                                                                                confirmed()
+                                                                                q.DialogResult = DialogResult.Yes
+                                                                            End Sub)
+                            pin.Button1.PerformClick()
+                        End Sub)
+    End Sub
+
+    Private Shared Sub Disconnect(host As MDI_hostForm)
+        host.通信OFFToolStripMenuItem.PerformClick()
+        host.graph_False()
+    End Sub
+
+    ''' <summary>A table of three segments written to pattern 05 reads back the same into a new table.</summary>
+    <Fact>
+    Public Sub WrittenPatternReadsBackIntoANewTable()
+        UI.Run(Sub()
+                   Dim host = UI.Host
+                   Connect(host)
+                   host.cFormChild1.txtPattern.Text = "TEST3"
+                   For Each cell In {"0,0,100", "0,1,0:10", "0,2,0:00", "0,3,0:05", "1,0,200", "1,1,1:30", "1,14,3", "1,15,5",
+                                     "2,0,150", "2,1,0:05", "2,12,0:01", "2,13,0:03", "2,16,2"}
+                       Dim v = cell.Split(","c)
+                       MenuStateTests.EnterCell(CInt(v(0)), CInt(v(1)), v(2))
+                   Next
+                   Dim written = Enumerable.Range(0, 4 * 17).Select(Function(i) mainData(i \ 17, i Mod 17)).ToArray()
+                   Dim oldTable = host.cFormChild1
+
+                   AnswerPinForm("05")
+                   host.データ書込みToolStripMenuItem.PerformClick()
+                   Assert.True(PumpUntil(Function() controller.Traffic.Contains("<- WDP,05,99") AndAlso bComandFlag = eCmandFlag.bNone_flag AndAlso
+                                                     host.cFormChild1.Enabled, 60), controller.Traffic)
+                   Assert.Contains("<- WDP,05,TEST3", controller.Traffic)
+                   Assert.Contains("<- WDP,05,02,0150,0005,9999,9999,9999,9999,9999,9999,9999,9999,9999,9999,0001,0003,10,00,02", controller.Traffic)
+
+                   Dim asked = 0
+                   AnswerPinForm("05", Sub() asked += 1)
+                   host.データ読込ToolStripMenuItem.PerformClick()
+                   Assert.True(PumpUntil(Function() host.cFormChild1 IsNot oldTable AndAlso host.cFormChild1.Text = "パターン 05" AndAlso
+                                                     host.cFormChild1.Enabled, 30), controller.Traffic)
+                   Assert.DoesNotContain("<- RDP,05,04", controller.Traffic)
+                   Assert.Equal(1, asked)
+                   Dim table = host.cFormChild1
+                   Assert.Equal("TEST3", table.txtPattern.Text)
+                   Assert.Equal(written, Enumerable.Range(0, 4 * 17).Select(Function(i) CStr(table.SettingTBL(i Mod 17, i \ 17).Value)).ToArray())
+                   Assert.True(host.ﾄﾚﾝﾄﾞ１時間単位ToolStripMenuItem.Enabled)
+                   Disconnect(host)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' An empty table is not written; a pattern never written reads as SP 0 in its first row, which ends the read at
+    ''' once with an empty table and the trend menus off.
+    ''' </summary>
+    <Fact>
+    Public Sub EmptyTableIsNotWrittenAndEmptyPatternEndsTheRead()
+        UI.Run(Sub()
+                   Dim host = UI.Host
+                   Connect(host)
+                   Dim sent = controller.Traffic.Length
+                   host.データ書込みToolStripMenuItem.PerformClick()
+                   UI.Pump(500)
+                   Assert.Equal("データを読込んでください。", host.ToolStripStatusLabelMsg.Text)
+                   Assert.Equal(sent, controller.Traffic.Length)
+
+                   AnswerPinForm("49")
+                   host.データ読込ToolStripMenuItem.PerformClick()
+                   Assert.True(PumpUntil(Function() host.cFormChild1.Text = "パターン 49" AndAlso host.cFormChild1.Enabled, 20), controller.Traffic)
+                   UI.Pump(500)
+                   Assert.Contains("<- RDP,49,00", controller.Traffic)
+                   Assert.DoesNotContain("<- RDP,49,01", controller.Traffic)
+                   Assert.Equal("-", mainData(0, 0))
+                   Assert.Equal("-", CStr(host.cFormChild1.SettingTBL(0, 0).Value))
+                   Assert.False(host.ﾄﾚﾝﾄﾞ１時間単位ToolStripMenuItem.Enabled)
+                   Disconnect(host)
+               End Sub)
+    End Sub
+End Class
