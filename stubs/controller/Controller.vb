@@ -96,7 +96,13 @@ Module Controller
                     rx = rx.Substring(etx + 1).TrimStart(ChrW(13), ChrW(10))
                     Console.WriteLine("<- " & cmd)
                     Dim wasStreaming = oven.Streaming
-                    Send(oven.Answer(cmd))
+                    Dim reply As String
+                    Try
+                        reply = oven.Answer(cmd)
+                    Catch ex As Exception
+                        reply = Chr(&H15) & "1" & vbCrLf ' a frame it can't read is refused (NAK 1)
+                    End Try
+                    Send(reply)
                     If oven.Streaming And Not wasStreaming Then lastStatus = clock.Elapsed.TotalSeconds
                 Loop
             ElseIf (pfd.revents And POLLHUP) <> 0 Then
