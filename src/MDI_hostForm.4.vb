@@ -81,6 +81,8 @@ Partial Public Class MDI_hostForm
         recDataFileName = ""
         graph_False()
         USFlg = False
+        csvFlg = False
+        runFlg = False
         編集EToolStripMenuItem.Visible = True
         AutoComGetNo()
     End Sub
