@@ -66,12 +66,11 @@ Public Class ControllerTests
     End Function
 
     ''' <summary>
-    ''' Shows the main window and connects it to the stand-in through 接続 (ComOpenProc): with no port saved, the
+    ''' Connects the started main window it to the stand-in through 接続 (ComOpenProc): with no port saved, the
     ''' port is chosen in FrmComNo, which lists the port names and hands the choice over by SetPortNo.
     ''' Then clears the table.
     ''' </summary>
     Private Sub Connect(host As MDI_hostForm)
-        host.Show()
         ' Auto-connect on the first showing tries the ports in turn: let it finish.
         PumpUntil(Function() Not host.Timer2.Enabled, 15)
         If host.MsPort.IsOpen Then host.通信OFFToolStripMenuItem.PerformClick()
@@ -112,7 +111,7 @@ Public Class ControllerTests
     <Fact>
     Public Sub WrittenPatternReadsBackIntoANewTable()
         UI.Run(Sub()
-                   Dim host = UI.Host
+                   Dim host = UI.Start()
                    Connect(host)
                    host.cFormChild1.txtPattern.Text = "TEST3"
                    For Each cell In {"0,0,100", "0,1,0:10", "0,2,0:00", "0,3,0:05", "1,0,200", "1,1,1:30", "1,14,3", "1,15,5",
@@ -152,7 +151,7 @@ Public Class ControllerTests
     <Fact>
     Public Sub EmptyTableIsNotWrittenAndEmptyPatternEndsTheRead()
         UI.Run(Sub()
-                   Dim host = UI.Host
+                   Dim host = UI.Start()
                    Connect(host)
                    Dim sent = controller.Traffic.Length
                    host.データ書込みToolStripMenuItem.PerformClick()

@@ -15,8 +15,7 @@ Public Class MenuStateTests
     <Fact>
     Public Sub MenusFollowTheProgramState()
         UI.Run(Sub()
-                   Dim host = UI.Host
-                   host.Show()
+                   Dim host = UI.Start()
                    UI.Pump(500)
                    Assert.False(host.運転開始ToolStripMenuItem.Enabled)
                    Assert.False(host.運転停止ToolStripMenuItem.Enabled)

@@ -77,8 +77,7 @@ Public Class OpenFileTests
         Directory.CreateDirectory(dir)
         Dim csv = Path.Combine(dir, "prog.csv")
         UI.Run(Sub()
-                   Dim host = UI.Host
-                   host.Show()
+                   Dim host = UI.Start()
                    Idle()
                    For Each cell In {"0,0,800", "0,1,1:30", "0,2,0:10", "0,3,1:00", "0,14,3", "0,15,5", "0,16,2",
                                      "1,0,900", "1,1,2:00", "2,0,500", "2,1,0:45", "2,12,0:05"}
@@ -140,8 +139,7 @@ Public Class OpenFileTests
         lines.Add("STX,800,55,00:01,00:01,0,01,00,10,1,3,5000")
         File.WriteAllLines(run, lines, System.Text.Encoding.Default)
         UI.Run(Sub()
-                   Dim host = UI.Host
-                   host.Show()
+                   Dim host = UI.Start()
                    Idle()
                    Answer(OpenDialog(True), FileDialog(run))
                    host.OpenToolStripButton.PerformClick()
@@ -166,8 +164,7 @@ Public Class OpenFileTests
     <Fact>
     Public Sub CancelOrRecordingChangesNothing()
         UI.Run(Sub()
-                   Dim host = UI.Host
-                   host.Show()
+                   Dim host = UI.Start()
                    Idle()
                    MenuStateTests.EnterCell(0, 0, "700")
                    Dim before = Table()

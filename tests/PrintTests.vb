@@ -8,8 +8,7 @@ Public Class PrintTests
     ''' <summary>Shows the main window at the given size with the pointer over it (no window manager: the
     ''' foreground window is the one under the pointer), runs the test and gives the window its bounds back.</summary>
     Private Shared Sub WithHostShown(size As Size, test As Action(Of MDI_hostForm))
-        Dim host = UI.Host
-        host.Show()
+        Dim host = UI.Start()
         Dim oldBounds = host.Bounds
         Try
             host.Bounds = New Rectangle(New Point(0, 0), size)

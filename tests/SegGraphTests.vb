@@ -4,8 +4,7 @@ Imports winAppZENTEDEX.Module1
 Public Class SegGraphTests
     ''' <summary>Fills segments 00-24 through the table, then opens ﾄﾚﾝﾄﾞ2 from the menu, answering the start-temperature dialog.</summary>
     Private Shared Function OpenWith25Segments() As FmSegGraph
-        Dim host = UI.Host
-        host.Show()
+        Dim host = UI.Start()
         For i = 0 To 24
             MenuStateTests.EnterCell(i, 0, (100 + i * 30).ToString())
             MenuStateTests.EnterCell(i, 1, (i Mod 3 + 1) & ":15")

@@ -43,7 +43,18 @@ Public NotInheritable Class UI
                              finished.Set()
                          End Try
                      End Sub)
-            finished.Wait()
+            ' A dialog that nobody answers would stop the whole run: after two minutes it is closed and the test fails.
+            If Not finished.Wait(TimeSpan.FromMinutes(2)) Then
+                Dim dialogs As New List(Of String)()
+                For Each f As Form In Application.OpenForms
+                    If f.Modal Then
+                        dialogs.Add(f.Text & ": " & String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+                        f.BeginInvoke(New Action(AddressOf f.Close))
+                    End If
+                Next
+                finished.Wait()
+                failure = New TimeoutException("Timed out; open dialogs: " & String.Join(" | ", dialogs), failure)
+            End If
         End Using
         If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
     End Sub
@@ -80,6 +91,29 @@ Public NotInheritable Class UI
                               End Sub
         poll.Start()
     End Sub
+
+    ''' <summary>
+    ''' Starts the program anew as its own start does: every module's state as at start, then a new main window, shown.
+    ''' Each test begins here, so that none depends on what another left. Call inside Run.
+    ''' </summary>
+    Public Shared Function Start() As MDI_hostForm
+        Global.winAppZENTEDEX.My.MyProject.Forms.MDI_hostForm = Nothing
+        For Each t In GetType(MDI_hostForm).Assembly.GetTypes()
+            If t.IsDefined(GetType(CompilerServices.StandardModuleAttribute), False) Then
+                For Each f In t.GetFields(Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
+                    If Not f.IsLiteral AndAlso Not f.IsInitOnly Then f.SetValue(Nothing, Nothing)
+                Next
+                t.TypeInitializer?.Invoke(Nothing, Nothing)
+            End If
+        Next
+        Host.Show()
+        ' Showing the window starts the controller search (Timer2): let it end, as a user waits for 通信中 or its message.
+        Dim until = DateTime.Now.AddSeconds(15)
+        Do
+            Pump(100)
+        Loop While Host.Timer2.Enabled AndAlso DateTime.Now < until
+        Return Host
+    End Function
 
     ''' <summary>The program's running main window, as the other forms reach it.</summary>
     Public Shared ReadOnly Property Host As MDI_hostForm
