@@ -1,0 +1,113 @@
+Public Class ChartTests
+    ''' <summary>Types rows "set temperature,time" into the program table.</summary>
+    Friend Shared Sub LoadTable(ParamArray rows As String())
+        For r = 0 To rows.Length - 1
+            MenuStateTests.EnterCell(r, 0, rows(r).Split(","c)(0))
+            MenuStateTests.EnterCell(r, 1, rows(r).Split(","c)(1))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Child windows load only in a shown main window. Its first show starts the auto-connect, which is
+    ''' stopped here: these tests work offline.
+    ''' </summary>
+    Friend Shared Sub ShowHost()
+        UI.Host.Timer2.Enabled = False
+        UI.Host.Show()
+        UI.Pump(200)
+        UI.Host.Timer2.Enabled = False
+        UI.Host.Conect_Stp()
+    End Sub
+
+    ''' <summary>True when the bitmap has a pixel of the colour at (x, y) or one pixel above or below.</summary>
+    Friend Shared Function Drawn(bmp As Bitmap, x As Integer, y As Integer, col As Color) As Boolean
+        For dy = -1 To 1
+            If bmp.GetPixel(x, y + dy).ToArgb() = col.ToArgb() Then Return True
+        Next
+        Return False
+    End Function
+
+    ''' <summary>Non-white pixels in column x between y 20 and 180.</summary>
+    Friend Shared Function Dots(bmp As Bitmap, x As Integer) As Integer
+        Dim n = 0
+        For y = 20 To 180
+            If bmp.GetPixel(x, y).ToArgb() <> Color.White.ToArgb() Then n += 1
+        Next
+        Return n
+    End Function
+
+    ''' <summary>Trend 1 offline: start temperature 20, then 100 °C over 1:00 and 500 °C over 2:00 (y = 373 - 0.3 °C).</summary>
+    <Fact>
+    Public Sub Trend1DrawsSetTemperatureProfileAndRedrawsOnScaleChange()
+        UI.Run(Sub()
+                   ShowHost()
+                   LoadTable("100,1:00", "500,2:00")
+                   Assert.True(UI.Host.ﾄﾚﾝﾄﾞ１時間単位ToolStripMenuItem.Enabled)
+                   UI.OnNextDialog(Sub(f)
+                                       Dim d = CType(f, TempSet_Form)
+                                       d.Temptxt.Text = "20"
+                                       d.OKbtn.PerformClick()
+                                   End Sub)
+                   UI.Host.ﾄﾚﾝﾄﾞ１時間単位ToolStripMenuItem.PerformClick()
+                   Dim fm = UI.Host.gFormTime
+                   UI.Pump(500)
+                   Try
+                       ' 3 hours: scale 5, 132 pixels an hour from x 30.
+                       Assert.Equal("5", fm.CmbTime.Text)
+                       Dim bmp = CType(fm.upPic.Image, Bitmap)
+                       Assert.True(Drawn(bmp, 96, 355, Color.DarkCyan))     '(30,367)-(162,343)
+                       Assert.True(Drawn(bmp, 294, 283, Color.DarkCyan))    '(162,343)-(426,223)
+                       Assert.False(Drawn(bmp, 500, 223, Color.DarkCyan))
+                       ' Scale 2: 330 pixels an hour; the old curve is gone.
+                       fm.CmbTime.SelectedItem = "2"
+                       UI.Pump(500)
+                       bmp = CType(fm.upPic.Image, Bitmap)
+                       Assert.True(Drawn(bmp, 195, 355, Color.DarkCyan))
+                       Assert.True(Drawn(bmp, 690, 283, Color.DarkCyan))
+                       Assert.False(Drawn(bmp, 96, 355, Color.DarkCyan))
+                   Finally
+                       fm.Close()
+                       UI.Host.cFormChild1.SettingTable_doFormat()
+                       UI.Host.SMain_Non()
+                       UI.Pump(200)
+                       UI.Host.Hide()
+                   End Try
+               End Sub)
+    End Sub
+
+    ''' <summary>The start flags: the first point after a reset is only stored, the two traces keep their own,
+    ''' cls_pic keeps the picture, reInitial clears it; and the vertical grid lines follow the scale text.</summary>
+    <Fact>
+    Public Sub LineGraphStartFlagsAndGrid()
+        UI.Run(Sub()
+                   Dim pic As New PictureBox With {.Width = 400, .Height = 200}
+                   Dim c As New ChartClass
+                   c.initialize(pic)
+                   c.initial_set(30, 13, 300, 20, 2, 3, "5")
+                   Dim bmp = CType(pic.Image, Bitmap)
+                   ' "5": Xnotch * 2 - 1 = 3 lines, Col 20 apart; Ynotch rows 30 apart.
+                   Assert.True(Dots(bmp, 90) > 40)
+                   Assert.True(Dots(bmp, 110) < 10)
+                   c.DrawLineGraph(100, 150, Color.Red, 1)
+                   c.DrawLineGraph2(100, 50, Color.Red, 1)
+                   Assert.False(Drawn(bmp, 100, 150, Color.Red))
+                   c.DrawLineGraph(200, 150, Color.Red, 1)
+                   Assert.True(Drawn(bmp, 150, 150, Color.Red))
+                   c.DrawLineGraph2(200, 50, Color.Red, 1)
+                   Assert.True(Drawn(bmp, 150, 50, Color.Red))
+                   Assert.False(Drawn(bmp, 150, 100, Color.Red))
+                   c.cls_pic(1)
+                   c.DrawLineGraph(250, 120, Color.Green, 1)
+                   Assert.True(Drawn(bmp, 150, 150, Color.Red))
+                   Assert.False(Drawn(bmp, 225, 135, Color.Green))
+                   c.initial_set(30, 13, 300, 20, 2, 3, "5")     ' no initialize before: nothing happens
+                   Assert.True(Drawn(bmp, 150, 150, Color.Red))
+                   c.reInitial(30, 13, 300, 20, 2, 3, "1")
+                   Assert.False(Drawn(bmp, 150, 150, Color.Red))
+                   Assert.True(Dots(bmp, 110) > 40)      ' "1": Xnotch * 10 - 1 lines
+                   c.DrawLineGraph(200, 120, Color.Green, 1)
+                   Assert.False(Drawn(bmp, 225, 120, Color.Green))
+                   pic.Dispose()
+               End Sub)
+    End Sub
+End Class
