@@ -281,7 +281,8 @@ Module GraphicModule
         Dim tdspl As String() = Split(RecmainData(rec_gTableRow - 1, 3), ":")
         ssTim = tdspl(0) & "時間" & tdspl(1) & "分"                     '記録のデータの終了時間のため、
 
-        ' pvtem and sstem are not reset here, so each maximum also counts the value held on entry.
+        pvtem = 0
+        sstem = 0
         For i = 0 To rec_gTableRow - 1
             RStepSecond(i) = RecmainData(i, 0)
             If RStepSecond(i) > pvtem Then
@@ -327,7 +328,7 @@ Module GraphicModule
 
             ' 真空領域の最小値
             RVac(i) = RecmainData(i, 10)
-            If RVac(i) < maxVac Then
+            If CDbl(RVac(i)) < CDbl(maxVac) Then
                 maxVac = RVac(i)
             End If
         Next

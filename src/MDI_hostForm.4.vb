@@ -786,7 +786,28 @@ Partial Public Class MDI_hostForm
         TempsetFlg = 3
     End Sub
 
+    '再生ﾄﾚﾝﾄﾞ1グラフの表示
     Public Sub RGForm()
+        gCommInitFlag = False
+        If IsNothing(gFrmRecTime) Then
+            Dim hgh As New FmChart_rec
+            hgh.MdiParent = Me
+            gFrmRecTime = hgh
+            Me.IsMdiContainer = True
+            '設定フォームの終了時
+            AddHandler gFrmRecTime.FormClosing, AddressOf gFrmRecTime_FormClosing
+        End If
+
+        With gFrmRecTime
+            .gbThisFormFlag = True
+            .gbShowForm = True
+            .Show()
+            .chkData()
+            .LabFileTxt()               'ファイル名と値のラベル
+            .PlayTimer.Enabled = True   'グラフ描画
+        End With
+        StaRFlg = True
+        TestToolStripMenuItem.Enabled = False
     End Sub
 
 End Class
