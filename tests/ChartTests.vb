@@ -110,4 +110,88 @@ Public Class ChartTests
                    pic.Dispose()
                End Sub)
     End Sub
+
+    ''' <summary>
+    ''' Writes a .run file as a run leaves it: "rows,17", the pattern name, the table (100 °C over 1:00, 500 °C over
+    ''' 2:00), the caption line, then one status line every 5 s: SP and PV rising, vacuum falling by 1 Pa per 15 s,
+    ''' the VAC event on for the first half hour.
+    ''' </summary>
+    Private Shared Function WriteRun(name As String, pv0 As Integer, rows As Integer) As String
+        Dim file = Path.Combine(Path.GetTempPath(), "zentedex-chart-" & Guid.NewGuid().ToString("N"), name)
+        Directory.CreateDirectory(Path.GetDirectoryName(file))
+        Dim lines As New List(Of String) From {"100,17", "TESTPAT"}
+        For r = 0 To 99
+            lines.Add(If(r = 0, "100,1:00", If(r = 1, "500,2:00", "-,-")) & ",-,-,-,-,-,-,-,-,-,-,-,-,A,0,0")
+        Next
+        lines.Add("設定温度,プロセス温度,SegTime,TotalTime,SS,PaTn,SEG,PID,MODE,EVout,VacOut")
+        For r = 0 To rows - 1
+            Dim t = r * 5
+            lines.Add(String.Join(",", "STX", 20 + r \ 9, pv0 + r \ 12, "0:00", (t \ 3600) & ":" & ((t \ 60) Mod 60).ToString("00"),
+                                  "0", "01", If(t < 3600, "00", "01"), "10", "1", If(t < 1800, 1, 0), 1000 - r \ 3))
+        Next
+        IO.File.WriteAllLines(file, lines, System.Text.Encoding.Default)
+        Return file
+    End Function
+
+    ''' <summary>Opens a run record through File > 開く > 運転記録ファイル.</summary>
+    Private Shared Sub OpenRun(file As String)
+        UI.OnNextDialog(OpenFileTests.FileDialog(file))
+        UI.Host.運転記録ファイルToolStripMenuItem.PerformClick()
+        UI.Pump(300)
+    End Sub
+
+    ''' <summary>
+    ''' 再生ﾄﾚﾝﾄﾞ1 after opening a recorded run: the programmed profile, the recorded PV and vacuum curves, the event
+    ''' lane and the labels from that file; a scale change redraws; closed, the menu comes back and reopens the window
+    ''' with the values of the file opened then (lower maxima: nothing is kept from the first file).
+    ''' </summary>
+    <Fact>
+    Public Sub ReplayShowsTheRecordedRun()
+        Dim a = WriteRun("a.run", 100, 1800), b = WriteRun("b.run", 50, 100)
+        UI.Run(Sub()
+                   ShowHost()
+                   OpenFileTests.Idle()
+                   OpenRun(a)
+                   UI.Host.TestToolStripMenuItem.PerformClick()
+                   UI.Pump(500)
+                   Dim fm = UI.Host.gFrmRecTime
+                   Try
+                       Assert.False(UI.Host.TestToolStripMenuItem.Enabled)
+                       Assert.Equal("03時間00分|2時間29分|01|01|219℃|249℃|401Pa|ファイル名：a.run",
+                                    String.Join("|", fm.Lab合計時間.Text, fm.Lab経過時間.Text, fm.LabPatNo.Text, fm.LabSegNo.Text,
+                                                fm.Lab設定温度.Text, fm.Lab現温度.Text, fm.LabVac.Text, fm.LabFileName.Text))
+                       ' Scale 5, 132 pixels an hour: at 0.5 h (row 360) PV 130 °C, vacuum 880 Pa.
+                       Dim bmp = CType(fm.upPic.Image, Bitmap)
+                       Assert.True(Drawn(bmp, 96, 355, Color.DarkCyan))
+                       Assert.True(Drawn(bmp, 96, 334, Color.Red))
+                       Assert.True(Drawn(bmp, 96, 267, Color.BlueViolet))
+                       ' VAC lane: on (y 21) in the first half hour, off (y 35) after it, 30 pixels later.
+                       Dim low = CType(fm.LowPic.Image, Bitmap)
+                       Assert.True(Drawn(low, 90, 21, Color.Red))
+                       Assert.True(Drawn(low, 150, 35, Color.Red))
+                       fm.CmbTime.SelectedItem = "2"
+                       UI.Pump(500)
+                       bmp = CType(fm.upPic.Image, Bitmap)
+                       Assert.True(Drawn(bmp, 195, 334, Color.Red))
+                       Assert.False(Drawn(bmp, 96, 334, Color.Red))
+                       fm.Close()
+                       UI.Pump(200)
+                       Assert.Null(UI.Host.gFrmRecTime)
+                       Assert.True(UI.Host.TestToolStripMenuItem.Enabled)
+
+                       OpenFileTests.Idle()
+                       OpenRun(b)
+                       UI.Host.TestToolStripMenuItem.PerformClick()
+                       UI.Pump(500)
+                       fm = UI.Host.gFrmRecTime
+                       Assert.Equal("31℃|58℃|967Pa|ファイル名：b.run", String.Join("|", fm.Lab設定温度.Text, fm.Lab現温度.Text, fm.LabVac.Text, fm.LabFileName.Text))
+                   Finally
+                       fm.Close()
+                       OpenFileTests.Idle()
+                       UI.Host.Hide()
+                   End Try
+               End Sub)
+        Directory.Delete(Path.GetDirectoryName(a), True)
+        Directory.Delete(Path.GetDirectoryName(b), True)
+    End Sub
 End Class

@@ -13,7 +13,7 @@ Public Class OpenFileTests
     End Sub
 
     ''' <summary>An Open/Save file dialog answered through its own file-name box and OK button, or Cancel when name is Nothing.</summary>
-    Private Shared Function FileDialog(name As String) As Action(Of Form)
+    Friend Shared Function FileDialog(name As String) As Action(Of Form)
         Return Sub(d)
                    If name Is Nothing Then
                        CType(d.CancelButton, Button).PerformClick()
@@ -51,7 +51,7 @@ Public Class OpenFileTests
     End Function
 
     ''' <summary>Leaves the host idle: empty table, no file, graph and link menus off (closing a table turns the latter on).</summary>
-    Private Shared Sub Idle()
+    Friend Shared Sub Idle()
         ' The controller search that showing the window starts (Timer2) has no controller to find here.
         UI.Host.Timer2.Enabled = False
         ' A cell is made current first: clearing a table whose grid has no current cell after it lost focus shows
