@@ -494,7 +494,7 @@ Partial Public Class MDI_hostForm
     Private Sub ContentsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ContentsToolStripMenuItem.Click
         Try
             Dim Req As String
-            Dim strDispStr As String = AppPath + "\ZENTEDEX-75Plus通信ｿﾌﾄHelp\" + HelpFilePath
+            Dim strDispStr As String = Path.Combine(AppPath, "ZENTEDEX-75Plus通信ｿﾌﾄHelp", HelpFilePath)
 
             Dim bStart As Boolean
 
@@ -529,7 +529,8 @@ Partial Public Class MDI_hostForm
     End Sub
 
     Private Sub Helpproc_Exited(sender As Object, e As EventArgs)
-
+        'ヘルプが閉じられたので、次の「ヘルプ」では閉じる処理をしない
+        Helpproc.StartInfo.Arguments = ""
     End Sub
 
 

@@ -253,11 +253,13 @@ Partial Public Class MDI_hostForm
     ''' <summary>
     ''' Auto binds to the Unicode entry point on NT-based Windows. pcchOut must hold the
     ''' StringBuilder's capacity in characters on entry and receives the length on return; the
-    ''' result is an HRESULT where 0 means success.
+    ''' result is an HRESULT where 0 means success. The input strings go as plain LPTStr, so
+    ''' Nothing goes as NULL.
     ''' </summary>
     Private Declare Auto Function AssocQueryString Lib "Shlwapi.dll" _
         (ByVal flags As AssocF, ByVal str As AssocStr,
-        ByVal pszAssoc As String, ByVal pszExtra As String,
+        <MarshalAs(UnmanagedType.LPTStr)> ByVal pszAssoc As String,
+        <MarshalAs(UnmanagedType.LPTStr)> ByVal pszExtra As String,
         <Out()> ByVal pszOut As StringBuilder,
         <[In](), Out()> ByRef pcchOut As UInt32) As UInt32
 #End Region

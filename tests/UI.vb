@@ -60,9 +60,10 @@ Public NotInheritable Class UI
     ''' <summary>
     ''' Answers the next modal dialog that the code under test opens (a MessageBox or a form shown with ShowDialog):
     ''' the handler gets the dialog, fills it and sets its DialogResult. Call inside Run, before the action that
-    ''' opens it; a Forms timer finds the dialog from within its modal loop.
+    ''' opens it; a Forms timer finds the dialog from within its modal loop. Returns that timer, for a caller to
+    ''' dispose of when the dialog may not come.
     ''' </summary>
-    Public Shared Sub OnNextDialog(handler As Action(Of Form))
+    Public Shared Function OnNextDialog(handler As Action(Of Form)) As System.Windows.Forms.Timer
         Dim before As New HashSet(Of Form)()
         For Each f As Form In Application.OpenForms
             before.Add(f)
@@ -79,7 +80,8 @@ Public NotInheritable Class UI
                                   Next
                               End Sub
         poll.Start()
-    End Sub
+        Return poll
+    End Function
 
     ''' <summary>The program's running main window, as the other forms reach it.</summary>
     Public Shared ReadOnly Property Host As MDI_hostForm
