@@ -7,18 +7,6 @@ Public Class ChartTests
         Next
     End Sub
 
-    ''' <summary>
-    ''' Child windows load only in a shown main window. Its first show starts the auto-connect, which is
-    ''' stopped here: these tests work offline.
-    ''' </summary>
-    Friend Shared Sub ShowHost()
-        UI.Host.Timer2.Enabled = False
-        UI.Host.Show()
-        UI.Pump(200)
-        UI.Host.Timer2.Enabled = False
-        UI.Host.Conect_Stp()
-    End Sub
-
     ''' <summary>True when the bitmap has a pixel of the colour at (x, y) or one pixel above or below.</summary>
     Friend Shared Function Drawn(bmp As Bitmap, x As Integer, y As Integer, col As Color) As Boolean
         For dy = -1 To 1
@@ -40,7 +28,7 @@ Public Class ChartTests
     <Fact>
     Public Sub Trend1DrawsSetTemperatureProfileAndRedrawsOnScaleChange()
         UI.Run(Sub()
-                   ShowHost()
+                   UI.Start()
                    LoadTable("100,1:00", "500,2:00")
                    Assert.True(UI.Host.ﾄﾚﾝﾄﾞ１時間単位ToolStripMenuItem.Enabled)
                    UI.OnNextDialog(Sub(f)
@@ -149,7 +137,7 @@ Public Class ChartTests
     Public Sub ReplayShowsTheRecordedRun()
         Dim a = WriteRun("a.run", 100, 1800), b = WriteRun("b.run", 50, 100)
         UI.Run(Sub()
-                   ShowHost()
+                   UI.Start()
                    OpenFileTests.Idle()
                    OpenRun(a)
                    UI.Host.TestToolStripMenuItem.PerformClick()

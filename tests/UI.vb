@@ -71,9 +71,10 @@ Public NotInheritable Class UI
     ''' <summary>
     ''' Answers the next modal dialog that the code under test opens (a MessageBox or a form shown with ShowDialog):
     ''' the handler gets the dialog, fills it and sets its DialogResult. Call inside Run, before the action that
-    ''' opens it; a Forms timer finds the dialog from within its modal loop.
+    ''' opens it; a Forms timer finds the dialog from within its modal loop. Returns that timer, for a caller to
+    ''' dispose of when the dialog may not come.
     ''' </summary>
-    Public Shared Sub OnNextDialog(handler As Action(Of Form))
+    Public Shared Function OnNextDialog(handler As Action(Of Form)) As System.Windows.Forms.Timer
         Dim before As New HashSet(Of Form)()
         For Each f As Form In Application.OpenForms
             before.Add(f)
@@ -90,7 +91,8 @@ Public NotInheritable Class UI
                                   Next
                               End Sub
         poll.Start()
-    End Sub
+        Return poll
+    End Function
 
     ''' <summary>
     ''' Starts the program anew as its own start does: every module's state as at start, then a new main window, shown.
