@@ -22,5 +22,5 @@ dotnet build stubs/controller/Controller.vbproj -nologo -v q
 mkdir -p stubs/bin && gcc -shared -fPIC -O2 -o stubs/bin/libptyshim.so stubs/ptyshim.c -ldl
 runner="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 # The program keeps its settings under $HOME/Ini: the tests get a home of their own.
-export HOME="$(mktemp -d)" MONO_IOMAP=all
+export HOME="$(mktemp -d)" MONO_IOMAP=all FONTCONFIG_FILE="$PWD/stubs/fonts.conf"
 timeout 1800 xvfb-run -a -s "-screen 0 1280x1024x24" env LD_PRELOAD="$PWD/stubs/bin/libptyshim.so" mono "$runner" tests/bin/Debug/net48/winAppZENTEDEX.Tests.dll -noshadow -noappdomain "$@"

@@ -11,6 +11,7 @@ Imports System.Threading
 Public NotInheritable Class UI
     Private Shared ReadOnly work As New BlockingCollection(Of Action)()
     Private Shared ReadOnly worker As Thread = StartWorker()
+    Private Shared ReadOnly waiting As New List(Of System.Windows.Forms.Timer)()
 
     Private Shared Function StartWorker() As Thread
         Dim t As New Thread(Sub()
@@ -40,6 +41,11 @@ Public NotInheritable Class UI
                          Catch ex As Exception
                              failure = ex
                          Finally
+                             ' A dialog a test waited for in vain must not answer the next test's.
+                             For Each poll In waiting
+                                 poll.Dispose()
+                             Next
+                             waiting.Clear()
                              finished.Set()
                          End Try
                      End Sub)
@@ -80,9 +86,11 @@ Public NotInheritable Class UI
             before.Add(f)
         Next
         Dim poll As New System.Windows.Forms.Timer With {.Interval = 50}
+        waiting.Add(poll)
         AddHandler poll.Tick, Sub()
                                   For Each f As Form In Application.OpenForms
                                       If f.Modal AndAlso f.Visible AndAlso Not before.Contains(f) Then
+                                          waiting.Remove(poll)
                                           poll.Stop()
                                           poll.Dispose()
                                           handler(f)
