@@ -4,7 +4,7 @@ set -e
 cd "$(dirname "$0")"
 SUDO=""; [ "$(id -u)" = 0 ] || SUDO=sudo
 need=""
-for p in mono-devel libmono-system-windows-forms4.0-cil xvfb xauth fonts-ipafont-gothic libx11-dev cups printer-driver-cups-pdf; do
+for p in mono-devel libmono-system-windows-forms4.0-cil xvfb xauth fonts-ipafont-gothic fonts-vlgothic libx11-dev cups printer-driver-cups-pdf; do
     dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
 done
 if [ -n "$need" ]; then
