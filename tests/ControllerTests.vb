@@ -66,13 +66,11 @@ Public Class ControllerTests
     End Function
 
     ''' <summary>
-    ''' Connects the started main window it to the stand-in through 接続 (ComOpenProc): with no port saved, the
+    ''' Connects the started main window to the stand-in through 接続 (ComOpenProc): with no port saved, the
     ''' port is chosen in FrmComNo, which lists the port names and hands the choice over by SetPortNo.
     ''' Then clears the table.
     ''' </summary>
     Private Sub Connect(host As MDI_hostForm)
-        ' Auto-connect on the first showing tries the ports in turn: let it finish.
-        PumpUntil(Function() Not host.Timer2.Enabled, 15)
         If host.MsPort.IsOpen Then host.通信OFFToolStripMenuItem.PerformClick()
         File.Delete(Path.Combine(AppPath, "PortNameInit.txt"))
         Dim listed As String() = Nothing

@@ -52,8 +52,6 @@ Public Class OpenFileTests
 
     ''' <summary>Leaves the host idle: empty table, no file, graph and link menus off (closing a table turns the latter on).</summary>
     Friend Shared Sub Idle()
-        ' The controller search that showing the window starts (Timer2) has no controller to find here.
-        UI.Host.Timer2.Enabled = False
         ' A cell is made current first: clearing a table whose grid has no current cell after it lost focus shows
         ' "エラー" (sMainForm's CellValueChanged formats CurrentCell), which File > New shows as well.
         UI.Host.cFormChild1.SettingTBL.CurrentCell = UI.Host.cFormChild1.SettingTBL(0, 0)
