@@ -466,8 +466,8 @@ Partial Public Class MDI_hostForm
 
             With cFormChild1
 
-                ' Inserting at the current row pushes that row and all rows below it down by one.
-                .SettingTBL.Rows.Insert(.SettingTBL.CurrentRow.Index)
+                ' Inserting at the selected row pushes that row and all rows below it down by one.
+                .SettingTBL.Rows.Insert(nCursl)
                 .pbRows += 1
 
                 gTablRows = cFormChild1.pbRows '行数更新

@@ -441,7 +441,6 @@ Partial Public Class MDI_hostForm
         ToolStripStatusLabelMsg.Text = ""
         If Not IsNothing(cFormChild1) Then
             cFormChild1.Close()
-            cFormChild1 = Nothing
         End If
         graph_False()
     End Sub

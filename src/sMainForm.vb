@@ -115,6 +115,7 @@ Public Class sMainForm
         End With
     End Sub
     Public Sub SettingTable_cls()
+        cellFlag = False
         Try
             Dim i As Integer 'Rows Index
             Dim j As Integer 'Cols Index
