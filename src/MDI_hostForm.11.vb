@@ -11,6 +11,8 @@ Partial Public Class MDI_hostForm
         memoryImage = CaptureActiveWindow()
         PrintDialog1.Document = Pd1
         If PrintDialog1.ShowDialog() = DialogResult.OK Then
+            'プレビューが残したコントローラーではなく、プリンタへ送るコントローラーで印刷する
+            Pd1.PrintController = New StandardPrintController()
             Pd1.Print()
         End If
     End Sub

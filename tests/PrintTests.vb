@@ -1,4 +1,6 @@
+Imports System.Diagnostics
 Imports System.Drawing.Printing
+Imports System.Linq
 
 ''' <summary>
 ''' Printing (File > 印刷 / 印刷プレビュー): the active window is captured from the screen and Pd1 draws it into the
@@ -41,16 +43,51 @@ Public Class PrintTests
         Using expected As New Bitmap(page.Width, page.Height), g = Graphics.FromImage(expected)
             g.Clear(Color.White)
             g.DrawImage(screen, fit)
+            ' A page pixel matches when its brightness lies in the range of the window's pixels around it, so that the
+            ' printer's own resampling, which blurs the edges, passes.
             Dim off = 0
-            For y = 0 To page.Height - 1 Step 3
-                For x = 0 To page.Width - 1 Step 3
-                    Dim a = page.GetPixel(x, y), b = expected.GetPixel(x, y)
-                    If Math.Abs(CInt(a.R) - b.R) + Math.Abs(CInt(a.G) - b.G) + Math.Abs(CInt(a.B) - b.B) > 24 Then off += 1
+            For y = 1 To page.Height - 2 Step 3
+                For x = 1 To page.Width - 2 Step 3
+                    Dim lo = 765, hi = 0
+                    For dy = -1 To 1
+                        For dx = -1 To 1
+                            Dim p = expected.GetPixel(x + dx, y + dy)
+                            lo = Math.Min(lo, CInt(p.R) + p.G + p.B)
+                            hi = Math.Max(hi, CInt(p.R) + p.G + p.B)
+                        Next
+                    Next
+                    Dim a = page.GetPixel(x, y)
+                    If CInt(a.R) + a.G + a.B < lo - 24 OrElse CInt(a.R) + a.G + a.B > hi + 24 Then off += 1
                 Next
             Next
             Assert.True(off < page.Width * page.Height \ 9 \ 100, off & " page pixels differ from the window")
         End Using
     End Sub
+
+    ''' <summary>cups-pdf's output folder: ~/PDF of the printing user, from the password file (the tests' HOME is their own).</summary>
+    Private Shared ReadOnly PdfFolder As String = Path.Combine(File.ReadAllLines("/etc/passwd").Select(Function(l) l.Split(":"c)).First(Function(f) f(0) = Environment.UserName)(5), "PDF")
+
+    Private Shared Function Printed() As String()
+        Return If(Directory.Exists(PdfFolder), Directory.GetFiles(PdfFolder, "*.pdf"), {})
+    End Function
+
+    ''' <summary>Pumps until the printer holds one PDF more than before; returns its page rendered at 100 dpi (Ghostscript, cups-pdf's own).</summary>
+    Private Shared Function PrintedPage(before As String()) As Bitmap
+        Dim until = DateTime.Now.AddSeconds(30)
+        Do While Printed().Length = before.Length AndAlso DateTime.Now < until
+            UI.Pump(200)
+        Loop
+        UI.Pump(2000)
+        Dim added = Printed().Except(before).ToArray()
+        Assert.Single(added)
+        Dim png = Path.GetTempFileName()
+        Using gs = Process.Start("gs", "-q -dNOPAUSE -dBATCH -sDEVICE=png16m -r100 -sOutputFile=" & png & " """ & added(0) & """")
+            gs.WaitForExit()
+        End Using
+        Using b As New Bitmap(png)
+            Return New Bitmap(b)
+        End Using
+    End Function
 
     Private Shared Function Screenshot(r As Rectangle) As Bitmap
         Dim b As New Bitmap(r.Width, r.Height)
@@ -68,10 +105,12 @@ Public Class PrintTests
                            Dim screen = Screenshot(host.RectangleToScreen(host.ClientRectangle))
                            ' The preview's Load handler closes it and Timer5 opens it again until its set-up is
                            ' done: answer every showing until it stays down.
-                           Dim shown = 0
+                           ' Each showing is left up for a second, as a user looks at the page, so that it is drawn.
+                           Dim shown = 0, ticks = 0
                            Dim poll As New Timer With {.Interval = 100}
                            AddHandler poll.Tick, Sub()
-                                                     If host.PrintPreviewDialog1.Visible Then shown += 1 : host.PrintPreviewDialog1.Close()
+                                                     If host.PrintPreviewDialog1.Visible Then ticks += 1
+                                                     If ticks = 10 Then ticks = 0 : shown += 1 : host.PrintPreviewDialog1.Close()
                                                  End Sub
                            poll.Start()
                            host.PrintPreviewToolStripMenuItem.PerformClick()
@@ -85,6 +124,11 @@ Public Class PrintTests
                            Dim pages = RenderPages(host, Sub() host.Pd1.Print())
                            Assert.Single(pages)
                            AssertPageHoldsWindow(CType(pages(0).Image, Bitmap), screen)
+                           ' 印刷 after the preview still sends the page to the printer.
+                           Dim before = Printed()
+                           UI.OnNextDialog(Sub(f) f.DialogResult = DialogResult.OK)
+                           host.PrintToolStripMenuItem.PerformClick()
+                           AssertPageHoldsWindow(PrintedPage(before), screen)
                        End Sub)
                End Sub)
     End Sub
@@ -97,12 +141,12 @@ Public Class PrintTests
                        WithHostShown(size,
                            Sub(host)
                                Dim screen = Screenshot(host.RectangleToScreen(host.ClientRectangle))
+                               Dim before = Printed()
                                UI.OnNextDialog(Sub(f) f.DialogResult = DialogResult.Cancel)
-                               Assert.Empty(RenderPages(host, Sub() host.PrintToolStripMenuItem.PerformClick()))
+                               host.PrintToolStripMenuItem.PerformClick()
                                UI.OnNextDialog(Sub(f) f.DialogResult = DialogResult.OK)
-                               Dim pages = RenderPages(host, Sub() host.PrintToolStripMenuItem.PerformClick())
-                               Assert.Single(pages)
-                               AssertPageHoldsWindow(CType(pages(0).Image, Bitmap), screen)
+                               host.PrintToolStripMenuItem.PerformClick()
+                               AssertPageHoldsWindow(PrintedPage(before), screen)
                            End Sub)
                    Next
                End Sub)
