@@ -75,6 +75,8 @@ Public Class ControllerTests
         File.Delete(Path.Combine(AppPath, "PortNameInit.txt"))
         Dim listed As String() = Nothing
         UI.OnNextDialog(Sub(f)
+                            ' 接続 first checks the port it had (MAQ): its answer comes before the choice, as while a user chooses.
+                            PumpUntil(Function() Not host.OnCheckTimer.Enabled, 5)
                             Dim chooser = DirectCast(f, FrmComNo)
                             listed = chooser.CmbPort.Items.Cast(Of String)().ToArray()
                             chooser.CmbPort.SelectedItem = controller.Port
@@ -82,7 +84,7 @@ Public Class ControllerTests
                         End Sub)
         host.通信ToolStripMenuItem.PerformClick()
         Assert.Contains(controller.Port, listed)
-        Assert.True(PumpUntil(Function() host.ToolcomStatus.Text = "通信中", 10), controller.Traffic)
+        Assert.True(PumpUntil(Function() host.ToolcomStatus.Text = "通信中" AndAlso Not host.OnCheckTimer.Enabled, 10), controller.Traffic)
         Assert.Equal(controller.Port, host.MsPort.PortName)
         host.全てクリアToolStripMenuItem.PerformClick()
     End Sub
