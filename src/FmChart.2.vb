@@ -132,6 +132,12 @@ Partial Public Class FmChart
         '-------------------------------------------------------------------------------
     End Sub
 
+    ' Once MenuRun is merged, the item sits on the main menu bar, which must lay it out again when it is shown or
+    ' hidden: setting Visible lays out only MenuRun, the strip it came from.
+    Private Sub 運転中操作ToolSMenuItem_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles 運転中操作ToolSMenuItem.VisibleChanged
+        MDI_hostForm.MenuStrip.PerformLayout()
+    End Sub
+
 
     Private Sub FmChart_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         ' While recording, the close is cancelled before any flag or label is reset, so the window

@@ -171,4 +171,43 @@ Public Class ControllerTests
                    Disconnect(host)
                End Sub)
     End Sub
+
+    ''' <summary>
+    ''' A run started from the trend window puts its 運転中操作 menu on the main menu bar at once; stopping the run takes it off.
+    ''' </summary>
+    <Fact>
+    Public Sub RunShowsItsMenuOnTheMainMenuBar()
+        UI.Run(Sub()
+                   Dim host = UI.Start()
+                   Connect(host)
+                   ChartTests.LoadTable("100,1:30", "200,2:00")
+                   AnswerPinForm("05")
+                   host.データ書込みToolStripMenuItem.PerformClick()
+                   Assert.True(PumpUntil(Function() controller.Traffic.Contains("<- WDP,05,99") AndAlso bComandFlag = eCmandFlag.bNone_flag AndAlso
+                                                     host.cFormChild1.Enabled, 60), controller.Traffic)
+                   AnswerPinForm("05", Sub() Return)
+                   host.データ読込ToolStripMenuItem.PerformClick()
+                   Assert.True(PumpUntil(Function() host.cFormChild1.Text = "パターン 05" AndAlso host.cFormChild1.Enabled, 30), controller.Traffic)
+                   host.ﾄﾚﾝﾄﾞ１時間単位ToolStripMenuItem.PerformClick()
+                   Assert.True(PumpUntil(Function() host.gFormTime IsNot Nothing AndAlso host.gFormTime.Visible, 20), controller.Traffic)
+                   Dim item = host.gFormTime.運転中操作ToolSMenuItem
+                   Dim run = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".run")
+                   UI.OnNextDialog(Sub(f)
+                                       UI.OnNextDialog(OpenFileTests.FileDialog(run))
+                                       f.DialogResult = DialogResult.OK
+                                   End Sub)
+                   host.運転開始ToolStripMenuItem.PerformClick()
+                   Assert.True(PumpUntil(Function() host.gFormTime.ToolStatusRun.Text = "運転中", 20), controller.Traffic)
+                   Assert.Same(host.MenuStrip, item.GetCurrentParent())
+                   Assert.True(item.Visible)
+                   Assert.Equal(ToolStripItemPlacement.Main, item.Placement)
+
+                   UI.OnNextDialog(Sub(f) f.DialogResult = DialogResult.Yes)
+                   host.運転停止ToolStripMenuItem.PerformClick()
+                   Assert.True(PumpUntil(Function() Not item.Available AndAlso bComandFlag = eCmandFlag.bNone_flag, 20), controller.Traffic)
+                   Assert.NotEqual(ToolStripItemPlacement.Main, item.Placement)
+                   Disconnect(host)
+                   File.Delete(run)
+               End Sub)
+    End Sub
 End Class
