@@ -75,6 +75,8 @@ Public Class ControllerTests
         File.Delete(Path.Combine(AppPath, "PortNameInit.txt"))
         Dim listed As String() = Nothing
         UI.OnNextDialog(Sub(f)
+                            ' 接続 first checks the port it had (MAQ): its answer comes before the choice, as while a user chooses.
+                            PumpUntil(Function() Not host.OnCheckTimer.Enabled, 5)
                             Dim chooser = DirectCast(f, FrmComNo)
                             listed = chooser.CmbPort.Items.Cast(Of String)().ToArray()
                             chooser.CmbPort.SelectedItem = controller.Port
@@ -82,7 +84,7 @@ Public Class ControllerTests
                         End Sub)
         host.通信ToolStripMenuItem.PerformClick()
         Assert.Contains(controller.Port, listed)
-        Assert.True(PumpUntil(Function() host.ToolcomStatus.Text = "通信中", 10), controller.Traffic)
+        Assert.True(PumpUntil(Function() host.ToolcomStatus.Text = "通信中" AndAlso Not host.OnCheckTimer.Enabled, 10), controller.Traffic)
         Assert.Equal(controller.Port, host.MsPort.PortName)
         host.全てクリアToolStripMenuItem.PerformClick()
     End Sub
@@ -167,6 +169,45 @@ Public Class ControllerTests
                    Assert.Equal("-", CStr(host.cFormChild1.SettingTBL(0, 0).Value))
                    Assert.False(host.ﾄﾚﾝﾄﾞ１時間単位ToolStripMenuItem.Enabled)
                    Disconnect(host)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A run started from the trend window puts its 運転中操作 menu on the main menu bar at once; stopping the run takes it off.
+    ''' </summary>
+    <Fact>
+    Public Sub RunShowsItsMenuOnTheMainMenuBar()
+        UI.Run(Sub()
+                   Dim host = UI.Start()
+                   Connect(host)
+                   ChartTests.LoadTable("100,1:30", "200,2:00")
+                   AnswerPinForm("05")
+                   host.データ書込みToolStripMenuItem.PerformClick()
+                   Assert.True(PumpUntil(Function() controller.Traffic.Contains("<- WDP,05,99") AndAlso bComandFlag = eCmandFlag.bNone_flag AndAlso
+                                                     host.cFormChild1.Enabled, 60), controller.Traffic)
+                   AnswerPinForm("05", Sub() Return)
+                   host.データ読込ToolStripMenuItem.PerformClick()
+                   Assert.True(PumpUntil(Function() host.cFormChild1.Text = "パターン 05" AndAlso host.cFormChild1.Enabled, 30), controller.Traffic)
+                   host.ﾄﾚﾝﾄﾞ１時間単位ToolStripMenuItem.PerformClick()
+                   Assert.True(PumpUntil(Function() host.gFormTime IsNot Nothing AndAlso host.gFormTime.Visible, 20), controller.Traffic)
+                   Dim item = host.gFormTime.運転中操作ToolSMenuItem
+                   Dim run = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".run")
+                   UI.OnNextDialog(Sub(f)
+                                       UI.OnNextDialog(OpenFileTests.FileDialog(run))
+                                       f.DialogResult = DialogResult.OK
+                                   End Sub)
+                   host.運転開始ToolStripMenuItem.PerformClick()
+                   Assert.True(PumpUntil(Function() host.gFormTime.ToolStatusRun.Text = "運転中", 20), controller.Traffic)
+                   Assert.Same(host.MenuStrip, item.GetCurrentParent())
+                   Assert.True(item.Visible)
+                   Assert.Equal(ToolStripItemPlacement.Main, item.Placement)
+
+                   UI.OnNextDialog(Sub(f) f.DialogResult = DialogResult.Yes)
+                   host.運転停止ToolStripMenuItem.PerformClick()
+                   Assert.True(PumpUntil(Function() Not item.Available AndAlso bComandFlag = eCmandFlag.bNone_flag, 20), controller.Traffic)
+                   Assert.NotEqual(ToolStripItemPlacement.Main, item.Placement)
+                   Disconnect(host)
+                   File.Delete(run)
                End Sub)
     End Sub
 End Class
