@@ -9,7 +9,7 @@ dotnet build src/winAppZENTEDEX.vbproj -nologo -v q
 dotnet build stubs/controller/Controller.vbproj -nologo -v q
 mkdir -p stubs/bin && gcc -shared -fPIC -O2 -o stubs/bin/libptyshim.so stubs/ptyshim.c -ldl
 if [ -z "$DISPLAY" ]; then
-    exec xvfb-run -a -s "-screen 0 1280x1024x24" "$0" "$@"
+    exec xvfb-run -a -s "-screen 0 1280x1024x24" bash "$(basename "$0")" "$@"
 fi
 export FONTCONFIG_FILE="$PWD/stubs/fonts.conf"
 port="${CONTROLLER_PORT:-/dev/ttyUSB0}"
