@@ -52,9 +52,6 @@ Public Class OpenFileTests
 
     ''' <summary>Leaves the host idle: empty table, no file, graph and link menus off (closing a table turns the latter on).</summary>
     Friend Shared Sub Idle()
-        ' A cell is made current first: clearing a table whose grid has no current cell after it lost focus shows
-        ' "エラー" (sMainForm's CellValueChanged formats CurrentCell), which File > New shows as well.
-        UI.Host.cFormChild1.SettingTBL.CurrentCell = UI.Host.cFormChild1.SettingTBL(0, 0)
         UI.Host.全てクリアToolStripMenuItem.PerformClick()
         UI.Host.recDataFileName = ""
         UI.Host.recPlayFileName = ""
