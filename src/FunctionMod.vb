@@ -89,13 +89,16 @@ Module FunctionMod
                 'ドライブが存在するか
                 strDrive = Path.GetPathRoot(str)
                 For i = 0 To setDrive.Count - 1
-                    If strDrive = setDrive(i) Then
+                    If String.Equals(strDrive, setDrive(i), StringComparison.OrdinalIgnoreCase) Then
                         tekiyou_FLG = True
                         Exit For
                     Else
                         tekiyou_FLG = False
                     End If
                 Next i
+            Else
+                ' A value that is empty once its comment is cut takes the default too.
+                tekiyou_FLG = False
             End If
 
             'iniファイルが読めない場合
@@ -116,13 +119,16 @@ Module FunctionMod
                 'ドライブが存在するか
                 strDrive = Path.GetPathRoot(str)
                 For i = 0 To setDrive.Count - 1
-                    If strDrive = setDrive(i) Then
+                    If String.Equals(strDrive, setDrive(i), StringComparison.OrdinalIgnoreCase) Then
                         tekiyou_FLG = True
                         Exit For
                     Else
                         tekiyou_FLG = False
                     End If
                 Next i
+            Else
+                ' A value that is empty once its comment is cut takes the default too.
+                tekiyou_FLG = False
             End If
 
             'iniファイルが読めない場合

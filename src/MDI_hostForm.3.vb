@@ -45,8 +45,8 @@ Partial Public Class MDI_hostForm
 
 
     ''' <summary>
-    ''' A zero width or height from the window rect makes the Bitmap constructor throw, and the
-    ''' window DC is then never released.
+    ''' A zero width or height from the window rect makes the Bitmap constructor throw; the window
+    ''' DC is released before the exception goes on.
     ''' </summary>
     Public Shared Function CaptureActiveWindow() As Bitmap
         ' アクティブなウィンドウのウィンドウハンドルを取得.
@@ -60,7 +60,13 @@ Partial Public Class MDI_hostForm
         ' 800 pixels wide, frame and title bar included.
         GetWindowRect(hWnd, r)
         ' アクティブなウィンドウと同じ大きさのImageオブジェクトを作成.
-        Dim CurrentScreen As New Bitmap(r.right - r.left, r.bottom - r.top)
+        Dim CurrentScreen As Bitmap
+        Try
+            CurrentScreen = New Bitmap(r.right - r.left, r.bottom - r.top)
+        Catch
+            ReleaseDC(hWnd, desktop)
+            Throw
+        End Try
 
         ' Imageオブジェクトのデバイスコンテキストを取得.
         Dim g As Graphics = Graphics.FromImage(CurrentScreen)

@@ -149,14 +149,14 @@ Partial Public Class MDI_hostForm
 
         cyclCnt = 0
         ' Do...Loop While runs the body before testing, so row 0 is always copied and gValidRows
-        ' is at least 1. Copying stops at the first row whose first cell is "-", so the table must
-        ' hold such a row after its last used row.
+        ' is at least 1. Copying goes on while any later row's first cell is not "-", so a blank
+        ' row inserted between used rows is kept and the rows after it are not dropped.
         Do
             For Col_cnt = 0 To pc - 1
                 GlobalData(cyclCnt, Col_cnt) = mainData(cyclCnt, Col_cnt)
             Next
             cyclCnt += 1
-        Loop While mainData(cyclCnt, 0) <> "-"
+        Loop While System.Linq.Enumerable.Range(cyclCnt, pr - cyclCnt).Any(Function(r) mainData(r, 0) <> "-")
         gValidRows = cyclCnt
         str1 = ""
 
@@ -226,14 +226,14 @@ Partial Public Class MDI_hostForm
             IniDataGet()
             '###############################################################################
             cyclCnt = 0
-            ' Same sentinel rule as the overwrite save: copying ends at the first row whose column
-            ' 0 is "-", and at least one row is always copied.
+            ' Same rule as the overwrite save: copying ends after the last row whose column 0 is
+            ' not "-", and at least one row is always copied.
             Do
                 For Col_cnt = 0 To pc - 1
                     GlobalData(cyclCnt, Col_cnt) = mainData(cyclCnt, Col_cnt)
                 Next
                 cyclCnt += 1
-            Loop While mainData(cyclCnt, 0) <> "-"
+            Loop While System.Linq.Enumerable.Range(cyclCnt, pr - cyclCnt).Any(Function(r) mainData(r, 0) <> "-")
             gValidRows = cyclCnt
             sFiletool = ""
             Try

@@ -36,7 +36,7 @@ Partial Public Class MDI_hostForm
     Private Sub Conect_str()
         ToolcomStatus.Text = "通信中"
         ToolcomStatus.BackColor = System.Drawing.Color.LightPink
-        自動接続ToolStripMenuItem.Enabled = True
+        自動接続ToolStripMenuItem.Enabled = False
     End Sub
 
 

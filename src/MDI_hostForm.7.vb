@@ -379,6 +379,7 @@ Partial Public Class MDI_hostForm
                 ' If the saved name differs from optPorts(numb), the file is rewritten with
                 ' optPorts(numb).
                 If hPortName = optPorts(numb) Then
+                    cnnectFlag = True
                 Else
                     Try
                         hPortName = optPorts(numb)
@@ -388,9 +389,6 @@ Partial Public Class MDI_hostForm
                         tysFlag = 0
                     End Try
                 End If
-                ' This runs after both branches of the If, so a successful read always leaves
-                ' cnnectFlag True, even after a rewrite.
-                cnnectFlag = True
             Catch ex As Exception
                 tysFlag = 0
                 cnnectFlag = False
@@ -516,6 +514,7 @@ Partial Public Class MDI_hostForm
 
             ' Raises Exited on the UI thread.
             Helpproc.SynchronizingObject = Me
+            RemoveHandler Helpproc.Exited, AddressOf Helpproc_Exited
             AddHandler Helpproc.Exited, AddressOf Helpproc_Exited
 
             Helpproc.EnableRaisingEvents = True
@@ -790,7 +789,7 @@ Partial Public Class MDI_hostForm
                     If n = 1 Then
                         srcData(ij) = "0" + sdata
                     ElseIf n = 2 Then
-                        srcData(ij) = "0"
+                        srcData(ij) = sdata
                     Else
                     End If
             End Select

@@ -264,8 +264,8 @@ Partial Public Class MDI_hostForm
                         aaData = ""
                         'aaFがnバイト以上
                         If aaF > 4 Then
-                            ' Lengths 5 to 9 all give kIDX = 4, so field 11 is cut to its first
-                            ' four characters.
+                            ' Lengths of 5 and more all give kIDX = 4, so field 11 is cut to its
+                            ' first four characters.
                             Select Case aaF
                                 Case 5
                                     kIDX = aaF - 1
@@ -277,6 +277,8 @@ Partial Public Class MDI_hostForm
                                     kIDX = aaF - 4
                                 Case 9
                                     kIDX = aaF - 5
+                                Case Else
+                                    kIDX = 4
                             End Select
                             dstdat(11) = dstdat(11).Substring(0, kIDX)
                         End If
@@ -302,25 +304,33 @@ Partial Public Class MDI_hostForm
                 End If
             Else
                 ' The first fragment of a frame starts the 1 s no-reply timer. Later fragments
-                ' leave it running.
+                ' leave it running. A Forms timer ticks only on the thread that starts it, so it is
+                ' started on the UI thread.
                 If rxCount = 0 Then
-                    Timer3.Enabled = True
-                    Timer3.Interval = 1000
+                    Invoke(New MethodInvoker(Sub()
+                                                 Timer3.Enabled = True
+                                                 Timer3.Interval = 1000
+                                             End Sub))
                 End If
                 rxBuff = NewData
                 rxCount = rxCount + 1
 
             End If
         Catch ex As Exception
-            ' Clears the receive state so the next frame is parsed from scratch.
-            cFormChild1.Enabled = True
-            Timer3.Enabled = False
-            OnCheckTimer.Enabled = False
+            ' Clears the receive state so the next frame is parsed from scratch. Controls, timers
+            ' and the message belong to the UI thread, so that part runs there.
+            Invoke(New MethodInvoker(Sub()
+                                         cFormChild1.Enabled = True
+                                         Timer3.Enabled = False
+                                         OnCheckTimer.Enabled = False
+                                     End Sub))
             tysFlag = 0
             rxBuff = ""
             rxCount = 0
-            MsgBox(ex.Message & inow, , "データエラー：リトライしてください")
-            File_True()
+            Invoke(New MethodInvoker(Sub()
+                                         MsgBox(ex.Message & inow, , "データエラー：リトライしてください")
+                                         File_True()
+                                     End Sub))
         End Try
     End Sub
 #End Region

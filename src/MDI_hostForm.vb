@@ -243,9 +243,9 @@ Partial Public Class MDI_hostForm
     ''' Passing 0 for bRevert returns the menu copy in use, which RemoveMenu can change; a nonzero
     ''' value resets the menu to the default.
     ''' </summary>
-    Public Declare Function GetSystemMenu Lib "user32.dll" (ByVal hwnd As IntPtr, ByVal bRevert As Long) As IntPtr
+    Public Declare Function GetSystemMenu Lib "user32.dll" (ByVal hwnd As IntPtr, ByVal bRevert As Integer) As IntPtr
 
-    Public Declare Function RemoveMenu Lib "user32.dll" (ByVal hMenu As IntPtr, ByVal nPosition As Long, ByVal wFlags As Long) As Long
+    Public Declare Function RemoveMenu Lib "user32.dll" (ByVal hMenu As IntPtr, ByVal nPosition As Integer, ByVal wFlags As Integer) As Integer
 
     Private infEndflg As Integer
 

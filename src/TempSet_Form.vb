@@ -16,10 +16,11 @@ Partial Public Class TempSet_Form
 
     Private Sub OKbtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKbtn.Click
 
-        If Temptxt.Text <> "" Then
+        If IsNumeric(Temptxt.Text) Then
             Dim i As Integer
             ' Typed input is held to four digits by MaxLength and the KeyPress filter, so the
-            ' value here is at most 9999.
+            ' value here is at most 9999. Pasted text passes the filter: anything that is not a
+            ' number gets the message below.
             i = CInt(Temptxt.Text)
             If i > 1100 Then
                 MessageBox.Show("最大温度を超えています", "エラー", MessageBoxButtons.OK)

@@ -234,6 +234,9 @@ Public Class sMainForm
                             Else
                                 rev = 0
                             End If
+                        Else
+                            rStr = "-"
+                            Return rStr
                         End If
 
                     Catch ex As Exception
@@ -464,8 +467,9 @@ Public Class sMainForm
         Return rStr
     End Function
     ''' <summary>
-    ''' Commits the value of the last clicked cell (pCurRow, pCurCol) using the same formatting as
-    ''' CellValueChanged, then marks editing as finished.
+    ''' Commits the value of the current cell, which arrow keys may have moved away from the last
+    ''' clicked cell (pCurRow, pCurCol), using the same formatting as CellValueChanged, then marks
+    ''' editing as finished.
     ''' </summary>
     Public Sub Cell_editdo()
         Dim i As Integer
@@ -477,9 +481,11 @@ Public Class sMainForm
         itmp2 = pCurCol
 
         Try
+            itmp1 = Me.SettingTBL.CurrentCell.RowIndex
+            itmp2 = Me.SettingTBL.CurrentCell.ColumnIndex
 
             cellMoji = Me.SettingTBL.CurrentCell.Value.ToString
-            If Me.SettingTBL.CurrentCell.Value() Is "" Then
+            If cellMoji = "" Then
 
                 ' Clearing the setpoint resets the whole row: columns 0 to 13 become "-" and
                 ' columns 14 to 16 get their defaults.
@@ -512,22 +518,22 @@ Public Class sMainForm
             bEditOK = True
             bEditDo = False
         Catch ex As Exception
-            ' This failure path always resets row 0, whichever row was being edited, and then
-            ' copies all 17 columns of row 0 into mainData.
-            Me.SettingTBL.Rows(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+            ' This failure path resets the row that was being edited, and then copies all 17
+            ' columns of that row into mainData.
+            Me.SettingTBL.Rows(itmp1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
             i = 0
             Do
-                mainData(0, i) = "-"
-                Me.SettingTBL.Rows(0).Cells(i).Value = "-"
+                mainData(itmp1, i) = "-"
+                Me.SettingTBL.Rows(itmp1).Cells(i).Value = "-"
                 i = i + 1
             Loop Until i > 13
 
-            Me.SettingTBL.Rows(0).Cells("Col_PID").Value = "A"
-            Me.SettingTBL.Rows(0).Cells("Col_SS").Value = "0"
-            Me.SettingTBL.Rows(0).Cells("Col_Buz").Value = "0"
+            Me.SettingTBL.Rows(itmp1).Cells("Col_PID").Value = "A"
+            Me.SettingTBL.Rows(itmp1).Cells("Col_SS").Value = "0"
+            Me.SettingTBL.Rows(itmp1).Cells("Col_Buz").Value = "0"
 
             For i = 0 To 16
-                mainData(0, i) = CStr(Me.SettingTBL.Rows(0).Cells(i).Value)
+                mainData(itmp1, i) = CStr(Me.SettingTBL.Rows(itmp1).Cells(i).Value)
             Next i
             MessageBox.Show("編集中のセルの値が確定できませんでした。" & vbNewLine & _
                  " 他のセルをクリックして完了させてください", "お願い", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -552,7 +558,7 @@ Public Class sMainForm
 
             Try
                 cellMoji = Me.SettingTBL.CurrentCell.Value.ToString
-                If Me.SettingTBL.CurrentCell.Value() Is "" Then
+                If cellMoji = "" Then
 
                     ' Here cleared cells are stored in mainData as "", while Cell_editdo stores
                     ' "-".
@@ -721,6 +727,7 @@ Public Class sMainForm
             mainData(pbRows - 1, pbCols - 1) = "0"
             For j = 0 To pbCols - 1
                 SettingTBL.Rows(pbRows - 1).Cells(j).Value = mainData(pbRows - 1, j)
+                GlobalData(pbRows - 1, j) = mainData(pbRows - 1, j)
             Next j
             mainData(gTablRows, 0) = "-"
             SettingTBL.Rows(pbRows - 1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter

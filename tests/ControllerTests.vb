@@ -1,5 +1,6 @@
 Imports System.Diagnostics
 Imports System.Linq
+Imports System.Runtime.InteropServices
 Imports System.Threading
 
 ''' <summary>The stand-in controller (stubs/controller, built by test.sh) linked at a free /dev/ttyUSBn, for one class.</summary>
@@ -100,6 +101,54 @@ Public Class ControllerTests
                                                                             End Sub)
                             pin.Button1.PerformClick()
                         End Sub)
+    End Sub
+
+    <DllImport("libc")> Private Shared Function posix_openpt(flags As Integer) As Integer
+    End Function
+    <DllImport("libc")> Private Shared Function grantpt(fd As Integer) As Integer
+    End Function
+    <DllImport("libc")> Private Shared Function unlockpt(fd As Integer) As Integer
+    End Function
+    <DllImport("libc")> Private Shared Function ptsname(fd As Integer) As IntPtr
+    End Function
+    <DllImport("libc")> Private Shared Function write(fd As Integer, buf As Byte(), count As IntPtr) As IntPtr
+    End Function
+    <DllImport("libc")> Private Shared Function close(fd As Integer) As Integer
+    End Function
+
+    ''' <summary>
+    ''' Frames from a line of the test's own (a pseudo-terminal): a status line with too few fields brings the data
+    ''' error up on the main window's thread; a frame that breaks off brings the no-reply message after about 11 s.
+    ''' </summary>
+    <Fact>
+    Public Sub ReceiveErrorsShowOnTheWindowsThread()
+        Dim master = posix_openpt(&H102)
+        Assert.True(master >= 0 AndAlso grantpt(master) = 0 AndAlso unlockpt(master) = 0)
+        Dim send = Sub(frame As String)
+                       Dim bytes = Text.Encoding.ASCII.GetBytes(frame)
+                       write(master, bytes, New IntPtr(bytes.Length))
+                   End Sub
+        UI.Run(Sub()
+                   Dim host = UI.Start()
+                   If host.MsPort.IsOpen Then Disconnect(host)
+                   host.MsPort.PortName = Marshal.PtrToStringAnsi(ptsname(master))
+                   host.MsPort.Open()
+                   bComandFlag = eCmandFlag.bNone_flag
+                   Dim seen As New List(Of String)()
+                   Dim answer As Action(Of Form) = Sub(f)
+                                                       seen.Add(f.Text & If(f.InvokeRequired, " (another thread)", ""))
+                                                       f.DialogResult = DialogResult.OK
+                                                   End Sub
+                   UI.OnNextDialog(answer)
+                   send(Chr(2) & "10,20,0:01" & Chr(3) & vbCrLf)
+                   Assert.True(PumpUntil(Function() seen.Count = 1, 5), String.Join("|", seen))
+                   UI.OnNextDialog(answer)
+                   send(Chr(2) & "10,20")
+                   Assert.True(PumpUntil(Function() seen.Count = 2, 20), String.Join("|", seen))
+                   Assert.Equal({"データエラー：リトライしてください", "エラー"}, seen)
+                   host.MsPort.Close()
+               End Sub)
+        close(master)
     End Sub
 
     Private Shared Sub Disconnect(host As MDI_hostForm)

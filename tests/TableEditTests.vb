@@ -7,7 +7,7 @@ Public Class TableEditTests
         Return String.Join(" ", Enumerable.Range(0, 17).Select(Function(c) CStr(grid(c, row).Value)))
     End Function
 
-    ''' <summary>行の挿入 puts a blank row at the selected row, wherever the current cell is; 行削除 removes the selected row and appends a blank one.</summary>
+    ''' <summary>行の挿入 puts a blank row at the selected row, wherever the current cell is, and the table saves with it; 行削除 removes the selected row and appends a blank one.</summary>
     <Fact>
     Public Sub InsertAndDeleteActOnTheSelectedRow()
         UI.Run(Sub()
@@ -29,6 +29,19 @@ Public Class TableEditTests
                    Assert.Equal({typed(0), typed(1), typed(2), blank}, Enumerable.Range(0, 4).Select(Function(r) RowText(grid, r)))
                    Assert.Equal(100, grid.Rows.Count)
                    Assert.Equal(blank, RowText(grid, 99))
+
+                   ' Saved before it is filled, an inserted row keeps the rows after it in the file.
+                   grid.ClearSelection()
+                   grid.Rows(1).Selected = True
+                   host.行の挿入ToolStripMenuItem.PerformClick()
+                   Dim csv = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".csv")
+                   UI.OnNextDialog(OpenFileTests.FileDialog(csv))
+                   host.SaveAsToolStripMenuItem.PerformClick()
+                   UI.Pump(300)
+                   Dim lines = File.ReadAllLines(csv)
+                   File.Delete(csv)
+                   Assert.Equal("4,17", lines(0))
+                   Assert.StartsWith("03,300,0:30,", lines(6))
                End Sub)
     End Sub
 
