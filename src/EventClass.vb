@@ -249,6 +249,7 @@ Public Class EventClass
             prevPoint.m_x = X
             prevPoint.m_y = Y
             m_pic.Image = bmp
+            pen.Dispose()
         End If
     End Sub
     ''' <summary>
@@ -276,6 +277,7 @@ Public Class EventClass
             mPoint.m_x = X
             mPoint.m_y = Y
             m_pic.Image = bmp
+            pen.Dispose()
         End If
     End Sub
 
@@ -880,9 +882,10 @@ Public Class EventClass
                             ElseIf ong <= b And ofg <= a Then
                                 g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
                                 g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(b), CSng(n))
-                                g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
-                                g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
-                                g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                                g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(a), CSng(f))
+                                g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))
+                                onflg = True
+                                offlg = False
                             ElseIf a <= b Then
                                 g.DrawLine(P5, iii, CSng(f), iii + CSng(a), CSng(f))
                                 g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(b), CSng(n))
@@ -997,6 +1000,7 @@ Public Class EventClass
             End If
         End If
         m_pic.Image = bmp
+        P5.Dispose()
 
     End Sub
 
@@ -1030,6 +1034,7 @@ Public Class EventClass
             g.DrawLine(P5, iii + dalay, CSng(n), iii + dalay + CSng(ong), CSng(n))
         End If
         m_pic.Image = bmp
+        P5.Dispose()
 
     End Sub
 

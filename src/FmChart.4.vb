@@ -120,6 +120,9 @@ Partial Public Class FmChart
         Dim op As Integer = 0
 
         If CmbTime.Text = "" Then
+            mGrp.Dispose()
+            fnt.Dispose()
+            brs.Dispose()
             Exit Sub
         End If
 
@@ -305,6 +308,9 @@ Partial Public Class FmChart
             Loop
 
         End If
+        mGrp.Dispose()
+        fnt.Dispose()
+        brs.Dispose()
 
     End Sub
 
@@ -838,6 +844,7 @@ Partial Public Class FmChart
         Dim mGrp As Graphics = PicMid.CreateGraphics
 
         mGrp.Clear(Color.White)
+        mGrp.Dispose()
 
     End Sub
 

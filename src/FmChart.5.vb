@@ -309,7 +309,7 @@ Partial Public Class FmChart
                     CountTime = CountTime + 5
                 End If
                 If goEvent(I, 0) = 0 Then
-                    If g_ptx = 0 Then
+                    If I = 0 Then
                         G1 = xBase
                         G2 = 35
                         EventGraph(1).DrawLogicLine2(G1, G2, Color.Red, 1)
@@ -317,7 +317,7 @@ Partial Public Class FmChart
                     G2 = 35
 
                 ElseIf goEvent(I, 0) = 1 Then
-                    If g_ptx = 0 Then
+                    If I = 0 Then
                         G1 = xBase
                         G2 = 21
                         EventGraph(1).DrawLogicLine2(G1, G2, Color.Red, 1)
@@ -566,7 +566,7 @@ Partial Public Class FmChart
                     CountTime = CountTime + 5
                 End If
                 If goEvent(I, 1) = 0 Then
-                    If g_ptx = 0 Then
+                    If I = 0 Then
                         G1 = xBase
                         G2 = 65
                         EventGraph(2).DrawLogicLine2(G1, G2, Color.Red, 2)
@@ -574,7 +574,7 @@ Partial Public Class FmChart
                     G2 = 65
 
                 ElseIf goEvent(I, 1) = 1 Then
-                    If g_ptx = 0 Then
+                    If I = 0 Then
                         G1 = xBase
                         G2 = 51
                         EventGraph(2).DrawLogicLine2(G1, G2, Color.Red, 2)
@@ -794,7 +794,7 @@ Partial Public Class FmChart
                     CountTime = CountTime + 5
                 End If
                 If goEvent(I, 2) = 0 Then
-                    If g_ptx = 0 Then
+                    If I = 0 Then
                         G1 = xBase
                         G2 = 95
                         EventGraph(3).DrawLogicLine2(G1, G2, Color.Red, 3)
@@ -803,7 +803,7 @@ Partial Public Class FmChart
                     G2 = 95
 
                 ElseIf goEvent(I, 2) = 1 Then
-                    If g_ptx = 0 Then
+                    If I = 0 Then
                         G1 = xBase
                         G2 = 81
                         EventGraph(3).DrawLogicLine2(G1, G2, Color.Red, 3)

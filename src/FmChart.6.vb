@@ -210,10 +210,10 @@ Partial Public Class FmChart
 				If goEvent(i, 3) = 0 Then
 					' Any goEvent value other than 0 or 1 keeps the lane y from the previous
 					' point.
-					If g_ptx = 0 Then EventGraph(4).DrawLogicLine2(us, 125, Color.Red, 4)
+					If i = 0 Then EventGraph(4).DrawLogicLine2(us, 125, Color.Red, 4)
 					stposy4 = 125
 				ElseIf goEvent(i, 3) = 1 Then
-					If g_ptx = 0 Then EventGraph(4).DrawLogicLine2(us, 111, Color.Red, 4)
+					If i = 0 Then EventGraph(4).DrawLogicLine2(us, 111, Color.Red, 4)
 					stposy4 = 111
 				End If
 				
@@ -403,10 +403,10 @@ Partial Public Class FmChart
 				End If
 				'ｶﾚﾝﾄﾄｷのｺｲﾝNo.4-1
 				If goEvent(i, 4) = 0 Then
-					If g_ptx = 0 Then EventGraph(5).DrawLogicLine2(us, 155, Color.Red, 5)
+					If i = 0 Then EventGraph(5).DrawLogicLine2(us, 155, Color.Red, 5)
 					stposy4 = 155
 				ElseIf goEvent(i, 4) = 1 Then
-					If g_ptx = 0 Then EventGraph(5).DrawLogicLine2(us, 141, Color.Red, 5)
+					If i = 0 Then EventGraph(5).DrawLogicLine2(us, 141, Color.Red, 5)
 					stposy4 = 141
 				End If
 				
@@ -595,10 +595,10 @@ Partial Public Class FmChart
 				End If
 				'ｶﾚﾝﾄﾄｷのｺｲﾝNo.5-2
 				If goEvent(i, 5) = 0 Then
-					If g_ptx = 0 Then EventGraph(6).DrawLogicLine2(us, 185, Color.Red, 6)
+					If i = 0 Then EventGraph(6).DrawLogicLine2(us, 185, Color.Red, 6)
 					stposy4 = 185
 				ElseIf goEvent(i, 5) = 1 Then
-					If g_ptx = 0 Then EventGraph(6).DrawLogicLine2(us, 171, Color.Red, 6)
+					If i = 0 Then EventGraph(6).DrawLogicLine2(us, 171, Color.Red, 6)
 					stposy4 = 171
 				End If
 				

@@ -1281,6 +1281,9 @@ Public Class FmChart_rec
         Dim kazu2 As Integer
 
         If CmbTime.Text = "" Then
+            tGraph.Dispose()
+            font.Dispose()
+            bs.Dispose()
             Exit Sub
         End If
 
@@ -1459,6 +1462,9 @@ Public Class FmChart_rec
             Next i
 
         End If
+        tGraph.Dispose()
+        font.Dispose()
+        bs.Dispose()
     End Sub
 
     ''' <summary>
@@ -1758,6 +1764,7 @@ Public Class FmChart_rec
         Dim tGraph As System.Drawing.Graphics
         tGraph = PicMid.CreateGraphics
         tGraph.Clear(System.Drawing.Color.White)
+        tGraph.Dispose()
     End Sub
 
     ''' <summary>
@@ -1928,8 +1935,8 @@ Public Class FmChart_rec
     Dim RtmpPo(719880) As Double
     Dim RtimPo(719880) As Double
 
-    Private RVacOn(59990) As Single
-    Private RVacOff(59990) As Single
+    Private RVacOn(719880) As Single
+    Private RVacOff(719880) As Single
     Private RRelOn(719880) As Single
     Private RRelOff(719880) As Single
     Private RGs1On(719880) As Single

@@ -24,12 +24,17 @@ Public Class ChartTests
         Return n
     End Function
 
-    ''' <summary>Trend 1 offline: start temperature 20, then 100 °C over 1:00 and 500 °C over 2:00 (y = 373 - 0.3 °C).</summary>
+    ''' <summary>Trend 1 offline: start temperature 20, then 100 °C over 1:00 and 500 °C over 2:00 (y = 373 - 0.3 °C);
+    ''' VAC set past the first step's end (on 1:40, off 1:10) and in the second step (on 0:05, off 0:30).</summary>
     <Fact>
     Public Sub Trend1DrawsSetTemperatureProfileAndRedrawsOnScaleChange()
         UI.Run(Sub()
                    UI.Start()
                    LoadTable("100,1:00", "500,2:00")
+                   MenuStateTests.EnterCell(0, 2, "1:40")
+                   MenuStateTests.EnterCell(0, 3, "1:10")
+                   MenuStateTests.EnterCell(1, 2, "0:05")
+                   MenuStateTests.EnterCell(1, 3, "0:30")
                    Assert.True(UI.Host.ﾄﾚﾝﾄﾞ１時間単位ToolStripMenuItem.Enabled)
                    UI.OnNextDialog(Sub(f)
                                        Dim d = CType(f, TempSet_Form)
@@ -46,6 +51,11 @@ Public Class ChartTests
                        Assert.True(Drawn(bmp, 96, 355, Color.DarkCyan))     '(30,367)-(162,343)
                        Assert.True(Drawn(bmp, 294, 283, Color.DarkCyan))    '(162,343)-(426,223)
                        Assert.False(Drawn(bmp, 500, 223, Color.DarkCyan))
+                       ' VAC lane (on y 21, off y 35): off to 1:05, on to 1:10, off to 1:40, on to the end.
+                       Dim low = CType(fm.LowPic.Image, Bitmap)
+                       Assert.True(Drawn(low, 168, 35, Color.DarkCyan) AndAlso Drawn(low, 178, 21, Color.DarkCyan))
+                       Assert.True(Drawn(low, 200, 35, Color.DarkCyan) AndAlso Drawn(low, 300, 21, Color.DarkCyan))
+                       Assert.False(Drawn(low, 200, 21, Color.DarkCyan) OrElse Drawn(low, 300, 35, Color.DarkCyan))
                        ' Scale 2: 330 pixels an hour; the old curve is gone.
                        fm.CmbTime.SelectedItem = "2"
                        UI.Pump(500)
@@ -101,21 +111,21 @@ Public Class ChartTests
 
     ''' <summary>
     ''' Writes a .run file as a run leaves it: "rows,17", the pattern name, the table (100 °C over 1:00, 500 °C over
-    ''' 2:00), the caption line, then one status line every 5 s: SP and PV rising, vacuum falling by 1 Pa per 15 s,
-    ''' the VAC event on for the first half hour.
+    ''' 2:00, or the times given), the caption line, then one status line every 5 s: SP and PV rising, vacuum falling
+    ''' by 1 Pa per 15 s (all three starting over every 1800 rows), the VAC event on for the first half hour.
     ''' </summary>
-    Private Shared Function WriteRun(name As String, pv0 As Integer, rows As Integer) As String
+    Private Shared Function WriteRun(name As String, pv0 As Integer, rows As Integer, Optional time0 As String = "1:00", Optional time1 As String = "2:00") As String
         Dim file = Path.Combine(Path.GetTempPath(), "zentedex-chart-" & Guid.NewGuid().ToString("N"), name)
         Directory.CreateDirectory(Path.GetDirectoryName(file))
         Dim lines As New List(Of String) From {"100,17", "TESTPAT"}
         For r = 0 To 99
-            lines.Add(If(r = 0, "100,1:00", If(r = 1, "500,2:00", "-,-")) & ",-,-,-,-,-,-,-,-,-,-,-,-,A,0,0")
+            lines.Add(If(r = 0, "100," & time0, If(r = 1, "500," & time1, "-,-")) & ",-,-,-,-,-,-,-,-,-,-,-,-,A,0,0")
         Next
         lines.Add("設定温度,プロセス温度,SegTime,TotalTime,SS,PaTn,SEG,PID,MODE,EVout,VacOut")
         For r = 0 To rows - 1
-            Dim t = r * 5
-            lines.Add(String.Join(",", "STX", 20 + r \ 9, pv0 + r \ 12, "0:00", (t \ 3600) & ":" & ((t \ 60) Mod 60).ToString("00"),
-                                  "0", "01", If(t < 3600, "00", "01"), "10", "1", If(t < 1800, 1, 0), 1000 - r \ 3))
+            Dim t = r * 5, v = r Mod 1800
+            lines.Add(String.Join(",", "STX", 20 + v \ 9, pv0 + v \ 12, "0:00", (t \ 3600) & ":" & ((t \ 60) Mod 60).ToString("00"),
+                                  "0", "01", If(t < 3600, "00", "01"), "10", "1", If(t < 1800, 1, 0), 1000 - v \ 3))
         Next
         IO.File.WriteAllLines(file, lines, System.Text.Encoding.Default)
         Return file
@@ -181,5 +191,35 @@ Public Class ChartTests
                End Sub)
         Directory.Delete(Path.GetDirectoryName(a), True)
         Directory.Delete(Path.GetDirectoryName(b), True)
+    End Sub
+
+    ''' <summary>
+    ''' A recorded run longer than 59991 rows (84 hours of a 90-hour program): at scale 5 (132 pixels an hour) the
+    ''' recorded VAC lane goes on to the last row, off (y 35) after the first half hour.
+    ''' </summary>
+    <Fact>
+    Public Sub ReplayDrawsTheVacLaneOfALongRunToItsEnd()
+        Dim a = WriteRun("long.run", 100, 60500, "50:00", "40:00")
+        UI.Run(Sub()
+                   UI.Start()
+                   OpenFileTests.Idle()
+                   OpenRun(a)
+                   UI.Host.TestToolStripMenuItem.PerformClick()
+                   UI.Pump(500)
+                   Dim fm = UI.Host.gFrmRecTime
+                   Try
+                       fm.CmbTime.SelectedItem = "5"
+                       UI.Pump(500)
+                       Dim low = CType(fm.LowPic.Image, Bitmap)
+                       ' Row 59991 is at x 11028, row 60499 at x 11121.
+                       Assert.True(Drawn(low, 10000, 35, Color.Red))
+                       Assert.True(Drawn(low, 11100, 35, Color.Red))
+                   Finally
+                       fm.Close()
+                       OpenFileTests.Idle()
+                       UI.Host.Hide()
+                   End Try
+               End Sub)
+        Directory.Delete(Path.GetDirectoryName(a), True)
     End Sub
 End Class
