@@ -167,8 +167,8 @@ Partial Public Class FmSegGraph
 
         i = 0
 
-        ' When the common data is already loaded, the arrays are not re-read. The next loop still
-        ' overwrites the times and classes with placeholders.
+        ' When the common data is already loaded, the arrays are not re-read and are shown as they
+        ' are.
         If gCommInitFlag = True Then
 
             '再読みなし(以前の状態の表示)
@@ -182,13 +182,15 @@ Partial Public Class FmSegGraph
 
         i = 0
         ' Segment data holds 100 entries, 0 to 99. Page starts are clamped so that mPageStr + i
-        ' never goes past 99. SS_DEG and BUZ_DEG are not reset here, so they keep their earlier
-        ' text.
-        Do While i <= 99        '2012.01.20
-            gTIM(i) = "-:--"
-            PID_CLAS(i) = "A"
-            i += 1
-        Loop
+        ' never goes past 99. Only when no program is loaded do the times and classes get
+        ' placeholders; SS_DEG and BUZ_DEG are not reset here, so they keep their earlier text.
+        If gCommInitFlag = False Then
+            Do While i <= 99        '2012.01.20
+                gTIM(i) = "-:--"
+                PID_CLAS(i) = "A"
+                i += 1
+            Loop
+        End If
 
         i = 0
         Do While i <= 19
@@ -480,7 +482,12 @@ Partial Public Class FmSegGraph
             ' 2012.03.09 Modify unit=60sec.
             For i = 0 To (gValidRows - 1) - mPageStr
                 dx2 = TempSegGraph(0).mDTseg(i + mPageStr)
-                preX = gEachStepSecond(i + mPageStr) * dx2
+                If gEachStepSecond(i + mPageStr) = 0 Then
+                    ' As on the first page, a zero-length step still moves x by one panel width.
+                    preX = 60 * dx2
+                Else
+                    preX = gEachStepSecond(i + mPageStr) * dx2
+                End If
                 plotX = plotX + preX
                 plotY = gSegRefTemp(i + mPageStr) * dt
                 TempSegGraph(0).drawLineGraph(plotX, plotY, Color.DarkCyan)
@@ -599,8 +606,8 @@ Partial Public Class FmSegGraph
             i = i + 1
         Loop
 
-        ' Any start of 89 or more is pulled to 90, so the page shows 90 to 99. The Back button is
-        ' only disabled here, never enabled.
+        ' Any start of 89 or more is pulled to 90, so the page shows 90 to 99; any other start can go
+        ' on with Next. The Back button is only disabled here, never enabled.
         If mPageStr + 10 >= 99 Then
             mPageCnt = 99     '<vb Modify for 最終ページ>
             mPageStr = 99 - 9
@@ -609,6 +616,8 @@ Partial Public Class FmSegGraph
             mPageStr = 0
             mPageCnt = mPageStr + 9  '2011.01.04 Add
             BtnBackSegment.Enabled = False
+        Else
+            BtnNextSegment.Enabled = True
         End If
 
         i = 0
@@ -691,10 +700,10 @@ Partial Public Class FmSegGraph
             pPanel(i).Top = panelLocation(4 * i).y
         Next
 
-        ' Any start of 79 or more is pulled to 90.
-        If mPageStr + 20 >= 99 Then
+        ' Any start of 94 or more is pulled to 95, so the page shows 95 to 99; any other start can go on with Next.
+        If mPageStr + 5 >= 99 Then
             mPageCnt = 99     '<vb Modify for 最終ページ>
-            mPageStr = 90
+            mPageStr = 99 - 4
             BtnNextSegment.Enabled = False
         ElseIf mPageStr <= 0 Then
             mPageStr = 0
@@ -702,6 +711,8 @@ Partial Public Class FmSegGraph
             mPageCnt = mPageStr + 4  '2011.01.04
 
             BtnBackSegment.Enabled = False
+        Else
+            BtnNextSegment.Enabled = True
         End If
 
         i = 0

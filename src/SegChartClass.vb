@@ -153,6 +153,7 @@ Public Class SegChartClass
                 Catch ex As Exception
                     MessageBox.Show(ex.Message, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
+                pen1.Dispose()
             End If
 
             '前回描画座標に今回の座標セット

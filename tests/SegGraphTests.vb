@@ -2,12 +2,12 @@ Imports winAppZENTEDEX.DefinitionMod
 Imports winAppZENTEDEX.Module1
 
 Public Class SegGraphTests
-    ''' <summary>Fills segments 00-24 through the table, then opens ﾄﾚﾝﾄﾞ2 from the menu, answering the start-temperature dialog.</summary>
-    Private Shared Function OpenWith25Segments() As FmSegGraph
+    ''' <summary>Fills segments 00-24 through the table (segment zero lasting 0:00), then opens ﾄﾚﾝﾄﾞ2 from the menu, answering the start-temperature dialog.</summary>
+    Private Shared Function OpenWith25Segments(Optional zero As Integer = -1) As FmSegGraph
         Dim host = UI.Start()
         For i = 0 To 24
             MenuStateTests.EnterCell(i, 0, (100 + i * 30).ToString())
-            MenuStateTests.EnterCell(i, 1, (i Mod 3 + 1) & ":15")
+            MenuStateTests.EnterCell(i, 1, If(i = zero, "0:00", (i Mod 3 + 1) & ":15"))
         Next
         UI.OnNextDialog(Sub(f)
                             Dim t = CType(f, TempSet_Form)
@@ -121,6 +121,38 @@ Public Class SegGraphTests
                        Assert.True(LineSpan(f)(2) < top1200)
                    Finally
                        f.CmbYmax.Text = "1200"
+                       CloseAndClear(f)
+                   End Try
+               End Sub)
+    End Sub
+
+    ''' <summary>On page 20-39 a 0:00 step takes a segment's width as on page 00-19; a layout switch on a last page keeps
+    ''' the start where it fits and Next goes on to 99.</summary>
+    <Fact>
+    Public Sub LaterPageZeroStepAndLayoutSwitchOnLastPage()
+        UI.Run(Sub()
+                   Dim f = OpenWith25Segments(22)
+                   Try
+                       f.BtnNextSegment.PerformClick()
+                       Assert.Equal("20", Seg(f, 0))
+                       Dim w = f.upPict.Image.Width
+                       Assert.InRange(LineSpan(f)(1), w \ 4 - 3, w \ 4 + 3)
+                       Do While f.BtnNextSegment.Enabled
+                           f.BtnNextSegment.PerformClick()
+                       Loop
+                       For Each run In {"5 80 85 90 95", "10 90", "20 80", "10 80 90", "5 90 95"}
+                           Dim unit = run.Split(" "c)(0)
+                           CType(f.Controls.Find("seg_" & unit, True)(0), RadioButton).Checked = True
+                           UI.Pump(700)
+                           Dim starts As New List(Of String) From {unit, Seg(f, 0)}
+                           Do While f.BtnNextSegment.Enabled
+                               f.BtnNextSegment.PerformClick()
+                               starts.Add(Seg(f, 0))
+                           Loop
+                           Assert.Equal(run, String.Join(" ", starts))
+                           Assert.Equal("99", Seg(f, CInt(unit) - 1))
+                       Next
+                   Finally
                        CloseAndClear(f)
                    End Try
                End Sub)
