@@ -700,7 +700,8 @@ Partial Public Class FmSegGraph
             pPanel(i).Top = panelLocation(4 * i).y
         Next
 
-        ' Any start of 94 or more is pulled to 95, so the page shows 95 to 99; any other start can go on with Next.
+        ' Any start of 94 or more is pulled to 95, so the page shows 95 to 99; any other start can go
+        ' on with Next.
         If mPageStr + 5 >= 99 Then
             mPageCnt = 99     '<vb Modify for 最終ページ>
             mPageStr = 99 - 4
