@@ -548,8 +548,9 @@ Public Class sMainForm
 
         ' Writing CurrentCell.Value below raises CellValueChanged again. Clearing cellFlag first
         ' makes that nested call skip its work, so each user edit is formatted only once. Values
-        ' written while cellFlag is False are kept exactly as written.
-        If cellFlag Then
+        ' written while cellFlag is False, or into a cell other than the current one (the rows that
+        ' 行の挿入 and 行削除 write), are kept exactly as written.
+        If cellFlag AndAlso SettingTBL.CurrentCellAddress = New Point(e.ColumnIndex, e.RowIndex) Then
             'セルの値が変更された場合...
             cellFlag = False
             colIndex = e.ColumnIndex

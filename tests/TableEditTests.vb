@@ -7,7 +7,8 @@ Public Class TableEditTests
         Return String.Join(" ", Enumerable.Range(0, 17).Select(Function(c) CStr(grid(c, row).Value)))
     End Function
 
-    ''' <summary>行の挿入 puts a blank row at the selected row, wherever the current cell is, and the table saves with it; 行削除 removes the selected row and appends a blank one.</summary>
+    ''' <summary>行の挿入 puts a blank row at the selected row, wherever the current cell is, which keeps its value; the table
+    ''' saves with the blank row; 行削除 removes the selected row and appends a blank one.</summary>
     <Fact>
     Public Sub InsertAndDeleteActOnTheSelectedRow()
         UI.Run(Sub()
@@ -16,9 +17,11 @@ Public Class TableEditTests
                    Dim grid = host.cFormChild1.SettingTBL
                    Dim typed = Enumerable.Range(0, 3).Select(Function(r) RowText(grid, r)).ToArray()
                    Dim blank = RowText(grid, 3)
-                   ' The current cell stays in row 02, where the typing ended.
+                   ' The current cell stays in row 02's time, where the typing ended; a click on the row header, as
+                   ' a user selects the row, arms the formatting of the next edit.
                    grid.ClearSelection()
                    grid.Rows(1).Selected = True
+                   GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
                    host.行の挿入ToolStripMenuItem.PerformClick()
                    Assert.Equal({typed(0), blank, typed(1), typed(2)}, Enumerable.Range(0, 4).Select(Function(r) RowText(grid, r)))
                    Assert.Equal(100, grid.Rows.Count)
