@@ -107,9 +107,9 @@ Partial Public Class FmChart
                     Select Case gTotalSecond
                         Case 14400, 21600, 28800, 36000, 43200, 50400, 57600, 64800, 72000, 79200
                             k = 0
-                        Case 86400, 100800, 108000, 115200, 122400, 129600, 136800, 144000, 151200, 158400
+                        Case 86400, 93600, 100800, 108000, 115200, 122400, 129600, 136800, 144000, 151200, 158400
                             k = 0
-                        Case 159200, 165600, 172800, 180000, 187200, 194400, 201600, 223200, 230400, 237600
+                        Case 165600, 172800, 180000, 187200, 194400, 201600, 208800, 216000, 223200, 230400, 237600
                             k = 0
                         Case 244800, 252000, 259200, 266400, 273600, 280800, 288000, 295200, 302400, 309600
                             k = 0
@@ -283,9 +283,9 @@ Partial Public Class FmChart
                             tempx = tempx + k
                         Case 200, 220, 240, 260, 280, 300, 320, 340, 360, 380
                             tempx = tempx + k
-                        Case 400, 420, 460
+                        Case 400, 420, 440, 460
                             tempx = tempx + k
-                        Case 480, 500, 520
+                        Case 480, 500, 520, 540
                             tempx = tempx + k
                         Case 560, 580, 600, 620, 640, 660, 680, 700, 720, 740
                             tempx = tempx + k
@@ -341,11 +341,11 @@ Partial Public Class FmChart
                 End If
 
 
-                ' For kakko "2", a quotient longer than two characters means tempx is not a whole
-                ' multiple of 50. For example, 70 gives "1.4" and the axis is set to 100, while 30
-                ' gives "0.6" and the axis is 50.
+                ' For kakko "1" and "2", a quotient longer than two characters means tempx is not a
+                ' whole multiple of 50. For example, 70 gives "1.4" and the axis is set to 100, while
+                ' 30 gives "0.6" and 3 h (tempx 10) "0.2", and the axis is 50.
                 Select Case kakko
-                    Case "2"
+                    Case "1", "2"
                         tempx = XMAXTEMP + amari
                         seconds = tempx / chartMode
                         maxdigitXs = CStr(seconds).Length
@@ -421,10 +421,10 @@ Partial Public Class FmChart
 
 
                 Select Case kakko
-                    ' For kakko "2", any tempx below 100 prints with a decimal (50 / 100 gives
-                    ' "0.5") and the axis becomes 100. A tempx of exactly 100 is kept, plus k when
-                    ' the run spills past it.
-                    Case "2"
+                    ' For kakko "1" and "2", any tempx from 10 to 90 prints with a decimal (50 /
+                    ' 100 gives "0.5") and the axis becomes 100. A tempx of exactly 100 is kept, plus
+                    ' k when the run spills past it.
+                    Case "1", "2"
                         tempx = XMAXTEMP + amari
                         seconds = CStr(tempx / chartMode)
                         maxdigitXs = CStr(seconds).Length
@@ -564,10 +564,10 @@ Partial Public Class FmChart
 
                 ' The count is first rounded to the next ten with amari, then the last two digits
                 ' take it to the next hundred: 230 becomes 300. An ending of "00" adds nothing
-                ' here; k is applied per scale below.
+                ' here; k is applied per scale below. A one-digit tempx (0) is read whole.
                 tempx = XMAXTEMP + amari
                 maxdigitXs = CStr(tempx).Length
-                chart_timeX = Mid(tempx, maxdigitXs - 1)
+                chart_timeX = Mid(tempx, Max(maxdigitXs - 1, 1))
                 Select Case chart_timeX
                     Case 10
                         tempY = tempx + 90
@@ -604,11 +604,12 @@ Partial Public Class FmChart
                                     maxxstr = CStr(tempY).Substring(0, 1)
                                     Select Case maxxstr
                                         ' An odd hundreds digit gets 100 to reach an even hundred,
-                                        ' which is a multiple of 200: 300 becomes 400.
+                                        ' which is a multiple of 200: 300 becomes 400. An even one
+                                        ' takes k when the whole hours already sit on it.
                                         Case 1, 3, 5, 7, 9
                                             tempY = tempY + 100
-                                        Case 0
-                                            If k = 200 And amari = 0 Then
+                                        Case 0, 2, 4, 6, 8
+                                            If k = 200 And tempY = XMAXTEMP Then
                                                 tempY = tempY + k
                                             End If
                                     End Select
@@ -619,8 +620,8 @@ Partial Public Class FmChart
                                     Select Case maxxstr
                                         Case 1, 3, 5, 7, 9
                                             tempY = tempY + 100
-                                        Case 0
-                                            If k = 200 And amari = 0 Then
+                                        Case 0, 2, 4, 6, 8
+                                            If k = 200 And tempY = XMAXTEMP Then
                                                 tempY = tempY + k
                                             End If
                                     End Select
@@ -724,9 +725,10 @@ Partial Public Class FmChart
                     Case 2000
                         ' First the hundreds digit is taken to the next thousand. Then an odd
                         ' thousands digit gains 1000, so the result is a multiple of 2000: 2300
-                        ' becomes 3000 and then 4000.
+                        ' becomes 3000 and then 4000. A three-digit value is read as 0 thousands:
+                        ' 300 becomes 1000 and then 2000.
                         If maxdigitXs < 5 Then
-                            maxxstr = CStr(tempY).Substring(1, 1)
+                            maxxstr = CStr(tempY).PadLeft(4, "0"c).Substring(1, 1)
                             Select Case maxxstr
                                 Case 1
                                     tempY = tempY + 900
@@ -762,9 +764,9 @@ Partial Public Class FmChart
                         End If
                     Case 5000
                         ' The same two stages apply for 5000: 2300 becomes 3000, then 2000 more
-                        ' gives 5000.
+                        ' gives 5000, and 300 becomes 1000, then 5000.
                         If maxdigitXs < 5 Then
-                            maxxstr = CStr(tempY).Substring(1, 1)
+                            maxxstr = CStr(tempY).PadLeft(4, "0"c).Substring(1, 1)
                             Select Case maxxstr
                                 Case 1
                                     tempY = tempY + 900

@@ -501,8 +501,8 @@ Public Class FmChart_rec
             ElseIf gTotalSecond < 360001 Then
                 Select Case gTotalSecond
                     Case 14400, 21600, 28800, 36000, 43200, 50400, 57600, 64800, 72000, 79200, 86400,
-                         100800, 108000, 115200, 122400, 129600, 136800, 144000, 151200, 158400, 159200,
-                         165600, 172800, 180000, 187200, 194400, 201600, 223200, 230400, 237600, 244800,
+                         93600, 100800, 108000, 115200, 122400, 129600, 136800, 144000, 151200, 158400,
+                         165600, 172800, 180000, 187200, 194400, 201600, 208800, 216000, 223200, 230400, 237600, 244800,
                          252000, 259200, 266400, 273600, 280800, 288000, 295200, 302400, 309600, 316800,
                          324000, 331200, 338400, 345600, 352800, 360000
                         c14 = 0
@@ -635,8 +635,8 @@ Public Class FmChart_rec
             c11 = c10 + amari
             If c14 = 20 And amari = 0 Then
                 Select Case c11
-                    Case 20, 40, 60, 80, 100, 120, 140, 160, 180, 200, 220, 240, 260, 280, 300, 320, 340, 360, 380, 400, 420, 460, 480, 500,
-                         520, 560, 580, 600, 620, 640, 660, 680, 700, 720, 740, 760, 780, 800, 820, 840, 860, 880, 900, 920, 940,
+                    Case 20, 40, 60, 80, 100, 120, 140, 160, 180, 200, 220, 240, 260, 280, 300, 320, 340, 360, 380, 400, 420, 440, 460, 480, 500,
+                         520, 540, 560, 580, 600, 620, 640, 660, 680, 700, 720, 740, 760, 780, 800, 820, 840, 860, 880, 900, 920, 940,
                          960, 980
                         c11 = c11 + c14                                                     '(00.06.21条件追加）
                 End Select
@@ -652,10 +652,10 @@ Public Class FmChart_rec
             End If
 
         ElseIf c1 = 50 Then    '５００時間
-            ' Scale 50 treats two-digit hour counts by whether c11/50 exceeds 1, ending at 50 or
-            ' 100. Three- and four-digit counts use the last two digits of c11 to step up to the
-            ' next multiple of 50. Example: 37 h gives c11 = 40 and 0.8, so 50; 123 h gives c11 =
-            ' 130, last two digits 30, so 150.
+            ' Scale 50 treats one- and two-digit hour counts by whether c11/50 exceeds 1, ending at
+            ' 50 or 100 (0 h stays 0). Three- and four-digit counts use the last two digits of c11
+            ' to step up to the next multiple of 50. Example: 37 h gives c11 = 40 and 0.8, so 50;
+            ' 123 h gives c11 = 130, last two digits 30, so 150.
             If gTotalSecond < staW * 50 + 1 Then
                 c14 = 0
             ElseIf gTotalSecond < 8640001 Then
@@ -677,7 +677,7 @@ Public Class FmChart_rec
                 amari = 10 - c5
                 If amari = 10 Then amari = 0
             End If
-            If c2 = "2" Then
+            If c2 = "1" OrElse c2 = "2" Then
                 c11 = c10 + amari
 
                 c12 = CDbl(c11) / CDbl(c1)
@@ -721,9 +721,9 @@ Public Class FmChart_rec
             End If
 
         ElseIf c1 = 100 Then   '１０００時間
-            ' Scale 100 always ends two-digit hour counts at 100. Larger counts step up to the
-            ' next multiple of 100. A count already on a hundred gets 100 more unless the run is
-            ' an exact listed multiple. Example: 437 h gives 440, then 500.
+            ' Scale 100 always ends one- and two-digit hour counts at 100 (0 h stays 0). Larger
+            ' counts step up to the next multiple of 100. A count already on a hundred gets 100 more
+            ' unless the run is an exact listed multiple. Example: 437 h gives 440, then 500.
             If gTotalSecond < staW * 100 + 1 Then
                 c14 = 0
             ElseIf gTotalSecond < 17640001 Then
@@ -747,7 +747,7 @@ Public Class FmChart_rec
                 If amari = 10 Then amari = 0
             End If
 
-            If c2 = "2" Then
+            If c2 = "1" OrElse c2 = "2" Then
                 c11 = c10 + amari
 
                 c12 = CDbl(CStr(CDbl(c11) / CDbl(c1)))
@@ -876,7 +876,8 @@ Public Class FmChart_rec
 
             c11 = c10 + amari
             c13 = CStr(CStr(c11).Length)      '文字列の文字数
-            c5 = CInt(Mid(CStr(c11), CInt(CDbl(c13) - 1)))   '文字列の下２桁を数値化
+            ' A one-digit c11 (0 h) is read whole.
+            c5 = CInt(Mid(CStr(c11), Math.Max(CInt(CDbl(c13) - 1), 1)))   '文字列の下２桁を数値化
             Select Case c5
                 Case 10
                     y4012 = c11 + 90
@@ -901,8 +902,9 @@ Public Class FmChart_rec
             End Select
             c13 = CStr(CStr(y4012).Length)        '文字列の文字数
             ' For 200, an odd leading (three digits) or hundreds (four digits) digit adds 100 to
-            ' reach an even hundred. Example: 437 h gives 440, then 500, then 600; 1437 h gives
-            ' 1600.
+            ' reach an even hundred; an even one takes c14 when the whole hours already sit on it.
+            ' Example: 437 h gives 440, then 500, then 600; 1437 h gives 1600; 400 h 10 min gives
+            ' 600.
             If c1 = 200 Then
                 If c2 = "3" Then
                     If CDbl(c13) < 4 Then
@@ -911,9 +913,9 @@ Public Class FmChart_rec
                             Case 1, 3, 5, 7, 9
 
                                 y4012 = y4012 + 100
-                            Case 0
+                            Case 0, 2, 4, 6, 8
 
-                                If c14 = 200 And amari = 0 Then
+                                If c14 = 200 And y4012 = c10 Then
                                     y4012 = y4012 + c14
                                 End If
                         End Select
@@ -924,8 +926,8 @@ Public Class FmChart_rec
                         Select Case c7
                             Case 1, 3, 5, 7, 9
                                 y4012 = y4012 + 100
-                            Case 0
-                                If c14 = 200 And amari = 0 Then
+                            Case 0, 2, 4, 6, 8
+                                If c14 = 200 And y4012 = c10 Then
                                     y4012 = y4012 + c14
                                 End If
 
@@ -1026,9 +1028,10 @@ Public Class FmChart_rec
                 End If
             ElseIf c1 = 2000 Then
                 ' For 2000, the hundreds digit first brings the value to a whole thousand, then an
-                ' odd thousands digit adds 1000. Example: 2437 h gives 2500, then 3000, then 4000.
+                ' odd thousands digit adds 1000. Example: 2437 h gives 2500, then 3000, then 4000;
+                ' 300 h (read as 0300) gives 1000, then 2000.
                 If CDbl(c13) < 5 Then
-                    c7 = CStr(y4012).Substring(1, 1)
+                    c7 = CStr(y4012).PadLeft(4, "0"c).Substring(1, 1)
                     Select Case c7
                         Case 1
                             y4012 = y4012 + 900
@@ -1064,9 +1067,9 @@ Public Class FmChart_rec
                 End If
             ElseIf c1 = 5000 Then
                 ' For 5000, the same two passes reach a whole thousand and then a multiple of
-                ' 5000. Example: 6200 h gives 7000, then 10000.
+                ' 5000. Example: 6200 h gives 7000, then 10000; 300 h gives 1000, then 5000.
                 If CDbl(c13) < 5 Then
-                    c7 = CStr(y4012).Substring(1, 1)
+                    c7 = CStr(y4012).PadLeft(4, "0"c).Substring(1, 1)
                     Select Case c7
                         Case 1
                             y4012 = y4012 + 900

@@ -63,6 +63,61 @@ Public Class ChartTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Trend 1's scale combo also takes a scale typed into it. A 3-hour program at 50 or 100 ends the axis on one
+    ''' whole step, with its grid (not at 0 h); a half-hour program at 200 and above keeps the window (0 h, as at 1).
+    ''' The replay window's combo likewise at 50 and 100.
+    ''' </summary>
+    <Fact>
+    Public Sub Trend1AxisEndsOnAWholeStepAtATypedScale()
+        UI.Run(Sub()
+                   UI.Start()
+                   Dim ends As New List(Of String)
+                   Try
+                       For Each run In {"3:00 50 100", "0:30 200 500 1000 2000 5000"}
+                           Dim p = run.Split(" "c)
+                           LoadTable("100," & p(0))
+                           UI.OnNextDialog(Sub(f)
+                                               Dim d = CType(f, TempSet_Form)
+                                               d.Temptxt.Text = "20"
+                                               d.OKbtn.PerformClick()
+                                           End Sub)
+                           UI.Host.ﾄﾚﾝﾄﾞ１時間単位ToolStripMenuItem.PerformClick()
+                           UI.Pump(500)
+                           Dim fm = UI.Host.gFormTime
+                           Try
+                               For Each s In p.Skip(1)
+                                   fm.CmbTime.Text = s
+                                   UI.Pump(300)
+                                   ' The first grid line, one 66-pixel column from x 30.
+                                   ends.Add(s & "=" & fm.totalh & If(Dots(CType(fm.upPic.Image, Bitmap), 96) > 40, "|", ""))
+                               Next
+                           Finally
+                               fm.Close()
+                               UI.Pump(200)
+                           End Try
+                       Next
+                       ' The replay window's own Scr_kan, on a recorded 3-hour program.
+                       OpenFileTests.Idle()
+                       Dim file = WriteRun("c.run", 100, 10)
+                       OpenRun(file)
+                       UI.Host.TestToolStripMenuItem.PerformClick()
+                       UI.Pump(500)
+                       For Each s In {"50", "100"}
+                           UI.Host.gFrmRecTime.CmbTime.Text = s
+                           UI.Pump(300)
+                           ends.Add("replay " & s & "=" & UI.Host.gFrmRecTime.totalh)
+                       Next
+                       Directory.Delete(Path.GetDirectoryName(file), True)
+                       Assert.Equal("50=50| 100=100| 200=0 500=0 1000=0 2000=0 5000=0 replay 50=50 replay 100=100", String.Join(" ", ends))
+                   Finally
+                       UI.Host.gFrmRecTime?.Close()
+                       OpenFileTests.Idle()
+                       UI.Host.Hide()
+                   End Try
+               End Sub)
+    End Sub
+
     ''' <summary>The start flags: the first point after a reset is only stored, the two traces keep their own,
     ''' cls_pic keeps the picture, reInitial clears it; and the vertical grid lines follow the scale text.</summary>
     <Fact>
