@@ -437,7 +437,7 @@ Public Class EventClass
                             g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(ofg), CSng(n))
                             g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(ong), CSng(f))
                             g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
-                        ElseIf a <= b And ong <= ofg Then
+                        ElseIf a <= b And b <= ong And ong <= ofg Then
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
                             g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
                             g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
@@ -581,11 +581,8 @@ Public Class EventClass
                             g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))
                         ElseIf ong <= b And ofg <= a Then
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
-                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
-                            offlg = True
-                            onflg = False
+                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(a), CSng(f))
+                            g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))
                         ElseIf a <= b Then
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
                             g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(t), CSng(f))
@@ -604,10 +601,10 @@ Public Class EventClass
                         onflg = False
                     ElseIf b > ofg Then
                         If ofg <= ong And ong <= b And b <= a Then
-                            g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
-                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(a), CSng(f))
+                            g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
+                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(ong), CSng(f))
+                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(b), CSng(n))
+                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(a), CSng(f))
                             g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))
                         ElseIf ong <= ofg And ofg <= a And a <= b Then
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
@@ -674,7 +671,12 @@ Public Class EventClass
                         g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
                         g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
                     ElseIf b < ofg And b > 0 Then
-                        If ofg = t Then
+                        If ong < b Then
+                            g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
+                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(t), CSng(f))
+                            offlg = True
+                            onflg = False
+                        ElseIf ofg = t Then
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
                             g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
                             g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
@@ -764,7 +766,7 @@ Public Class EventClass
                             g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
                             g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
                             g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
-                        ElseIf b <= a And ofg <= ong Then
+                        ElseIf b <= a And a <= ofg And ofg <= ong Then
                             g.DrawLine(P5, iii, CSng(f), iii + CSng(a), CSng(f))
                             g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(ofg), CSng(n))
                             g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(ong), CSng(f))
