@@ -68,10 +68,9 @@ Public Class EventClass
             picHeight = m_pic.Height
             ' This leaves a 13-pixel bottom margin: a height of 200 gives ChartBottom 187.
             ChartBottom = picHeight - 13
-            ' Only DrawLogicLine's start flags are reset here, for all 7 channels;
-            ' DrawLogicLine2's flags are left as they are.
+            ' The start flags of both traces are reset here, for all 7 channels.
             For i = 0 To 6
-                m_bDraw(i) = False
+                reset_plot(i)
             Next
 
             g.Clear(Color.White)

@@ -223,6 +223,7 @@ Public Class ControllerTests
 
     ''' <summary>
     ''' A run started from the trend window puts its 運転中操作 menu on the main menu bar at once; stopping the run takes it off.
+    ''' Two clicks on the event chart redraw the recorded VAC line (off, on 0:10-0:20, off) as it was: no line back to the start.
     ''' </summary>
     <Fact>
     Public Sub RunShowsItsMenuOnTheMainMenuBar()
@@ -230,6 +231,8 @@ Public Class ControllerTests
                    Dim host = UI.Start()
                    Connect(host)
                    ChartTests.LoadTable("100,1:30", "200,2:00")
+                   MenuStateTests.EnterCell(0, 2, "0:10")
+                   MenuStateTests.EnterCell(0, 3, "0:20")
                    AnswerPinForm("05")
                    host.データ書込みToolStripMenuItem.PerformClick()
                    Assert.True(PumpUntil(Function() controller.Traffic.Contains("<- WDP,05,99") AndAlso bComandFlag = eCmandFlag.bNone_flag AndAlso
@@ -250,6 +253,14 @@ Public Class ControllerTests
                    Assert.Same(host.MenuStrip, item.GetCurrentParent())
                    Assert.True(item.Visible)
                    Assert.Equal(ToolStripItemPlacement.Main, item.Placement)
+                   Assert.True(PumpUntil(Function() g_ptx >= 5, 40), controller.Traffic)
+                   Dim click = GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                   Dim low = host.gFormTime.LowPic
+                   click.Invoke(low, {EventArgs.Empty})
+                   click.Invoke(low, {EventArgs.Empty})
+                   UI.Pump(300)
+                   Assert.True(ChartTests.Drawn(CType(low.Image, Bitmap), 58, 21, Color.Red))
+                   Assert.False(ChartTests.Drawn(CType(low.Image, Bitmap), 58, 35, Color.Red))
 
                    UI.OnNextDialog(Sub(f) f.DialogResult = DialogResult.Yes)
                    host.運転停止ToolStripMenuItem.PerformClick()
