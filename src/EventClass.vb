@@ -492,7 +492,7 @@ Public Class EventClass
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
                             g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(a), CSng(f))
                             g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))
-                        ElseIf ofg > a Then
+                        ElseIf ofg > a And ofg < CSng(100 * k) Then
                             If ong > ofg Then
                                 g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
                                 g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(ong), CSng(f))
@@ -628,7 +628,7 @@ Public Class EventClass
                         g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
                         g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(ong), CSng(f))
                         g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
-                    ElseIf ofg > ong Then
+                    ElseIf ofg > ong And ofg < CSng(100 * k) Then
                         If a > ofg Then
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
                             g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(a), CSng(f))
@@ -934,7 +934,7 @@ Public Class EventClass
                                 g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
                                 onflg = True
                                 offlg = False
-                            ElseIf ofg > ong Then
+                            ElseIf ofg > ong And ofg < CSng(100 * k) Then
                                 If a > ofg Then
                                     g.DrawLine(P5, iii, CSng(f), iii + CSng(a), CSng(f))
                                     g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))

@@ -31,7 +31,8 @@ Public Class ChartTests
 
     ''' <summary>Trend 1 offline: start temperature 20, then 100 °C over 1:00, 500 °C over 2:00 and 20 °C over 1:00
     ''' (y = 373 - 0.3 °C); VAC set past the first step's end (on 1:40, off 1:10) and in the second step (on 0:05, off
-    ''' 0:30); REL, GAS1, GAS2 and EV1 on from the start (EV2 off), set past the second step's end and in the third.</summary>
+    ''' 0:30); REL, GAS1, GAS2 and EV1 on from the start (EV2 off), set past the second step's end and in the third;
+    ''' then reopened with some of those off times cleared.</summary>
     <Fact>
     Public Sub Trend1DrawsSetTemperatureProfileAndRedrawsOnScaleChange()
         UI.Run(Sub()
@@ -77,6 +78,19 @@ Public Class ChartTests
                        Assert.True(Drawn(bmp, 195, 355, Color.DarkCyan))
                        Assert.True(Drawn(bmp, 690, 283, Color.DarkCyan))
                        Assert.False(Drawn(bmp, 96, 355, Color.DarkCyan))
+                       ' Reopened with no off times in steps 2 and 3 for REL, GAS1 and EV2: REL and GAS1 stay on (carried on
+                       ' 0:40 and 0:05, on 0:10), EV2 comes on at 0:10 (carried on 0:20); nothing is drawn past the end (x 558).
+                       fm.Close()
+                       For Each cell In {"1,5,-", "2,4,0:10", "2,5,-", "1,7,-", "2,6,0:10", "2,7,-", "1,12,2:20", "1,13,-", "2,12,0:10", "2,13,-"}
+                           Dim v = cell.Split(","c)
+                           MenuStateTests.EnterCell(CInt(v(0)), CInt(v(1)), v(2))
+                       Next
+                       UI.OnNextDialog(Sub(f) CType(f, TempSet_Form).OKbtn.PerformClick())
+                       UI.Host.ﾄﾚﾝﾄﾞ１時間単位ToolStripMenuItem.PerformClick()
+                       fm = UI.Host.gFormTime
+                       UI.Pump(500)
+                       low = CType(fm.LowPic.Image, Bitmap)
+                       Assert.Equal("n |n |f n n ", String.Join("|", Levels(low, 51, 500, 600), Levels(low, 81, 500, 600), Levels(low, 171, 437, 459, 540, 600)))
                    Finally
                        fm.Close()
                        UI.Host.cFormChild1.SettingTable_doFormat()
