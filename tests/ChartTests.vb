@@ -29,21 +29,17 @@ Public Class ChartTests
         Return String.Join(" ", xs.Select(Function(x) If(Drawn(bmp, x, y, Color.DarkCyan), "n", "") & If(Drawn(bmp, x, y + 14, Color.DarkCyan), "f", "")))
     End Function
 
-    ''' <summary>Trend 1 offline: start temperature 20, then 100 °C over 1:00, 500 °C over 2:00 and 20 °C over 1:00
-    ''' (y = 373 - 0.3 °C); VAC set past the first step's end (on 1:40, off 1:10) and in the second step (on 0:05, off
-    ''' 0:30); REL, GAS1, GAS2 and EV1 on from the start (EV2 off), set past the second step's end and in the third;
-    ''' then reopened with some of those off times cleared.</summary>
+    ''' <summary>Trend 1 offline: start temperature 20, then 100 °C over 1:00 and 500 °C over 2:00 (y = 373 - 0.3 °C);
+    ''' VAC set past the first step's end (on 1:40, off 1:10) and in the second step (on 0:05, off 0:30).</summary>
     <Fact>
     Public Sub Trend1DrawsSetTemperatureProfileAndRedrawsOnScaleChange()
         UI.Run(Sub()
                    UI.Start()
-                   LoadTable("100,1:00", "500,2:00", "20,1:00")
-                   For Each cell In {"0,2,1:40", "0,3,1:10", "1,2,0:05", "1,3,0:30", "0,4,0:00", "1,4,2:40", "1,5,2:10", "2,4,0:05", "2,5,0:30",
-                                     "0,6,0:00", "1,6,2:05", "1,7,2:20", "2,6,0:10", "2,7,0:30", "0,8,0:00", "1,8,2:50", "1,9,2:40", "2,8,0:20",
-                                     "2,9,0:10", "0,10,0:00", "1,11,2:20", "2,10,0:10", "2,11,0:30", "1,12,2:30", "1,13,2:05", "2,12,0:40", "2,13,0:10"}
-                       Dim v = cell.Split(","c)
-                       MenuStateTests.EnterCell(CInt(v(0)), CInt(v(1)), v(2))
-                   Next
+                   LoadTable("100,1:00", "500,2:00")
+                   MenuStateTests.EnterCell(0, 2, "1:40")
+                   MenuStateTests.EnterCell(0, 3, "1:10")
+                   MenuStateTests.EnterCell(1, 2, "0:05")
+                   MenuStateTests.EnterCell(1, 3, "0:30")
                    Assert.True(UI.Host.ﾄﾚﾝﾄﾞ１時間単位ToolStripMenuItem.Enabled)
                    UI.OnNextDialog(Sub(f)
                                        Dim d = CType(f, TempSet_Form)
@@ -65,12 +61,6 @@ Public Class ChartTests
                        Assert.True(Drawn(low, 168, 35, Color.DarkCyan) AndAlso Drawn(low, 178, 21, Color.DarkCyan))
                        Assert.True(Drawn(low, 200, 35, Color.DarkCyan) AndAlso Drawn(low, 300, 21, Color.DarkCyan))
                        Assert.False(Drawn(low, 200, 21, Color.DarkCyan) OrElse Drawn(low, 300, 35, Color.DarkCyan))
-                       ' Third step from x 426, 2.2 pixels a minute. REL: carried on 0:40, off 0:10: on to 0:10, off to 0:40,
-                       ' on. GAS1 (carried on 0:05, off 0:20) and EV1 (carried off 0:20): on to 0:20, off. GAS2 (carried on
-                       ' 0:50, off 0:40; off 0:10, on 0:20): on, off, on, off, on. EV2, off (carried on 0:30, off 0:05): on at 0:30.
-                       Assert.Equal("n f n|n n f f|n f n f n|n n f f|f f n n", String.Join("|", Levels(low, 51, 300, 470, 540),
-                                    Levels(low, 81, 437, 459, 481, 540), Levels(low, 111, 437, 459, 503, 525, 547),
-                                    Levels(low, 141, 437, 459, 481, 540), Levels(low, 171, 459, 481, 503, 547)))
                        ' Scale 2: 330 pixels an hour; the old curve is gone.
                        fm.CmbTime.SelectedItem = "2"
                        UI.Pump(500)
@@ -78,6 +68,42 @@ Public Class ChartTests
                        Assert.True(Drawn(bmp, 195, 355, Color.DarkCyan))
                        Assert.True(Drawn(bmp, 690, 283, Color.DarkCyan))
                        Assert.False(Drawn(bmp, 96, 355, Color.DarkCyan))
+                   Finally
+                       fm.Close()
+                       UI.Host.cFormChild1.SettingTable_doFormat()
+                       UI.Host.SMain_Non()
+                       UI.Pump(200)
+                       UI.Host.Hide()
+                   End Try
+               End Sub)
+    End Sub
+
+    ''' <summary>Trend 1's event lanes over carried switch points: 100 °C over 1:00, 500 °C over 2:00 and 20 °C over 1:00;
+    ''' REL, GAS1, GAS2 and EV1 on from the start (EV2 off), set past the second step's end and in the third; then
+    ''' reopened with some of those off times cleared.</summary>
+    <Fact>
+    Public Sub Trend1EventLanesFollowCarriedSwitchPoints()
+        UI.Run(Sub()
+                   UI.Start()
+                   LoadTable("100,1:00", "500,2:00", "20,1:00")
+                   For Each cell In {"0,4,0:00", "1,4,2:40", "1,5,2:10", "2,4,0:05", "2,5,0:30", "0,6,0:00", "1,6,2:05", "1,7,2:20", "2,6,0:10",
+                                     "2,7,0:30", "0,8,0:00", "1,8,2:50", "1,9,2:40", "2,8,0:20", "2,9,0:10", "0,10,0:00", "1,11,2:20", "2,10,0:10",
+                                     "2,11,0:30", "1,12,2:30", "1,13,2:05", "2,12,0:40", "2,13,0:10"}
+                       Dim v = cell.Split(","c)
+                       MenuStateTests.EnterCell(CInt(v(0)), CInt(v(1)), v(2))
+                   Next
+                   UI.OnNextDialog(Sub(f) CType(f, TempSet_Form).OKbtn.PerformClick())
+                   UI.Host.ﾄﾚﾝﾄﾞ１時間単位ToolStripMenuItem.PerformClick()
+                   Dim fm = UI.Host.gFormTime
+                   UI.Pump(500)
+                   Try
+                       ' Third step from x 426, 2.2 pixels a minute. REL: carried on 0:40, off 0:10: on to 0:10, off to 0:40,
+                       ' on. GAS1 (carried on 0:05, off 0:20) and EV1 (carried off 0:20): on to 0:20, off. GAS2 (carried on
+                       ' 0:50, off 0:40; off 0:10, on 0:20): on, off, on, off, on. EV2, off (carried on 0:30, off 0:05): on at 0:30.
+                       Dim low = CType(fm.LowPic.Image, Bitmap)
+                       Assert.Equal("n f n|n n f f|n f n f n|n n f f|f f n n", String.Join("|", Levels(low, 51, 300, 470, 540),
+                                    Levels(low, 81, 437, 459, 481, 540), Levels(low, 111, 437, 459, 503, 525, 547),
+                                    Levels(low, 141, 437, 459, 481, 540), Levels(low, 171, 459, 481, 503, 547)))
                        ' Reopened with no off times in steps 2 and 3 for REL, GAS1 and EV2: REL and GAS1 stay on (carried on
                        ' 0:40 and 0:05, on 0:10), EV2 comes on at 0:10 (carried on 0:20); nothing is drawn past the end (x 558).
                        fm.Close()
