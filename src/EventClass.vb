@@ -68,10 +68,9 @@ Public Class EventClass
             picHeight = m_pic.Height
             ' This leaves a 13-pixel bottom margin: a height of 200 gives ChartBottom 187.
             ChartBottom = picHeight - 13
-            ' Only DrawLogicLine's start flags are reset here, for all 7 channels;
-            ' DrawLogicLine2's flags are left as they are.
+            ' The start flags of both traces are reset here, for all 7 channels.
             For i = 0 To 6
-                m_bDraw(i) = False
+                reset_plot(i)
             Next
 
             g.Clear(Color.White)
@@ -437,7 +436,7 @@ Public Class EventClass
                             g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(ofg), CSng(n))
                             g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(ong), CSng(f))
                             g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
-                        ElseIf a <= b And ong <= ofg Then
+                        ElseIf a <= b And b <= ong And ong <= ofg Then
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
                             g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
                             g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
@@ -493,7 +492,7 @@ Public Class EventClass
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
                             g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(a), CSng(f))
                             g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))
-                        ElseIf ofg > a Then
+                        ElseIf ofg > a And ofg < CSng(100 * k) Then
                             If ong > ofg Then
                                 g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
                                 g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(ong), CSng(f))
@@ -581,11 +580,8 @@ Public Class EventClass
                             g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))
                         ElseIf ong <= b And ofg <= a Then
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
-                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
-                            offlg = True
-                            onflg = False
+                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(a), CSng(f))
+                            g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))
                         ElseIf a <= b Then
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
                             g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(t), CSng(f))
@@ -604,10 +600,10 @@ Public Class EventClass
                         onflg = False
                     ElseIf b > ofg Then
                         If ofg <= ong And ong <= b And b <= a Then
-                            g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
-                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(a), CSng(f))
+                            g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
+                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(ong), CSng(f))
+                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(b), CSng(n))
+                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(a), CSng(f))
                             g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))
                         ElseIf ong <= ofg And ofg <= a And a <= b Then
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
@@ -632,7 +628,7 @@ Public Class EventClass
                         g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
                         g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(ong), CSng(f))
                         g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
-                    ElseIf ofg > ong Then
+                    ElseIf ofg > ong And ofg < CSng(100 * k) Then
                         If a > ofg Then
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
                             g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(a), CSng(f))
@@ -674,7 +670,12 @@ Public Class EventClass
                         g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
                         g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
                     ElseIf b < ofg And b > 0 Then
-                        If ofg = t Then
+                        If ong < b Then
+                            g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
+                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(t), CSng(f))
+                            offlg = True
+                            onflg = False
+                        ElseIf ofg = t Then
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
                             g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
                             g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
@@ -764,7 +765,7 @@ Public Class EventClass
                             g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
                             g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
                             g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
-                        ElseIf b <= a And ofg <= ong Then
+                        ElseIf b <= a And a <= ofg And ofg <= ong Then
                             g.DrawLine(P5, iii, CSng(f), iii + CSng(a), CSng(f))
                             g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(ofg), CSng(n))
                             g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(ong), CSng(f))
@@ -933,7 +934,7 @@ Public Class EventClass
                                 g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
                                 onflg = True
                                 offlg = False
-                            ElseIf ofg > ong Then
+                            ElseIf ofg > ong And ofg < CSng(100 * k) Then
                                 If a > ofg Then
                                     g.DrawLine(P5, iii, CSng(f), iii + CSng(a), CSng(f))
                                     g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))
