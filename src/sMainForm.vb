@@ -561,12 +561,12 @@ Public Class sMainForm
                 cellMoji = Me.SettingTBL.CurrentCell.Value.ToString
                 If cellMoji = "" Then
 
-                    ' Here cleared cells are stored in mainData as "", while Cell_editdo stores
-                    ' "-".
+                    ' Cleared cells are stored in mainData as "-", as the grid shows them and as
+                    ' Cell_editdo stores them.
                     If colIndex = 0 Then
                         i = 0
                         Do
-                            mainData(rowIndex, i) = ""
+                            mainData(rowIndex, i) = "-"
                             Me.SettingTBL.Rows(rowIndex).Cells(i).Value = "-"
                             i = i + 1
                         Loop Until i > 13

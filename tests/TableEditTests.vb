@@ -48,6 +48,33 @@ Public Class TableEditTests
                End Sub)
     End Sub
 
+    ''' <summary>A setpoint cleared by editing blanks its row for the trend too: trend 1 still draws the VAC lane of row 00
+    ''' (on at 0:10: off level y 35 from x 30, on level y 21 from x 52).</summary>
+    <Fact>
+    Public Sub ClearedSetpointLeavesTheOtherRowsToTheTrend()
+        UI.Run(Sub()
+                   Dim host = UI.Start()
+                   ChartTests.LoadTable("100,1:00", "500,2:00", "300,0:30")
+                   MenuStateTests.EnterCell(0, 2, "0:10")
+                   MenuStateTests.EnterCell(2, 0, "")
+                   Assert.Equal(RowText(host.cFormChild1.SettingTBL, 3), RowText(host.cFormChild1.SettingTBL, 2))
+                   UI.OnNextDialog(Sub(f) CType(f, TempSet_Form).OKbtn.PerformClick())
+                   host.ﾄﾚﾝﾄﾞ１時間単位ToolStripMenuItem.PerformClick()
+                   UI.Pump(500)
+                   Dim fm = host.gFormTime
+                   Try
+                       Dim low = CType(fm.LowPic.Image, Bitmap)
+                       Assert.True(ChartTests.Drawn(low, 40, 35, Color.DarkCyan) AndAlso ChartTests.Drawn(low, 100, 21, Color.DarkCyan))
+                   Finally
+                       fm.Close()
+                       host.cFormChild1.SettingTable_doFormat()
+                       host.SMain_Non()
+                       UI.Pump(200)
+                       host.Hide()
+                   End Try
+               End Sub)
+    End Sub
+
     ''' <summary>編集画面の終了 on a table with data asks; No keeps the table in the host's hands, so the next try asks again and Yes closes it.</summary>
     <Fact>
     Public Sub ExitAsksAgainAfterNo()
