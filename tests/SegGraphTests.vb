@@ -157,4 +157,35 @@ Public Class SegGraphTests
                    End Try
                End Sub)
     End Sub
+
+    ''' <summary>Trend 2 opened and closed over trend 1 (100 °C over 1:00, 500 °C over 2:00): trend 1 still rebuilds its
+    ''' picture at a new scale (2: the profile from x 30 at 330 pixels an hour; the old one at 132 is gone).</summary>
+    <Fact>
+    Public Sub ClosingTrend2LeavesTrend1Redrawing()
+        UI.Run(Sub()
+                   UI.Start()
+                   ChartTests.LoadTable("100,1:00", "500,2:00")
+                   UI.OnNextDialog(Sub(d) CType(d, TempSet_Form).OKbtn.PerformClick())
+                   UI.Host.ﾄﾚﾝﾄﾞ１時間単位ToolStripMenuItem.PerformClick()
+                   UI.Pump(500)
+                   Dim fm = UI.Host.gFormTime
+                   Try
+                       UI.Host.ﾄﾚﾝﾄﾞ2セグメント単位ToolStripMenuItem.PerformClick()
+                       UI.Pump(800)
+                       UI.Host.gFormSegment.Close()
+                       UI.Pump(300)
+                       fm.CmbTime.SelectedItem = "2"
+                       UI.Pump(500)
+                       Dim bmp = CType(fm.upPic.Image, Bitmap)
+                       Assert.True(ChartTests.Drawn(bmp, 195, 355, Color.DarkCyan))
+                       Assert.False(ChartTests.Drawn(bmp, 96, 355, Color.DarkCyan))
+                   Finally
+                       fm.Close()
+                       UI.Host.cFormChild1.SettingTable_doFormat()
+                       UI.Host.SMain_Non()
+                       UI.Pump(200)
+                       UI.Host.Hide()
+                   End Try
+               End Sub)
+    End Sub
 End Class
