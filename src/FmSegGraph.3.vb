@@ -499,8 +499,9 @@ Partial Public Class FmSegGraph
     '*** Form窓クローズ　***
     Private Sub FmSegGraph_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        ' Clears the form-open flags so the main window knows this window is gone. Startflg is trend 1's
-        ' (its redraws rebuild the pictures while it is 0): it is left alone while trend 1 is shown.
+        ' Clears the form-open flags so the main window knows this window is gone. Startflg is
+        ' trend 1's (its redraws rebuild the pictures while it is 0): it is left alone while trend 1
+        ' is shown.
         If Not Sta1Flg Then Startflg = 1
         TempsetFlg = 0
 
