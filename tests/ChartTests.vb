@@ -29,6 +29,31 @@ Public Class ChartTests
         Return String.Join(" ", xs.Select(Function(x) If(Drawn(bmp, x, y, Color.DarkCyan), "n", "") & If(Drawn(bmp, x, y + 14, Color.DarkCyan), "f", "")))
     End Function
 
+    ''' <summary>Types cells given as "row,column,text" into the program table.</summary>
+    Friend Shared Sub EnterCells(ParamArray cells As String())
+        For Each cell In cells
+            Dim v = cell.Split(","c)
+            MenuStateTests.EnterCell(CInt(v(0)), CInt(v(1)), v(2))
+        Next
+    End Sub
+
+    ''' <summary>Opens trend 1 from the menu offline, the start-temperature dialog answered with its 20.</summary>
+    Friend Shared Function OpenTrend1() As FmChart
+        UI.OnNextDialog(Sub(f) CType(f, TempSet_Form).OKbtn.PerformClick())
+        UI.Host.ﾄﾚﾝﾄﾞ１時間単位ToolStripMenuItem.PerformClick()
+        UI.Pump(500)
+        Return UI.Host.gFormTime
+    End Function
+
+    ''' <summary>Closes trend 1 and leaves the main window with an empty table, hidden.</summary>
+    Friend Shared Sub CloseTrend1(fm As FmChart)
+        fm.Close()
+        UI.Host.cFormChild1.SettingTable_doFormat()
+        UI.Host.SMain_Non()
+        UI.Pump(200)
+        UI.Host.Hide()
+    End Sub
+
     ''' <summary>Trend 1 offline: start temperature 20, then 100 °C over 1:00 and 500 °C over 2:00 (y = 373 - 0.3 °C);
     ''' VAC set past the first step's end (on 1:40, off 1:10) and in the second step (on 0:05, off 0:30).</summary>
     <Fact>
@@ -69,11 +94,7 @@ Public Class ChartTests
                        Assert.True(Drawn(bmp, 690, 283, Color.DarkCyan))
                        Assert.False(Drawn(bmp, 96, 355, Color.DarkCyan))
                    Finally
-                       fm.Close()
-                       UI.Host.cFormChild1.SettingTable_doFormat()
-                       UI.Host.SMain_Non()
-                       UI.Pump(200)
-                       UI.Host.Hide()
+                       CloseTrend1(fm)
                    End Try
                End Sub)
     End Sub
@@ -92,14 +113,7 @@ Public Class ChartTests
                        For Each run In {"3:00 50 100", "0:30 200 500 1000 2000 5000"}
                            Dim p = run.Split(" "c)
                            LoadTable("100," & p(0))
-                           UI.OnNextDialog(Sub(f)
-                                               Dim d = CType(f, TempSet_Form)
-                                               d.Temptxt.Text = "20"
-                                               d.OKbtn.PerformClick()
-                                           End Sub)
-                           UI.Host.ﾄﾚﾝﾄﾞ１時間単位ToolStripMenuItem.PerformClick()
-                           UI.Pump(500)
-                           Dim fm = UI.Host.gFormTime
+                           Dim fm = OpenTrend1()
                            Try
                                For Each s In p.Skip(1)
                                    fm.CmbTime.Text = s
@@ -141,16 +155,10 @@ Public Class ChartTests
         UI.Run(Sub()
                    UI.Start()
                    LoadTable("100,1:00", "500,2:00", "20,1:00")
-                   For Each cell In {"0,4,0:00", "1,4,2:40", "1,5,2:10", "2,4,0:05", "2,5,0:30", "0,6,0:00", "1,6,2:05", "1,7,2:20", "2,6,0:10",
-                                     "2,7,0:30", "0,8,0:00", "1,8,2:50", "1,9,2:40", "2,8,0:20", "2,9,0:10", "0,10,0:00", "1,11,2:20", "2,10,0:10",
-                                     "2,11,0:30", "1,12,2:30", "1,13,2:05", "2,12,0:40", "2,13,0:10"}
-                       Dim v = cell.Split(","c)
-                       MenuStateTests.EnterCell(CInt(v(0)), CInt(v(1)), v(2))
-                   Next
-                   UI.OnNextDialog(Sub(f) CType(f, TempSet_Form).OKbtn.PerformClick())
-                   UI.Host.ﾄﾚﾝﾄﾞ１時間単位ToolStripMenuItem.PerformClick()
-                   Dim fm = UI.Host.gFormTime
-                   UI.Pump(500)
+                   EnterCells("0,4,0:00", "1,4,2:40", "1,5,2:10", "2,4,0:05", "2,5,0:30", "0,6,0:00", "1,6,2:05", "1,7,2:20", "2,6,0:10",
+                              "2,7,0:30", "0,8,0:00", "1,8,2:50", "1,9,2:40", "2,8,0:20", "2,9,0:10", "0,10,0:00", "1,11,2:20", "2,10,0:10",
+                              "2,11,0:30", "1,12,2:30", "1,13,2:05", "2,12,0:40", "2,13,0:10")
+                   Dim fm = OpenTrend1()
                    Try
                        ' Third step from x 426, 2.2 pixels a minute. REL: carried on 0:40, off 0:10: on to 0:10, off to 0:40,
                        ' on. GAS1 (carried on 0:05, off 0:20) and EV1 (carried off 0:20): on to 0:20, off. GAS2 (carried on
@@ -162,22 +170,12 @@ Public Class ChartTests
                        ' Reopened with no off times in steps 2 and 3 for REL, GAS1 and EV2: REL and GAS1 stay on (carried on
                        ' 0:40 and 0:05, on 0:10), EV2 comes on at 0:10 (carried on 0:20); nothing is drawn past the end (x 558).
                        fm.Close()
-                       For Each cell In {"1,5,-", "2,4,0:10", "2,5,-", "1,7,-", "2,6,0:10", "2,7,-", "1,12,2:20", "1,13,-", "2,12,0:10", "2,13,-"}
-                           Dim v = cell.Split(","c)
-                           MenuStateTests.EnterCell(CInt(v(0)), CInt(v(1)), v(2))
-                       Next
-                       UI.OnNextDialog(Sub(f) CType(f, TempSet_Form).OKbtn.PerformClick())
-                       UI.Host.ﾄﾚﾝﾄﾞ１時間単位ToolStripMenuItem.PerformClick()
-                       fm = UI.Host.gFormTime
-                       UI.Pump(500)
+                       EnterCells("1,5,-", "2,4,0:10", "2,5,-", "1,7,-", "2,6,0:10", "2,7,-", "1,12,2:20", "1,13,-", "2,12,0:10", "2,13,-")
+                       fm = OpenTrend1()
                        low = CType(fm.LowPic.Image, Bitmap)
                        Assert.Equal("n |n |f n n ", String.Join("|", Levels(low, 51, 500, 600), Levels(low, 81, 500, 600), Levels(low, 171, 437, 459, 540, 600)))
                    Finally
-                       fm.Close()
-                       UI.Host.cFormChild1.SettingTable_doFormat()
-                       UI.Host.SMain_Non()
-                       UI.Pump(200)
-                       UI.Host.Hide()
+                       CloseTrend1(fm)
                    End Try
                End Sub)
     End Sub

@@ -165,10 +165,7 @@ Public Class SegGraphTests
         UI.Run(Sub()
                    UI.Start()
                    ChartTests.LoadTable("100,1:00", "500,2:00")
-                   UI.OnNextDialog(Sub(d) CType(d, TempSet_Form).OKbtn.PerformClick())
-                   UI.Host.ﾄﾚﾝﾄﾞ１時間単位ToolStripMenuItem.PerformClick()
-                   UI.Pump(500)
-                   Dim fm = UI.Host.gFormTime
+                   Dim fm = ChartTests.OpenTrend1()
                    Try
                        UI.Host.ﾄﾚﾝﾄﾞ2セグメント単位ToolStripMenuItem.PerformClick()
                        UI.Pump(800)
@@ -180,11 +177,7 @@ Public Class SegGraphTests
                        Assert.True(ChartTests.Drawn(bmp, 195, 355, Color.DarkCyan))
                        Assert.False(ChartTests.Drawn(bmp, 96, 355, Color.DarkCyan))
                    Finally
-                       fm.Close()
-                       UI.Host.cFormChild1.SettingTable_doFormat()
-                       UI.Host.SMain_Non()
-                       UI.Pump(200)
-                       UI.Host.Hide()
+                       ChartTests.CloseTrend1(fm)
                    End Try
                End Sub)
     End Sub

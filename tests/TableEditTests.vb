@@ -58,19 +58,12 @@ Public Class TableEditTests
                    MenuStateTests.EnterCell(0, 2, "0:10")
                    MenuStateTests.EnterCell(2, 0, "")
                    Assert.Equal(RowText(host.cFormChild1.SettingTBL, 3), RowText(host.cFormChild1.SettingTBL, 2))
-                   UI.OnNextDialog(Sub(f) CType(f, TempSet_Form).OKbtn.PerformClick())
-                   host.ﾄﾚﾝﾄﾞ１時間単位ToolStripMenuItem.PerformClick()
-                   UI.Pump(500)
-                   Dim fm = host.gFormTime
+                   Dim fm = ChartTests.OpenTrend1()
                    Try
                        Dim low = CType(fm.LowPic.Image, Bitmap)
                        Assert.True(ChartTests.Drawn(low, 40, 35, Color.DarkCyan) AndAlso ChartTests.Drawn(low, 100, 21, Color.DarkCyan))
                    Finally
-                       fm.Close()
-                       host.cFormChild1.SettingTable_doFormat()
-                       host.SMain_Non()
-                       UI.Pump(200)
-                       host.Hide()
+                       ChartTests.CloseTrend1(fm)
                    End Try
                End Sub)
     End Sub
