@@ -1,8 +1,8 @@
 ' Stand-in for the ZENTEDEX-75Plus furnace controller at the other end of the program's serial line, a device that
-' can't be had here. Written from the program's callers (MDI_hostForm.6/.7/.8.vb, FmChart.4.vb): it owns a
-' pseudo-terminal, links the terminal's other end at a device path where the program's SerialPort opens it (with
-' stubs/ptyshim.c preloaded), keeps 50 patterns of 100 segments, runs one and answers every command from what it is
-' sent and from the pattern it runs.
+' can't be had here. Written from the program's callers (MDI_hostForm.Replies/.Controller/.ReceiveAndTimers.vb,
+' FmChart.ChartDisplay.vb): it owns a pseudo-terminal, links the terminal's other end at a device path where the
+' program's SerialPort opens it (with stubs/ptyshim.c preloaded), keeps 50 patterns of 100 segments, runs one and
+' answers every command from what it is sent and from the pattern it runs.
 '   mono Controller.exe [--port /dev/ttyUSB0] [--scale 1]
 ' --scale N lets N seconds of program time pass in each real second (status lines stay 5 real seconds apart).
 ' SIGTERM or SIGINT removes the link and ends it.

@@ -1,6 +1,6 @@
 /*
- * Stand-in for Windows' Shlwapi AssocQueryString, as FindAssociatedExecutable (MDI_hostForm.8.vb) calls it for
- * ASSOCSTR_EXECUTABLE. Built as libShlwapi.so beside the .exe (stubs/native.targets), where Mono looks for
+ * Stand-in for Windows' Shlwapi AssocQueryString, as FindAssociatedExecutable (MDI_hostForm.ReceiveAndTimers.vb) calls
+ * it for ASSOCSTR_EXECUTABLE. Built as libShlwapi.so beside the .exe (stubs/native.targets), where Mono looks for
  * "Shlwapi.dll"; the Declare Auto function is found under its plain name and its strings arrive as UTF-8.
  * It answers the program this Debian machine registers for the extension: the x-www-browser alternative for
  * .htm/.html. Without a buffer it only gives the needed length (with the terminating null); none leaves it untouched.

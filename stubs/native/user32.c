@@ -1,7 +1,8 @@
 /*
- * Stand-in for the user32 functions that CaptureActiveWindow (MDI_hostForm.3.vb) calls: GetForegroundWindow,
- * GetWindowRect, GetWindowDC and ReleaseDC. Built as libuser32.so beside the .exe (stubs/native.targets), where Mono
- * looks for "user32.dll". They work against the X server of $DISPLAY, where the program's windows are:
+ * Stand-in for the user32 functions that CaptureActiveWindow (MDI_hostForm.CaptureAndChildClosing.vb) calls:
+ * GetForegroundWindow, GetWindowRect, GetWindowDC and ReleaseDC. Built as libuser32.so beside the .exe
+ * (stubs/native.targets), where Mono looks for "user32.dll". They work against the X server of $DISPLAY, where the
+ * program's windows are:
  * - a window handle is an X window id, as Mono's Control.Handle is;
  * - the foreground window is the top-level window (child of the root) that has the keyboard focus; when the focus is
  *   PointerRoot or the root (no window manager sets it), the keyboard follows the pointer, so it is the uppermost
