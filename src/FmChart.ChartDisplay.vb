@@ -1,20 +1,6 @@
 Partial Public Class FmChart
     Inherits System.Windows.Forms.Form
 
-#Region "グラフ用変数"
-
-#End Region
-
-#Region "timer関連の変数"
-
-    '----------------------------------------
-
-#End Region
-
-#Region "グラフ関連 変数"
-
-#End Region
-
     'スクロールバーのセットアップ
     Public Sub TimA()
 

@@ -8,9 +8,6 @@ Partial Public Class FmChart
 	'***************経過グラフ***************************
 	'各イベントべつの時刻
 	
-#Region "Windows Form Designer generated code "
-#End Region 
-	
 	''' <summary>
 	''' Each row's time is "h:m" text, so "1:30" gives 90. A "-" in the On or Off column becomes
 	''' maxTime (6000), which is past the largest real value, 99:59 = 5999; the 5999 checks below

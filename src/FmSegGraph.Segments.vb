@@ -436,7 +436,7 @@ Partial Public Class FmSegGraph
         Next   ' t
 
         Dim i As Integer
-        Dim plotX, preX, preY, plotY, dx2 As Single
+        Dim plotX, preX, plotY, dx2 As Single
         Dim dt As Single
 
         If mPageStr = 0 Then       '2012.2.1 Modify

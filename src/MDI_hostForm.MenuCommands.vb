@@ -193,7 +193,6 @@ Partial Public Class MDI_hostForm
         Dim dlg_saveCSV_File As New SaveFileDialog()
         Dim File_name As String
         Dim File_path As String
-        Dim CSV_path As String
         Dim cyclCnt As Integer
         Dim Col_cnt As Integer
         Dim pr As Integer
@@ -602,7 +601,6 @@ Partial Public Class MDI_hostForm
 
     Private Sub 行削除ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 行削除ToolStripMenuItem.Click
         Dim nCursl As Integer
-        Dim CntRow As Integer
         Dim selectionRecord As Integer '選択されている行数
 
         ToolStripStatusLabelMsg.Text = ""
@@ -725,7 +723,6 @@ Partial Public Class MDI_hostForm
         '登録する
         Dim stime As Long
         Dim interval As Integer
-        Dim ltime As Long
         interval = 60
         Startflg = 0
 

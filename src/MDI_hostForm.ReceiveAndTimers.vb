@@ -8,10 +8,6 @@ Imports System.Object
 Partial Public Class MDI_hostForm
     Inherits System.Windows.Forms.Form
 
-#Region " 宣言 "
-
-#End Region
-
     ''' <summary>
     ''' This older variant dates the default name with Today only, so two runs on one day share a
     ''' default name and rely on the overwrite prompt.

@@ -3,12 +3,6 @@ Imports System.IO.Ports
 Imports System.Runtime.InteropServices
 Imports System.Text
 Imports System.Threading
-Imports cFileDatas
-Imports cFileDlg
-
-Imports cGraphic.FmChart.clsChartParameter
-
-
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class MDI_hostForm
