@@ -185,7 +185,7 @@ Partial Public Class FmSegGraph
         ' never goes past 99. Only when no program is loaded do the times and classes get
         ' placeholders; SS_DEG and BUZ_DEG are not reset here, so they keep their earlier text.
         If gCommInitFlag = False Then
-            Do While i <= 99        '2012.01.20
+            Do While i <= SegMax        '2012.01.20
                 gTIM(i) = "-:--"
                 PID_CLAS(i) = "A"
                 i += 1
@@ -260,7 +260,7 @@ Partial Public Class FmSegGraph
         z2 = "-:--"
         z3 = "A"
         num = 0
-        Do While num <= 99        '2012.09.11
+        Do While num <= SegMax        '2012.09.11
             gTIM(num) = z2
             PID_CLAS(num) = z3
             SS_DEG(num) = z1
@@ -380,12 +380,12 @@ Partial Public Class FmSegGraph
                         If gEachStepSecond(i) = 0 Then
                             ' A step of 0 seconds is scaled as if it lasted 60 seconds, so that
                             ' segment still gets one panel width.
-                            .mDTseg(i) = CSng(.mXmax / mSegUnit / (60))
+                            .mDTseg(i) = .mXmax / mSegUnit / (60)
                         Else
                             ' Pixels per second, chosen so that each segment spans mXmax /
                             ' mSegUnit pixels whatever its length. For example, 600 / 20 = 30 px,
                             ' and a 3600 s step gives about 0.00833 px/s.
-                            .mDTseg(i) = CSng(.mXmax / mSegUnit / gEachStepSecond(i))
+                            .mDTseg(i) = .mXmax / mSegUnit / gEachStepSecond(i)
                         End If
                     Next
                     '***********************
@@ -413,7 +413,7 @@ Partial Public Class FmSegGraph
 
             With TempSegGraph(0)      ' 0 to 2 : Main, APL1, APL2
                 ' Without loaded data, graph 0 gets a fixed full scale of 600 degrees.
-                .mDY = CSng(.mYmax / CSng(600))    '      pixel/deg.c
+                .mDY = .mYmax / CSng(600)    '      pixel/deg.c
             End With
 
         End If
@@ -529,7 +529,7 @@ Partial Public Class FmSegGraph
 
     End Sub
 
-    Private Sub Form2_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub FmSegGraph_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 
         ' mFlag is set only by Activated, so the main menus are restored only if this form had
         ' swapped them.
@@ -552,7 +552,7 @@ Partial Public Class FmSegGraph
         End If
     End Sub
 
-    Private Sub Form2_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FmSegGraph_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' While this form is active, only graphFileMenu is shown on the main window. Closing
         ' reverses this.
         mFlag = True
@@ -566,7 +566,7 @@ Partial Public Class FmSegGraph
         End With
     End Sub
 
-    Private Sub Form2_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LostFocus
+    Private Sub FmSegGraph_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LostFocus
     End Sub
  
     '*** メニュータイプ　***

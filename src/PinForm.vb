@@ -4,7 +4,7 @@ Public Class PinForm
     ''' Offers patterns 00 to 49 and segments 00 to 99 as two-digit text, matching the format
     ''' compared with PROG_NO.
     ''' </summary>
-    Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub PinForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         With CmbPROG_No
             .Text = "00"
             For i = 0 To 49
@@ -14,7 +14,7 @@ Public Class PinForm
 
         With CmbSeg_No
             .Text = "00"
-            For i = 0 To 99
+            For i = 0 To SegMax
                 .Items.Add(i.ToString("00"))
             Next
         End With

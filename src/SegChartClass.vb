@@ -67,7 +67,7 @@ Public Class SegChartClass
             g3.TranslateTransform(DXoffset, DYoffset)
 
             '3. 最大X-Y座標の計算
-            mXmax = CSng(XWidth - DXoffset * 2) '左右マージン幅を設定 
+            mXmax = XWidth - DXoffset * 2 '左右マージン幅を設定 
             ' Same example: mXmax = 400 - 80 = 320 and mYmax = 270 - 27 = 243.
             mYmax = DYoffset - CSng(DYoffset \ (marginH * 1)) 'グラフ高さを設定
             '4. Y軸方向を上方向へ反転
@@ -77,7 +77,7 @@ Public Class SegChartClass
             pen1 = New Pen(Color.Blue)
             pen1.DashStyle = Drawing2D.DashStyle.Dot
             'X軸座標格子
-            g3.DrawLine(pen1, -1.0!, 0.0!, -1.0!, CSng(mYmax)) 'Y軸上側
+            g3.DrawLine(pen1, -1.0!, 0.0!, -1.0!, mYmax) 'Y軸上側
             g3.DrawLine(pen1, -1.0!, 0.0!, mXmax, 0.0!) 'X軸右側
             g3.DrawLine(pen1, -1.0!, mYmax, mXmax, mYmax) '上側
             g3.DrawLine(pen1, mXmax, 0.0!, mXmax, mYmax) '右側
@@ -89,7 +89,7 @@ Public Class SegChartClass
                 g3.DrawLine(pen1, Int(mXmax / Xnotch) * i - 1.0!, 0.0!, Int(mXmax / Xnotch) * i - 1.0!, mYmax)
             Next i
             For i = 1 To Ynotch - 1
-                g3.DrawLine(pen1, -1.0!, mYmax / Ynotch * i, mXmax, CSng(mYmax / Ynotch * i))
+                g3.DrawLine(pen1, -1.0!, mYmax / Ynotch * i, mXmax, mYmax / Ynotch * i)
             Next i
 
             ' Transforms on g3 add up, so clearing the flag stops a second initial_set from
@@ -128,7 +128,7 @@ Public Class SegChartClass
             g3.DrawLine(pen1, Int(mXmax / Xnotch) * i - 1.0!, 0.0!, Int(mXmax / Xnotch) * i - 1.0!, mYmax)
         Next i
         For i = 1 To Ynotch - 1
-            g3.DrawLine(pen1, -1.0!, mYmax / Ynotch * i, mXmax, CSng(mYmax / Ynotch * i))
+            g3.DrawLine(pen1, -1.0!, mYmax / Ynotch * i, mXmax, mYmax / Ynotch * i)
         Next i
 
         pen1.Dispose()

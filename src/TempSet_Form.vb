@@ -22,7 +22,7 @@ Partial Public Class TempSet_Form
             ' value here is at most 9999. Pasted text passes the filter: anything that is not a
             ' number gets the message below.
             i = CInt(Temptxt.Text)
-            If i > 1100 Then
+            If i > SetValueMax Then
                 MessageBox.Show("最大温度を超えています", "エラー", MessageBoxButtons.OK)
                 Temptxt.Text = "20"
             Else

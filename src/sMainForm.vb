@@ -153,7 +153,7 @@ Public Class sMainForm
         End With
     End Sub
 
-    Private Sub DataGridView1_CellPainting(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles SettingTBL.CellPainting
+    Private Sub SettingTBL_CellPainting(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles SettingTBL.CellPainting
         ' Row headers show the zero-based row index with two digits, so row 0 shows "00", and rows
         ' from 100 show three digits. e.Paint draws the background first, and Handled stops the
         ' default header drawing from painting over the index.
@@ -387,7 +387,7 @@ Public Class sMainForm
                 itmp5 = string_buf.Substring(0, 1)
 
                 If Int32.TryParse(itmp5, itmp2) Then
-                    string_buf = "0:" & CStr(itmp2.ToString("00"))
+                    string_buf = "0:" & itmp2.ToString("00")
                     rStr = string_buf
                 Else
                     rStr = "-"
@@ -397,7 +397,7 @@ Public Class sMainForm
                 itmp5 = string_buf.Substring(0, 1)
 
                 If Int32.TryParse(itmp5, itmp2) Then
-                    string_buf = "0:" & CStr(itmp2.ToString("00"))
+                    string_buf = "0:" & itmp2.ToString("00")
                     rStr = string_buf
                 Else
                     rStr = "-"
@@ -456,8 +456,8 @@ Public Class sMainForm
             ' The setpoint is capped at 1100, so "1500" becomes "1100". There is no lower bound,
             ' and text that is not a number gives "-".
             If Int32.TryParse(cellMoji, itmp4) Then 'Convert Success
-                If itmp4 > 1100 Then
-                    itmp4 = 1100
+                If itmp4 > SetValueMax Then
+                    itmp4 = SetValueMax
                 End If
                 rStr = itmp4.ToString
             Else

@@ -1,7 +1,7 @@
 Public Class ver_Form
 
     Private Sub ver_Form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Label1.Text = "ZENTEDEX-75Plus 通信ｿﾌﾄ" & Label1.Text & "1.0.0"
+        Label1.Text = Module1.TypeName & Label1.Text & Module1.Version
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
