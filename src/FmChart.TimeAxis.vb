@@ -11,7 +11,7 @@ Partial Public Class FmChart
     ''' class fields cbar, amari and totalh.
     ''' </summary>
     Public Sub Scr_kan()
-        Dim tempY, k As Integer
+        Dim axisHours, k As Integer
         ' CInt throws InvalidCastException when the combo text is not a number. chartMode is the
         ' grid step in hours and also the divisor in the width formula at the end.
         Dim chartMode As Integer = CInt(CmbTime.Text)
@@ -66,7 +66,7 @@ Partial Public Class FmChart
             XMAXTEMP = cbar
         End If
 
-        ' Each branch turns XMAXTEMP into tempY, the axis length in hours, made a multiple of
+        ' Each branch turns XMAXTEMP into axisHours, the axis length in hours, made a multiple of
         ' chartMode. k is the extra step added when the recording runs past the last whole step.
         ' It stays 0 when gTotalSecond is exactly on a step or above the branch's upper limit.
         Select Case chartMode
@@ -96,7 +96,7 @@ Partial Public Class FmChart
                             k = 1
                     End Select
                 End If
-                tempY = XMAXTEMP + k
+                axisHours = XMAXTEMP + k
 
             Case 2
                 ' Totals in the lists keep k at 0. Any other total between 2 h and 100 h (360,000
@@ -139,9 +139,9 @@ Partial Public Class FmChart
                 ' gets k, so 8.5 h (8 whole hours) becomes 10.
                 Select Case chart_timeX
                     Case 1, 3, 5, 7, 9
-                        tempY = XMAXTEMP + 1
+                        axisHours = XMAXTEMP + 1
                     Case Else
-                        tempY = XMAXTEMP + k
+                        axisHours = XMAXTEMP + k
                 End Select
             Case 5
                 ' Up to 5 h k stays 0. Up to 250 h, any total that is not a listed multiple of 5
@@ -183,15 +183,15 @@ Partial Public Class FmChart
                 ' becomes 20.
                 Select Case chart_timeX
                     Case 1, 6
-                        tempY = XMAXTEMP + 4
+                        axisHours = XMAXTEMP + 4
                     Case 2, 7
-                        tempY = XMAXTEMP + 3
+                        axisHours = XMAXTEMP + 3
                     Case 3, 8
-                        tempY = XMAXTEMP + 2
+                        axisHours = XMAXTEMP + 2
                     Case 4, 9
-                        tempY = XMAXTEMP + 1
+                        axisHours = XMAXTEMP + 1
                     Case Else
-                        tempY = XMAXTEMP + k
+                        axisHours = XMAXTEMP + k
                 End Select
 
 
@@ -236,11 +236,11 @@ Partial Public Class FmChart
                 ' added as well, so 40 h and one minute gives 40 + 0 + 10 = 50.
                 Select Case kakko
                     Case "1"
-                        tempY = XMAXTEMP + amari
+                        axisHours = XMAXTEMP + amari
                     Case "2"
-                        tempY = XMAXTEMP + amari + k
+                        axisHours = XMAXTEMP + amari + k
                     Case "3"
-                        tempY = XMAXTEMP + amari + k
+                        axisHours = XMAXTEMP + amari + k
                 End Select
             Case 20
                 ' Up to 20 h k stays 0. Up to 980 h, any total that is not a listed multiple of 20
@@ -300,9 +300,9 @@ Partial Public Class FmChart
                 seconds = tempx / chartMode
                 maxdigitXs = CStr(seconds).Length
                 If maxdigitXs > 2 Then
-                    tempY = tempx + 10
+                    axisHours = tempx + 10
                 Else
-                    tempY = tempx
+                    axisHours = tempx
                 End If
 
             Case 50
@@ -351,17 +351,17 @@ Partial Public Class FmChart
                         maxdigitXs = CStr(seconds).Length
                         If CInt(maxdigitXs) > 2 Then
                             If seconds > 1 Then
-                                tempY = 100
+                                axisHours = 100
                             Else
-                                tempY = 50
+                                axisHours = 50
                             End If
                         Else
                             ' A tempx of 50 or 100 is kept, plus one more 50 when the run spills
                             ' past it.
                             If k = 50 And amari = 0 Then
-                                tempY = tempx + k
+                                axisHours = tempx + k
                             Else
-                                tempY = tempx
+                                axisHours = tempx
                             End If
                         End If
                     ' With three or more digits, the last two digits of tempx decide the amount
@@ -373,15 +373,15 @@ Partial Public Class FmChart
                         chart_timeX = Mid(tempx, maxdigitXs - 1)
                         Select Case chart_timeX
                             Case 10, 60
-                                tempY = tempx + 40
+                                axisHours = tempx + 40
                             Case 20, 70
-                                tempY = tempx + 30
+                                axisHours = tempx + 30
                             Case 30, 80
-                                tempY = tempx + 20
+                                axisHours = tempx + 20
                             Case 40, 90
-                                tempY = tempx + 10
+                                axisHours = tempx + 10
                             Case 0, 50
-                                tempY = tempx + k
+                                axisHours = tempx + k
                         End Select
 
                 End Select
@@ -429,12 +429,12 @@ Partial Public Class FmChart
                         seconds = CStr(tempx / chartMode)
                         maxdigitXs = CStr(seconds).Length
                         If CInt(maxdigitXs) > 2 Then
-                            tempY = 100
+                            axisHours = 100
                         Else
                             If k = 100 And amari = 0 Then
-                                tempY = tempx + k
+                                axisHours = tempx + k
                             Else
-                                tempY = tempx
+                                axisHours = tempx
                             End If
                         End If
                     ' The last two digits pick the amount that reaches the next hundred: 230
@@ -445,31 +445,31 @@ Partial Public Class FmChart
                         chart_timeX = Mid(tempx, maxdigitXs - 1)
                         Select Case chart_timeX
                             Case 10
-                                tempY = tempx + 90
+                                axisHours = tempx + 90
                             Case 20
-                                tempY = tempx + 80
+                                axisHours = tempx + 80
                             Case 30
-                                tempY = tempx + 70
+                                axisHours = tempx + 70
                             Case 40
-                                tempY = tempx + 60
+                                axisHours = tempx + 60
                             Case 50
-                                tempY = tempx + 50
+                                axisHours = tempx + 50
                             Case 60
-                                tempY = tempx + 40
+                                axisHours = tempx + 40
                             Case 70
-                                tempY = tempx + 30
+                                axisHours = tempx + 30
                             Case 80
-                                tempY = tempx + 20
+                                axisHours = tempx + 20
                             Case 90
-                                tempY = tempx + 10
+                                axisHours = tempx + 10
                             Case 0
-                                tempY = tempx + k
+                                axisHours = tempx + k
                         End Select
 
                 End Select
             ' The 10000 scale always draws one fixed step of 10000.
             Case 10000
-                tempY = 10000
+                axisHours = 10000
             ' Scales 200 to 5000 share this branch. A scale not named anywhere also lands here,
             ' with k left at 0.
             Case Else
@@ -570,59 +570,59 @@ Partial Public Class FmChart
                 chart_timeX = Mid(tempx, Max(maxdigitXs - 1, 1))
                 Select Case chart_timeX
                     Case 10
-                        tempY = tempx + 90
+                        axisHours = tempx + 90
                     Case 20
-                        tempY = tempx + 80
+                        axisHours = tempx + 80
                     Case 30
-                        tempY = tempx + 70
+                        axisHours = tempx + 70
                     Case 40
-                        tempY = tempx + 60
+                        axisHours = tempx + 60
                     Case 50
-                        tempY = tempx + 50
+                        axisHours = tempx + 50
                     Case 60
-                        tempY = tempx + 40
+                        axisHours = tempx + 40
                     Case 70
-                        tempY = tempx + 30
+                        axisHours = tempx + 30
                     Case 80
-                        tempY = tempx + 20
+                        axisHours = tempx + 20
                     Case 90
-                        tempY = tempx + 10
+                        axisHours = tempx + 10
                     Case 0
-                        tempY = tempx
+                        axisHours = tempx
                 End Select
                 ' From here each scale moves the hundreds to its own step. It uses the leading
                 ' digit for three-digit values (kakko "3") or the second digit for four-digit ones
                 ' (kakko "4"). A value that gained a digit in the rounding above fails the length
                 ' check and is left as it is.
-                maxdigitXs = CStr(tempY).Length
+                maxdigitXs = CStr(axisHours).Length
 
                 Select Case chartMode
                     Case 200
                         Select Case kakko
                             Case "3"
                                 If maxdigitXs < 4 Then
-                                    maxxstr = CStr(tempY).Substring(0, 1)
+                                    maxxstr = CStr(axisHours).Substring(0, 1)
                                     Select Case maxxstr
                                         ' An odd hundreds digit gets 100 to reach an even hundred,
                                         ' which is a multiple of 200: 300 becomes 400. An even one
                                         ' takes k when the whole hours already sit on it.
                                         Case 1, 3, 5, 7, 9
-                                            tempY = tempY + 100
+                                            axisHours = axisHours + 100
                                         Case 0, 2, 4, 6, 8
-                                            If k = 200 And tempY = XMAXTEMP Then
-                                                tempY = tempY + k
+                                            If k = 200 And axisHours = XMAXTEMP Then
+                                                axisHours = axisHours + k
                                             End If
                                     End Select
                                 End If
                             Case "4"
                                 If maxdigitXs < 5 Then
-                                    maxxstr = CStr(tempY).Substring(1, 1)
+                                    maxxstr = CStr(axisHours).Substring(1, 1)
                                     Select Case maxxstr
                                         Case 1, 3, 5, 7, 9
-                                            tempY = tempY + 100
+                                            axisHours = axisHours + 100
                                         Case 0, 2, 4, 6, 8
-                                            If k = 200 And tempY = XMAXTEMP Then
-                                                tempY = tempY + k
+                                            If k = 200 And axisHours = XMAXTEMP Then
+                                                axisHours = axisHours + k
                                             End If
                                     End Select
                                 End If
@@ -631,39 +631,39 @@ Partial Public Class FmChart
                         Select Case kakko
                             Case "3"
                                 If maxdigitXs < 4 Then
-                                    maxxstr = CStr(tempY).Substring(0, 1)
+                                    maxxstr = CStr(axisHours).Substring(0, 1)
                                     ' The leading digit picks the amount to the next multiple of
                                     ' 500: 300 becomes 500, and 700 becomes 1000.
                                     Select Case maxxstr
                                         Case 1, 6
-                                            tempY = tempY + 400
+                                            axisHours = axisHours + 400
                                         Case 2, 7
-                                            tempY = tempY + 300
+                                            axisHours = axisHours + 300
                                         Case 3, 8
-                                            tempY = tempY + 200
+                                            axisHours = axisHours + 200
                                         Case 4, 9
-                                            tempY = tempY + 100
+                                            axisHours = axisHours + 100
                                         Case 0, 5
                                             If k = 500 And amari = 0 Then
-                                                tempY = tempY + k
+                                                axisHours = axisHours + k
                                             End If
                                     End Select
                                 End If
                             Case "4"
                                 If maxdigitXs < 5 Then
-                                    maxxstr = CStr(tempY).Substring(1, 1)
+                                    maxxstr = CStr(axisHours).Substring(1, 1)
                                     Select Case maxxstr
                                         Case 1, 6
-                                            tempY = tempY + 400
+                                            axisHours = axisHours + 400
                                         Case 2, 7
-                                            tempY = tempY + 300
+                                            axisHours = axisHours + 300
                                         Case 3, 8
-                                            tempY = tempY + 200
+                                            axisHours = axisHours + 200
                                         Case 4, 9
-                                            tempY = tempY + 100
+                                            axisHours = axisHours + 100
                                         Case 0, 5
                                             If k = 500 And amari = 0 Then
-                                                tempY = tempY + k
+                                                axisHours = axisHours + k
                                             End If
                                     End Select
                                 End If
@@ -672,52 +672,52 @@ Partial Public Class FmChart
                         Select Case kakko
                             Case "3"
                                 If maxdigitXs < 4 Then
-                                    maxxstr = CStr(tempY).Substring(0, 1)
+                                    maxxstr = CStr(axisHours).Substring(0, 1)
                                     ' Leading digits 5 to 9 are lifted to 1000: 700 gains 300.
                                     Select Case maxxstr
                                         Case 5
-                                            tempY = tempY + 500
+                                            axisHours = axisHours + 500
                                         Case 6
-                                            tempY = tempY + 400
+                                            axisHours = axisHours + 400
                                         Case 7
-                                            tempY = tempY + 300
+                                            axisHours = axisHours + 300
                                         Case 8
-                                            tempY = tempY + 200
+                                            axisHours = axisHours + 200
                                         Case 9
-                                            tempY = tempY + 100
+                                            axisHours = axisHours + 100
                                         Case 0
                                             If k = 1000 And amari = 0 Then
-                                                tempY = tempY + k
+                                                axisHours = axisHours + k
                                             End If
                                     End Select
                                 End If
                             Case "4"
                                 If maxdigitXs < 5 Then
-                                    maxxstr = CStr(tempY).Substring(1, 1)
+                                    maxxstr = CStr(axisHours).Substring(1, 1)
                                     ' The second digit of a four-digit value picks the amount to
                                     ' the next thousand: 1300 becomes 2000.
                                     Select Case maxxstr
                                         Case 1
-                                            tempY = tempY + 900
+                                            axisHours = axisHours + 900
                                         Case 2
-                                            tempY = tempY + 800
+                                            axisHours = axisHours + 800
                                         Case 3
-                                            tempY = tempY + 700
+                                            axisHours = axisHours + 700
                                         Case 4
-                                            tempY = tempY + 600
+                                            axisHours = axisHours + 600
                                         Case 5
-                                            tempY = tempY + 500
+                                            axisHours = axisHours + 500
                                         Case 6
-                                            tempY = tempY + 400
+                                            axisHours = axisHours + 400
                                         Case 7
-                                            tempY = tempY + 300
+                                            axisHours = axisHours + 300
                                         Case 8
-                                            tempY = tempY + 200
+                                            axisHours = axisHours + 200
                                         Case 9
-                                            tempY = tempY + 100
+                                            axisHours = axisHours + 100
                                         Case 0
                                             If k = 1000 And amari = 0 Then
-                                                tempY = tempY + k
+                                                axisHours = axisHours + k
                                             End If
                                     End Select
                                 End If
@@ -728,36 +728,36 @@ Partial Public Class FmChart
                         ' becomes 3000 and then 4000. A three-digit value is read as 0 thousands:
                         ' 300 becomes 1000 and then 2000.
                         If maxdigitXs < 5 Then
-                            maxxstr = CStr(tempY).PadLeft(4, "0"c).Substring(1, 1)
+                            maxxstr = CStr(axisHours).PadLeft(4, "0"c).Substring(1, 1)
                             Select Case maxxstr
                                 Case 1
-                                    tempY = tempY + 900
+                                    axisHours = axisHours + 900
                                 Case 2
-                                    tempY = tempY + 800
+                                    axisHours = axisHours + 800
                                 Case 3
-                                    tempY = tempY + 700
+                                    axisHours = axisHours + 700
                                 Case 4
-                                    tempY = tempY + 600
+                                    axisHours = axisHours + 600
                                 Case 5
-                                    tempY = tempY + 500
+                                    axisHours = axisHours + 500
                                 Case 6
-                                    tempY = tempY + 400
+                                    axisHours = axisHours + 400
                                 Case 7
-                                    tempY = tempY + 300
+                                    axisHours = axisHours + 300
                                 Case 8
-                                    tempY = tempY + 200
+                                    axisHours = axisHours + 200
                                 Case 9
-                                    tempY = tempY + 100
+                                    axisHours = axisHours + 100
                             End Select
-                            maxdigitXs = CStr(tempY).Length
+                            maxdigitXs = CStr(axisHours).Length
                             If maxdigitXs < 5 Then
-                                maxxstr = CStr(tempY).Substring(0, 1)
+                                maxxstr = CStr(axisHours).Substring(0, 1)
                                 Select Case maxxstr
                                     Case 1, 3, 5, 7, 9
-                                        tempY = tempY + 1000
+                                        axisHours = axisHours + 1000
                                     Case 2, 4, 6, 8
                                         If k = 2000 And amari = 0 Then
-                                            tempY = tempY + k
+                                            axisHours = axisHours + k
                                         End If
                                 End Select
                             End If
@@ -766,42 +766,42 @@ Partial Public Class FmChart
                         ' The same two stages apply for 5000: 2300 becomes 3000, then 2000 more
                         ' gives 5000, and 300 becomes 1000, then 5000.
                         If maxdigitXs < 5 Then
-                            maxxstr = CStr(tempY).PadLeft(4, "0"c).Substring(1, 1)
+                            maxxstr = CStr(axisHours).PadLeft(4, "0"c).Substring(1, 1)
                             Select Case maxxstr
                                 Case 1
-                                    tempY = tempY + 900
+                                    axisHours = axisHours + 900
                                 Case 2
-                                    tempY = tempY + 800
+                                    axisHours = axisHours + 800
                                 Case 3
-                                    tempY = tempY + 700
+                                    axisHours = axisHours + 700
                                 Case 4
-                                    tempY = tempY + 600
+                                    axisHours = axisHours + 600
                                 Case 5
-                                    tempY = tempY + 500
+                                    axisHours = axisHours + 500
                                 Case 6
-                                    tempY = tempY + 400
+                                    axisHours = axisHours + 400
                                 Case 7
-                                    tempY = tempY + 300
+                                    axisHours = axisHours + 300
                                 Case 8
-                                    tempY = tempY + 200
+                                    axisHours = axisHours + 200
                                 Case 9
-                                    tempY = tempY + 100
+                                    axisHours = axisHours + 100
                             End Select
-                            maxdigitXs = CStr(tempY).Length
+                            maxdigitXs = CStr(axisHours).Length
                             If maxdigitXs < 5 Then
-                                maxxstr = CStr(tempY).Substring(0, 1)
+                                maxxstr = CStr(axisHours).Substring(0, 1)
                                 Select Case maxxstr
                                     Case 1, 6
-                                        tempY = tempY + 4000
+                                        axisHours = axisHours + 4000
                                     Case 2, 7
-                                        tempY = tempY + 3000
+                                        axisHours = axisHours + 3000
                                     Case 3, 8
-                                        tempY = tempY + 2000
+                                        axisHours = axisHours + 2000
                                     Case 4, 9
-                                        tempY = tempY + 1000
+                                        axisHours = axisHours + 1000
                                     Case 0, 5
                                         If k = 5000 And amari = 0 Then
-                                            tempY = tempY + k
+                                            axisHours = axisHours + k
                                         End If
                                 End Select
                             End If
@@ -812,7 +812,7 @@ Partial Public Class FmChart
         End Select
 
         ' totalh is a class field, not a local, so the rounded axis length outlives this call.
-        totalh = tempY
+        totalh = axisHours
 
         ' This is totalh / chartMode whole steps at 660 pixels each, plus 55. For scale 10 and 40
         ' h: 40 × 66 / 1 + 55 = 2,695. CSng makes the division floating-point, and CInt rounds the

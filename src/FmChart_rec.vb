@@ -139,7 +139,7 @@ Public Class FmChart_rec
     Protected recTempData() As ChartClass
     Protected recEventGraph() As EventClass
 
-    Private Sub FormChart_Activated( _
+    Private Sub FmChart_rec_Activated( _
     ByVal sender As Object, _
     ByVal e As System.EventArgs) _
     Handles Me.Activated
@@ -162,7 +162,7 @@ Public Class FmChart_rec
     ''' <summary>
     ''' Releases the host's menu items and flags on close, whether or not the menus were switched.
     ''' </summary>
-    Private Sub FmChart_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FmChart_rec_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         gbShowForm = False
         gbThisFormFlag = False
         With MDI_hostForm
@@ -173,7 +173,7 @@ Public Class FmChart_rec
         StaRFlg = False
     End Sub
 
-    Private Sub FmChart_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LostFocus
+    Private Sub FmChart_rec_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LostFocus
 
         If mFlag = True Then
             mFlag = False
@@ -270,7 +270,7 @@ Public Class FmChart_rec
     ''' Repeats the load after the constructor. gCommInitFlag is cleared first so cumu_data does not
     ''' return early. TimA then switches the scroll range from the scale value to pixels.
     ''' </summary>
-    Private Sub FormChart_Load( _
+    Private Sub FmChart_rec_Load( _
     ByVal sender As System.Object, _
     ByVal e As System.EventArgs _
     ) Handles MyBase.Load
@@ -431,8 +431,8 @@ Public Class FmChart_rec
         Dim c13 As String
         Dim staW As Integer
         Dim c11 As Integer
-        Dim y4012 As Integer
-        Dim y4013 As Integer
+        Dim axisHours As Integer
+        Dim picWidth As Integer
 
         c1 = CInt(CmbTime.Text)  '(00.05.23)
         staW = 60 * 60
@@ -440,7 +440,7 @@ Public Class FmChart_rec
         ' Both divisions are integer divisions, so c12 holds whole hours. Example: 9000 s becomes
         ' 150 min and then 2 h.
         c12 = gTotalSecond \ 60          '全時間を分に
-        c12 = CDbl(c12) \ 60             '全時間を時間に
+        c12 = c12 \ 60             '全時間を時間に
 
         c3 = CStr(c12).Length           '全時間の文字数
         wc = Split(CStr(c12), ".")      '.で区切られた
@@ -491,7 +491,7 @@ Public Class FmChart_rec
                         c14 = 1
                 End Select
             End If
-            y4012 = c10 + c14
+            axisHours = c10 + c14
         ElseIf c1 = 2 Then   '１０時間
             ' In scale 2, an odd whole-hour count rounds up to the next even hour. An even count
             ' gets 2 more hours unless gTotalSecond is one of the listed values. Example: 5 h
@@ -523,9 +523,9 @@ Public Class FmChart_rec
             End Select
             Select Case c5
                 Case 1, 3, 5, 7, 9
-                    y4012 = c10 + 1
+                    axisHours = c10 + 1
                 Case Else
-                    y4012 = c10 + c14
+                    axisHours = c10 + c14
             End Select
 
         ElseIf c1 = 5 Then    '５０時間
@@ -559,15 +559,15 @@ Public Class FmChart_rec
             End Select
             Select Case c5
                 Case 1, 6
-                    y4012 = c10 + 4
+                    axisHours = c10 + 4
                 Case 2, 7
-                    y4012 = c10 + 3
+                    axisHours = c10 + 3
                 Case 3, 8
-                    y4012 = c10 + 2
+                    axisHours = c10 + 2
                 Case 4, 9
-                    y4012 = c10 + 1
+                    axisHours = c10 + 1
                 Case Else
-                    y4012 = c10 + c14
+                    axisHours = c10 + c14
             End Select
 
         ElseIf c1 = 10 Then   '１００時間
@@ -597,12 +597,12 @@ Public Class FmChart_rec
             End If
             Select Case c2
                 Case "1"
-                    y4012 = c10 + amari     '68-（59-52）
+                    axisHours = c10 + amari     '68-（59-52）
                 Case "2"
-                    y4012 = c10 + amari + c14
+                    axisHours = c10 + amari + c14
 
                 Case "3"
-                    y4012 = c10 + amari + c14
+                    axisHours = c10 + amari + c14
             End Select
 
         ElseIf c1 = 20 Then   '２００時間
@@ -646,9 +646,9 @@ Public Class FmChart_rec
             c13 = CStr(CStr(c12).Length)      '文字列の文字数
 
             If CDbl(c13) > 2 Then
-                y4012 = c11 + 10
+                axisHours = c11 + 10
             Else
-                y4012 = c11
+                axisHours = c11
             End If
 
         ElseIf c1 = 50 Then    '５００時間
@@ -686,16 +686,16 @@ Public Class FmChart_rec
 
                 If CInt(c13) > 2 Then
                     If c12 > 1 Then
-                        y4012 = 100
+                        axisHours = 100
                     Else
-                        y4012 = 50
+                        axisHours = 50
                     End If
                 Else
 
                     If c14 = 50 And amari = 0 Then
-                        y4012 = c11 + c14
+                        axisHours = c11 + c14
                     Else
-                        y4012 = c11
+                        axisHours = c11
                     End If
                 End If
 
@@ -708,15 +708,15 @@ Public Class FmChart_rec
                 c5 = CInt(Mid(CStr(c11), CInt(CDbl(c13) - 1)))
                 Select Case c5
                     Case 10, 60
-                        y4012 = c11 + 40
+                        axisHours = c11 + 40
                     Case 20, 70
-                        y4012 = c11 + 30
+                        axisHours = c11 + 30
                     Case 30, 80
-                        y4012 = c11 + 20
+                        axisHours = c11 + 20
                     Case 40, 90
-                        y4012 = c11 + 10
+                        axisHours = c11 + 10
                     Case 0, 50
-                        y4012 = c11 + c14
+                        axisHours = c11 + c14
                 End Select
             End If
 
@@ -755,12 +755,12 @@ Public Class FmChart_rec
                 c13 = CStr(CStr(c12).Length)      '文字列の文字数
 
                 If CInt(c13) > 2 Then
-                    y4012 = 100
+                    axisHours = 100
                 Else
                     If c14 = 100 And amari = 0 Then
-                        y4012 = c11 + c14
+                        axisHours = c11 + c14
                     Else
-                        y4012 = c11
+                        axisHours = c11
                     End If
                 End If
 
@@ -772,30 +772,30 @@ Public Class FmChart_rec
                 c5 = CInt(Mid(CStr(c11), CInt(CDbl(c13) - 1)))
                 Select Case c5
                     Case 10
-                        y4012 = c11 + 90
+                        axisHours = c11 + 90
                     Case 20
-                        y4012 = c11 + 80
+                        axisHours = c11 + 80
                     Case 30
-                        y4012 = c11 + 70
+                        axisHours = c11 + 70
                     Case 40
-                        y4012 = c11 + 60
+                        axisHours = c11 + 60
                     Case 50
-                        y4012 = c11 + 50
+                        axisHours = c11 + 50
                     Case 60
-                        y4012 = c11 + 40
+                        axisHours = c11 + 40
                     Case 70
-                        y4012 = c11 + 30
+                        axisHours = c11 + 30
                     Case 80
-                        y4012 = c11 + 20
+                        axisHours = c11 + 20
                     Case 90
-                        y4012 = c11 + 10
+                        axisHours = c11 + 10
                     Case 0
-                        y4012 = c11 + c14
+                        axisHours = c11 + c14
                 End Select
             End If
         ElseIf c1 = 10000 Then       '10000時間以上
             ' The axis end is fixed at 10000 h whatever the run length.
-            y4012 = 10000
+            axisHours = 10000
         Else
             ' Scales 200 to 5000 share this path. c14 is the scale in hours unless the run is an
             ' exact listed multiple. c11 is rounded to ten and then to the next hundred, and the
@@ -880,27 +880,27 @@ Public Class FmChart_rec
             c5 = CInt(Mid(CStr(c11), Math.Max(CInt(CDbl(c13) - 1), 1)))   '文字列の下２桁を数値化
             Select Case c5
                 Case 10
-                    y4012 = c11 + 90
+                    axisHours = c11 + 90
                 Case 20
-                    y4012 = c11 + 80
+                    axisHours = c11 + 80
                 Case 30
-                    y4012 = c11 + 70
+                    axisHours = c11 + 70
                 Case 40
-                    y4012 = c11 + 60
+                    axisHours = c11 + 60
                 Case 50
-                    y4012 = c11 + 50
+                    axisHours = c11 + 50
                 Case 60
-                    y4012 = c11 + 40
+                    axisHours = c11 + 40
                 Case 70
-                    y4012 = c11 + 30
+                    axisHours = c11 + 30
                 Case 80
-                    y4012 = c11 + 20
+                    axisHours = c11 + 20
                 Case 90
-                    y4012 = c11 + 10
+                    axisHours = c11 + 10
                 Case 0
-                    y4012 = c11
+                    axisHours = c11
             End Select
-            c13 = CStr(CStr(y4012).Length)        '文字列の文字数
+            c13 = CStr(CStr(axisHours).Length)        '文字列の文字数
             ' For 200, an odd leading (three digits) or hundreds (four digits) digit adds 100 to
             ' reach an even hundred; an even one takes c14 when the whole hours already sit on it.
             ' Example: 437 h gives 440, then 500, then 600; 1437 h gives 1600; 400 h 10 min gives
@@ -908,27 +908,27 @@ Public Class FmChart_rec
             If c1 = 200 Then
                 If c2 = "3" Then
                     If CDbl(c13) < 4 Then
-                        c7 = CStr(y4012).Substring(0, 1)
+                        c7 = CStr(axisHours).Substring(0, 1)
                         Select Case c7
                             Case 1, 3, 5, 7, 9
 
-                                y4012 = y4012 + 100
+                                axisHours = axisHours + 100
                             Case 0, 2, 4, 6, 8
 
-                                If c14 = 200 And y4012 = c10 Then
-                                    y4012 = y4012 + c14
+                                If c14 = 200 And axisHours = c10 Then
+                                    axisHours = axisHours + c14
                                 End If
                         End Select
                     End If
                 ElseIf c2 = "4" Then
                     If CDbl(c13) < 5 Then
-                        c7 = CStr(y4012).Substring(1, 1)
+                        c7 = CStr(axisHours).Substring(1, 1)
                         Select Case c7
                             Case 1, 3, 5, 7, 9
-                                y4012 = y4012 + 100
+                                axisHours = axisHours + 100
                             Case 0, 2, 4, 6, 8
-                                If c14 = 200 And y4012 = c10 Then
-                                    y4012 = y4012 + c14
+                                If c14 = 200 And axisHours = c10 Then
+                                    axisHours = axisHours + c14
                                 End If
 
                         End Select
@@ -939,37 +939,37 @@ Public Class FmChart_rec
                 ' 500. Example: 720 h gives 800, then 1000.
                 If c2 = "3" Then
                     If CDbl(c13) < 4 Then
-                        c7 = CStr(y4012).Substring(0, 1)
+                        c7 = CStr(axisHours).Substring(0, 1)
                         Select Case c7
                             Case 1, 6
-                                y4012 = y4012 + 400
+                                axisHours = axisHours + 400
                             Case 2, 7
-                                y4012 = y4012 + 300
+                                axisHours = axisHours + 300
                             Case 3, 8
-                                y4012 = y4012 + 200
+                                axisHours = axisHours + 200
                             Case 4, 9
-                                y4012 = y4012 + 100
+                                axisHours = axisHours + 100
                             Case 0, 5
                                 If c14 = 500 And amari = 0 Then
-                                    y4012 = y4012 + c14
+                                    axisHours = axisHours + c14
                                 End If
                         End Select
                     End If
                 ElseIf c2 = "4" Then
                     If CDbl(c13) < 5 Then
-                        c7 = CStr(y4012).Substring(1, 1)
+                        c7 = CStr(axisHours).Substring(1, 1)
                         Select Case c7
                             Case 1, 6
-                                y4012 = y4012 + 400
+                                axisHours = axisHours + 400
                             Case 2, 7
-                                y4012 = y4012 + 300
+                                axisHours = axisHours + 300
                             Case 3, 8
-                                y4012 = y4012 + 200
+                                axisHours = axisHours + 200
                             Case 4, 9
-                                y4012 = y4012 + 100
+                                axisHours = axisHours + 100
                             Case 0, 5
                                 If c14 = 500 And amari = 0 Then
-                                    y4012 = y4012 + c14
+                                    axisHours = axisHours + c14
                                 End If
                         End Select
                     End If
@@ -979,49 +979,49 @@ Public Class FmChart_rec
                 ' results use the hundreds digit. Example: 2437 h gives 2500, then 3000.
                 If c2 = "3" Then
                     If CDbl(c13) < 4 Then
-                        c7 = CStr(y4012).Substring(0, 1)
+                        c7 = CStr(axisHours).Substring(0, 1)
                         Select Case c7
                             Case 5
-                                y4012 = y4012 + 500
+                                axisHours = axisHours + 500
                             Case 6
-                                y4012 = y4012 + 400
+                                axisHours = axisHours + 400
                             Case 7
-                                y4012 = y4012 + 300
+                                axisHours = axisHours + 300
                             Case 8
-                                y4012 = y4012 + 200
+                                axisHours = axisHours + 200
                             Case 9
-                                y4012 = y4012 + 100
+                                axisHours = axisHours + 100
                             Case 0
                                 If c14 = 1000 And amari = 0 Then
-                                    y4012 = y4012 + c14
+                                    axisHours = axisHours + c14
                                 End If
                         End Select
                     End If
                 ElseIf c2 = "4" Then
                     If CDbl(c13) < 5 Then
-                        c7 = CStr(y4012).Substring(1, 1)
+                        c7 = CStr(axisHours).Substring(1, 1)
                         Select Case c7
                             Case 1
-                                y4012 = y4012 + 900
+                                axisHours = axisHours + 900
                             Case 2
-                                y4012 = y4012 + 800
+                                axisHours = axisHours + 800
                             Case 3
-                                y4012 = y4012 + 700
+                                axisHours = axisHours + 700
                             Case 4
-                                y4012 = y4012 + 600
+                                axisHours = axisHours + 600
                             Case 5
-                                y4012 = y4012 + 500
+                                axisHours = axisHours + 500
                             Case 6
-                                y4012 = y4012 + 400
+                                axisHours = axisHours + 400
                             Case 7
-                                y4012 = y4012 + 300
+                                axisHours = axisHours + 300
                             Case 8
-                                y4012 = y4012 + 200
+                                axisHours = axisHours + 200
                             Case 9
-                                y4012 = y4012 + 100
+                                axisHours = axisHours + 100
                             Case 0
                                 If c14 = 1000 And amari = 0 Then
-                                    y4012 = y4012 + c14
+                                    axisHours = axisHours + c14
                                 End If
                         End Select
                     End If
@@ -1031,36 +1031,36 @@ Public Class FmChart_rec
                 ' odd thousands digit adds 1000. Example: 2437 h gives 2500, then 3000, then 4000;
                 ' 300 h (read as 0300) gives 1000, then 2000.
                 If CDbl(c13) < 5 Then
-                    c7 = CStr(y4012).PadLeft(4, "0"c).Substring(1, 1)
+                    c7 = CStr(axisHours).PadLeft(4, "0"c).Substring(1, 1)
                     Select Case c7
                         Case 1
-                            y4012 = y4012 + 900
+                            axisHours = axisHours + 900
                         Case 2
-                            y4012 = y4012 + 800
+                            axisHours = axisHours + 800
                         Case 3
-                            y4012 = y4012 + 700
+                            axisHours = axisHours + 700
                         Case 4
-                            y4012 = y4012 + 600
+                            axisHours = axisHours + 600
                         Case 5
-                            y4012 = y4012 + 500
+                            axisHours = axisHours + 500
                         Case 6
-                            y4012 = y4012 + 400
+                            axisHours = axisHours + 400
                         Case 7
-                            y4012 = y4012 + 300
+                            axisHours = axisHours + 300
                         Case 8
-                            y4012 = y4012 + 200
+                            axisHours = axisHours + 200
                         Case 9
-                            y4012 = y4012 + 100
+                            axisHours = axisHours + 100
                     End Select
-                    c13 = CStr(CStr(y4012).Length)        '文字列の文字数
+                    c13 = CStr(CStr(axisHours).Length)        '文字列の文字数
                     If CDbl(c13) < 5 Then
-                        c7 = CStr(y4012).Substring(0, 1)
+                        c7 = CStr(axisHours).Substring(0, 1)
                         Select Case c7
                             Case 1, 3, 5, 7, 9
-                                y4012 = y4012 + 1000
+                                axisHours = axisHours + 1000
                             Case 2, 4, 6, 8
                                 If c14 = 2000 And amari = 0 Then
-                                    y4012 = y4012 + c14
+                                    axisHours = axisHours + c14
                                 End If
                         End Select
                     End If
@@ -1069,43 +1069,43 @@ Public Class FmChart_rec
                 ' For 5000, the same two passes reach a whole thousand and then a multiple of
                 ' 5000. Example: 6200 h gives 7000, then 10000; 300 h gives 1000, then 5000.
                 If CDbl(c13) < 5 Then
-                    c7 = CStr(y4012).PadLeft(4, "0"c).Substring(1, 1)
+                    c7 = CStr(axisHours).PadLeft(4, "0"c).Substring(1, 1)
                     Select Case c7
                         Case 1
-                            y4012 = y4012 + 900
+                            axisHours = axisHours + 900
                         Case 2
-                            y4012 = y4012 + 800
+                            axisHours = axisHours + 800
                         Case 3
-                            y4012 = y4012 + 700
+                            axisHours = axisHours + 700
                         Case 4
-                            y4012 = y4012 + 600
+                            axisHours = axisHours + 600
                         Case 5
-                            y4012 = y4012 + 500
+                            axisHours = axisHours + 500
                         Case 6
-                            y4012 = y4012 + 400
+                            axisHours = axisHours + 400
                         Case 7
-                            y4012 = y4012 + 300
+                            axisHours = axisHours + 300
                         Case 8
-                            y4012 = y4012 + 200
+                            axisHours = axisHours + 200
                         Case 9
-                            y4012 = y4012 + 100
+                            axisHours = axisHours + 100
                     End Select
-                    c13 = CStr(CStr(y4012).Length)        '文字列の文字数
+                    c13 = CStr(CStr(axisHours).Length)        '文字列の文字数
 
                     If CDbl(c13) < 5 Then
-                        c7 = CStr(y4012).Substring(0, 1)
+                        c7 = CStr(axisHours).Substring(0, 1)
                         Select Case c7
                             Case 1, 6
-                                y4012 = y4012 + 4000
+                                axisHours = axisHours + 4000
                             Case 2, 7
-                                y4012 = y4012 + 3000
+                                axisHours = axisHours + 3000
                             Case 3, 8
-                                y4012 = y4012 + 2000
+                                axisHours = axisHours + 2000
                             Case 4, 9
-                                y4012 = y4012 + 1000
+                                axisHours = axisHours + 1000
                             Case 0, 5
                                 If c14 = 5000 And amari = 0 Then
-                                    y4012 = y4012 + c14
+                                    axisHours = axisHours + c14
                                 End If
                         End Select
                     End If
@@ -1114,27 +1114,27 @@ Public Class FmChart_rec
 
         End If
         ' totalh is the axis end in hours. The graph objects, Scrol_Hi and TxtSc_mid all take it.
-        totalh = y4012                      '区分数コントロール用
+        totalh = axisHours                      '区分数コントロール用
 
         '00.05.29  区分数が多くなると、グラフ画面の左横幅が画面幅を超えるため条件追加
-        y4013 = CInt(totalh * Col / CSng(c1 / 10) + So)
-        If y4013 < Page Then
+        picWidth = CInt(totalh * Col / CSng(c1 / 10) + So)
+        If picWidth < Page Then
             upPic.Width = P1
             PicMid.Width = P1
             LowPic.Width = P1
         Else
-            upPic.Width = y4013     'グラフ区間表示幅
-            PicMid.Width = y4013    '中段中央カーソル火表示幅
-            LowPic.Width = y4013    '下段区分数表示幅
+            upPic.Width = picWidth     'グラフ区間表示幅
+            PicMid.Width = picWidth    '中段中央カーソル火表示幅
+            LowPic.Width = picWidth    '下段区分数表示幅
         End If
 
         ' ChartRight uses the same width with a 30 px margin instead of 55, and falls back to P2
         ' (690) under the same condition.
-        y4013 = CInt(totalh * Col / CSng(c1 / 10) + 30)
-        If y4013 < Page Then
+        picWidth = CInt(totalh * Col / CSng(c1 / 10) + 30)
+        If picWidth < Page Then
             ChartRight = P2
         Else
-            ChartRight = y4013     'グラフ区間表示幅
+            ChartRight = picWidth     'グラフ区間表示幅
         End If
         cf = False
 
@@ -1150,7 +1150,7 @@ Public Class FmChart_rec
     Public Sub cmbBoxNoFoucus()
         TextBox1.Select()
     End Sub
-    Private Sub FmChart_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Click
+    Private Sub FmChart_rec_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Click
 
         cmbBoxNoFoucus()
 
@@ -1225,7 +1225,7 @@ Public Class FmChart_rec
             If CmbTime.Text = "5" Then
                 ' Scale 5 puts two 66 px columns in each hour, scale 2 five and scale 1 ten.
                 ' Example: totalh 8 at scale 5 gives 8 * 2 * 66 + 30 = 1086.
-                Ti1 = totalh * 2 * 66 + 30
+                Ti1 = totalh * 2 * Col + 30
 
                 If Ti1 < Page Then                                  '00.05.19、4912←Page（660未満の場合)
                     ChartRight = P2         '00.05.22,690
@@ -1233,14 +1233,14 @@ Public Class FmChart_rec
                     ChartRight = Ti1
                 End If
             ElseIf CmbTime.Text = "2" Then
-                Ti1 = totalh * 5 * 66 + 30
+                Ti1 = totalh * 5 * Col + 30
                 If Ti1 < Page Then                                  '00.05.19、4912←Page（660未満の場合)
                     ChartRight = P2
                 Else
                     ChartRight = Ti1
                 End If
             ElseIf CmbTime.Text = "1" Then
-                Ti1 = totalh * 10 * 66 + 30
+                Ti1 = totalh * 10 * Col + 30
                 If Ti1 < Page Then                                  '00.05.19、4912←Page（660未満の場合)
                     ChartRight = P2
                 Else
@@ -1652,10 +1652,6 @@ Public Class FmChart_rec
         ' Loads the recorded data through rec_cumu_Time unless gCommInitFlag is already set.
         ' Success sets the flag. An empty result shows the message once, guarded by bNonSegTime,
         ' and shows nothing while SSEflg is set. tFlg limits the TimSB call to the first load.
-        Dim chk As Integer
-
-        chk = 0
-
         If gCommInitFlag Then Exit Sub       ' 他のフォームがデータのｸﾘｱを完了していないので待機
         'データ取り込み
 
@@ -1704,7 +1700,6 @@ Public Class FmChart_rec
     ''' redraw itself is left to PlayTimer.
     ''' </summary>
     Private Sub CmbTime_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbTime.TextChanged
-        Dim y As Integer = TimeScrollBar.Value 'スクロールバーの位置
         ' Text that is not a number makes CInt throw here.
         Dim t As Integer = CInt(CmbTime.Text)
 
@@ -1716,9 +1711,6 @@ Public Class FmChart_rec
         LowPic.Image = Nothing
         pScrWidth = t
         CmbTime.Text = cTxtmb
-
-        Dim srlbelw As Integer
-        srlbelw = CInt(y / 66)
 
         Scr_kan()                                       '全体画面のコントロール
 
@@ -1870,8 +1862,8 @@ Public Class FmChart_rec
         Dim tTime As Double                             '	区分当たりの時間データー
 
         Dim int_count As Integer                       '	データーカウント
-        Dim int100 As Integer
-        Dim int1000 As Integer
+        Dim hourMinutes As Integer
+        Dim segMinutes As Integer
         Dim x_Value As Double = ChartLeft             '	Ｘの起点を取り込み
 
         Dim X As Single = CSng(x_Value)                     '	Ｘの起点
@@ -1902,27 +1894,27 @@ Public Class FmChart_rec
                 ' Multiplying the string time(0) by 60 converts it numerically, so hours become
                 ' minutes. Adding time(1) gives the segment length in minutes. Example: 2:30 is
                 ' 150 min, 2.5 h, which is 165 px at scale 10.
-                int100 = CInt(time(0) * 60)
-                int1000 = CInt(time(1) + int100)
+                hourMinutes = CInt(time(0) * 60)
+                segMinutes = CInt(time(1) + hourMinutes)
 
                 ' tTime is pixels per hour: 66 at scale 10, 132 at 5, 660 at 1, 0.066 at 10000.
                 ' Scales 5, 2 and 1 must divide by the exact fraction. The other path rounds
                 ' scale/10 with CInt, which gives 0 for these three (0.5 rounds to even), and
                 ' dividing by 0 leaves no finite width. Every chart method repeats this same rule.
                 If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-                    tTime = CDbl(Col / (CDbl(CmbTime.Text) / 10))
+                    tTime = Col / (CDbl(CmbTime.Text) / 10)
 
                 Else
                     '00.09.25
-                    tTime = CDbl(Col / CInt(CDbl(CmbTime.Text) / 10))
+                    tTime = Col / CInt(CDbl(CmbTime.Text) / 10)
 
                 End If
 
                 ' TimPo is the segment's width in pixels, not a position. x_Value accumulates the
                 ' widths.
-                TimPo(int_count) = int1000 / 60 * tTime
+                TimPo(int_count) = segMinutes / 60 * tTime
                 X = CSng(x_Value + CSng(TimPo(int_count)))                                '	Ｘ軸の展開計算
-                Y = CSng(TmpPo(int_count))                        '	Ｙ軸の展開計算
+                Y = TmpPo(int_count)                        '	Ｙ軸の展開計算
 
                 recTempData(0).DrawLineGraph(X, Y, Color.DarkCyan, 0)              '	ポイントデーター取り込み
 
@@ -1958,11 +1950,10 @@ Public Class FmChart_rec
     ''' 999.8 hours at 5 s each.
     ''' </summary>
     Public Sub Rec_Graph_ten()
-        Dim time() As String = {"0", "0"}             '	データー時間文字列
         Dim tTime As Double                             '	区分当たりの時間データー
 
         Dim int_count As Long                       '	データーカウント
-        Dim y_Value As Double = ChartLeft             '	Ｘの起点を取り込み
+        Dim x_Value As Double = ChartLeft             '	Ｘの起点を取り込み
 
         Dim X As Single
         Dim Y As Single
@@ -1982,12 +1973,12 @@ Public Class FmChart_rec
                 RtmpPo(int_count) = 373 - CDbl(RecmainData(CInt(int_count), 1)) * TmpDrPo   '	Ｙ軸の展開計算
 
                 If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-                    tTime = CDbl(Col / (CDbl(CmbTime.Text) / 10))
+                    tTime = Col / (CDbl(CmbTime.Text) / 10)
 
                     '(00.05.09)
                 Else
                     '00.09.25
-                    tTime = CDbl(Col / CInt(CDbl(CmbTime.Text) / 10))
+                    tTime = Col / CInt(CDbl(CmbTime.Text) / 10)
 
                 End If
                 ' Row 0 gets zero width, so the trace starts exactly at ChartLeft.
@@ -1997,13 +1988,13 @@ Public Class FmChart_rec
                     RtimPo(int_count) = 0
                 End If
 
-                X = CSng(y_Value + CSng(RtimPo(int_count)))                                '	Ｘ軸の展開計算
+                X = CSng(x_Value + CSng(RtimPo(int_count)))                                '	Ｘ軸の展開計算
                 Y = CType(RtmpPo(int_count), Single)                               '	Ｙ軸の展開計算
 
                 recTempData(1).DrawLineGraph(X, Y, Color.Red, 1)              '	ポイントデーター取り込み
 
                 ' The next point starts from the one just drawn, so the x steps accumulate.
-                y_Value = X                            '	Ｘ軸の起点更新
+                x_Value = X                            '	Ｘ軸の起点更新
 
             Next int_count
         Catch ex As Exception
@@ -2021,7 +2012,7 @@ Public Class FmChart_rec
     Public Sub Rec_Graph_ten3()
 
         Dim int_count As Long                       '	データーカウント
-        Dim y_Value As Double = ChartLeft             '	Ｘの起点を取り込み
+        Dim x_Value As Double = ChartLeft             '	Ｘの起点を取り込み
 
         Dim X As Single
         Dim Y As Single
@@ -2039,7 +2030,7 @@ Public Class FmChart_rec
                 ' 真空値
                 RVtemPo(int_count) = CType(RecmainData(CInt(int_count), 10), Integer)   '	Ｙ軸の展開計算
 
-                X = CSng(y_Value + RtimPo(int_count))
+                X = CSng(x_Value + RtimPo(int_count))
 
                 If int_count = 0 Then           '0000
                     Y = 13                                                        '常に0Pa
@@ -2054,7 +2045,7 @@ Public Class FmChart_rec
 
                 recTempData(2).DrawLineGraph(X, Y, Color.BlueViolet, 2)                     'X,Y点のデータ取り込み
 
-                y_Value = CDbl(X)                            '	Ｘ軸の起点更新
+                x_Value = CDbl(X)                            '	Ｘ軸の起点更新
 
             Next int_count
         Catch ex As Exception
@@ -2129,10 +2120,10 @@ Public Class FmChart_rec
                 '--------------------------------------------
 
                 If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-                    tTime = CDbl(Col / (CDbl(CmbTime.Text) / 10))
+                    tTime = Col / (CDbl(CmbTime.Text) / 10)
 
                 Else
-                    tTime = CDbl(Col / CInt(CDbl(CmbTime.Text) / 10))
+                    tTime = Col / CInt(CDbl(CmbTime.Text) / 10)
 
                 End If
                 ' 台数によるコメント下段積み上げ処理
@@ -2145,7 +2136,7 @@ Public Class FmChart_rec
                     ' the current row can set a carry of its own, and a new carry replaces one
                     ' still pending.
                     If Cnt1 <= int_AllC Then
-                        x_Value0 = CDbl(Cnt1 / 60 * tTime)
+                        x_Value0 = Cnt1 / 60 * tTime
 
                         Cnt1 = 0
                     ElseIf (Cnt1 > int_AllC) Then
@@ -2157,7 +2148,7 @@ Public Class FmChart_rec
                 If Cnt2 > 0 Then
                     ' Cnt2 does the same for an end time and gives KmpValue3.
                     If Cnt2 <= int_AllC Then
-                        KmpValue3 = CDbl(Cnt2 / 60 * tTime)
+                        KmpValue3 = Cnt2 / 60 * tTime
                         Cnt2 = 0
                     ElseIf (Cnt2 > int_AllC) Then
                         Cnt2 = Cnt2 - int_AllC
@@ -2330,16 +2321,16 @@ Public Class FmChart_rec
                 '--------------------------------------------
 
                 If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-                    tTime = CDbl(Col / (CDbl(CmbTime.Text) / 10))
+                    tTime = Col / (CDbl(CmbTime.Text) / 10)
 
                 Else
-                    tTime = CDbl(Col / CInt(CDbl(CmbTime.Text) / 10))
+                    tTime = Col / CInt(CDbl(CmbTime.Text) / 10)
 
                 End If
                 ' 台数によるコメント下段積み上げ処理
                 If Cnt1 > 0 Then
                     If Cnt1 <= int_AllC Then
-                        x_Value0 = CDbl(Cnt1 / 60 * tTime)
+                        x_Value0 = Cnt1 / 60 * tTime
 
                         Cnt1 = 0
                     ElseIf (Cnt1 > int_AllC) Then
@@ -2350,7 +2341,7 @@ Public Class FmChart_rec
                 End If
                 If Cnt2 > 0 Then
                     If Cnt2 <= int_AllC Then
-                        KmpValue3 = CDbl(Cnt2 / 60 * tTime)
+                        KmpValue3 = Cnt2 / 60 * tTime
                         Cnt2 = 0
                     ElseIf (Cnt2 > int_AllC) Then
                         Cnt2 = Cnt2 - int_AllC
@@ -2512,16 +2503,16 @@ Public Class FmChart_rec
                 '--------------------------------------------
 
                 If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-                    tTime = CDbl(Col / (CDbl(CmbTime.Text) / 10))
+                    tTime = Col / (CDbl(CmbTime.Text) / 10)
 
                 Else
-                    tTime = CDbl(Col / CInt(CDbl(CmbTime.Text) / 10))
+                    tTime = Col / CInt(CDbl(CmbTime.Text) / 10)
 
                 End If
                 ' 台数によるコメント下段積み上げ処理
                 If Cnt1 > 0 Then
                     If Cnt1 <= int_AllC Then
-                        x_Value0 = CDbl(Cnt1 / 60 * tTime)
+                        x_Value0 = Cnt1 / 60 * tTime
 
                         Cnt1 = 0
                     ElseIf (Cnt1 > int_AllC) Then
@@ -2532,7 +2523,7 @@ Public Class FmChart_rec
                 End If
                 If Cnt2 > 0 Then
                     If Cnt2 <= int_AllC Then
-                        KmpValue3 = CDbl(Cnt2 / 60 * tTime)
+                        KmpValue3 = Cnt2 / 60 * tTime
                         Cnt2 = 0
                     ElseIf (Cnt2 > int_AllC) Then
                         Cnt2 = Cnt2 - int_AllC
@@ -2694,16 +2685,16 @@ Public Class FmChart_rec
                 '--------------------------------------------
 
                 If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-                    tTime = CDbl(Col / (CDbl(CmbTime.Text) / 10))
+                    tTime = Col / (CDbl(CmbTime.Text) / 10)
 
                 Else
-                    tTime = CDbl(Col / CInt(CDbl(CmbTime.Text) / 10))
+                    tTime = Col / CInt(CDbl(CmbTime.Text) / 10)
 
                 End If
                 ' 台数によるコメント下段積み上げ処理
                 If Cnt1 > 0 Then
                     If Cnt1 <= int_AllC Then
-                        x_Value0 = CDbl(Cnt1 / 60 * tTime)
+                        x_Value0 = Cnt1 / 60 * tTime
 
                         Cnt1 = 0
                     ElseIf (Cnt1 > int_AllC) Then
@@ -2714,7 +2705,7 @@ Public Class FmChart_rec
                 End If
                 If Cnt2 > 0 Then
                     If Cnt2 <= int_AllC Then
-                        KmpValue3 = CDbl(Cnt2 / 60 * tTime)
+                        KmpValue3 = Cnt2 / 60 * tTime
                         Cnt2 = 0
                     ElseIf (Cnt2 > int_AllC) Then
                         Cnt2 = Cnt2 - int_AllC
@@ -2875,16 +2866,16 @@ Public Class FmChart_rec
                 '--------------------------------------------
 
                 If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-                    tTime = CDbl(Col / (CDbl(CmbTime.Text) / 10))
+                    tTime = Col / (CDbl(CmbTime.Text) / 10)
 
                 Else
-                    tTime = CDbl(Col / CInt(CDbl(CmbTime.Text) / 10))
+                    tTime = Col / CInt(CDbl(CmbTime.Text) / 10)
 
                 End If
                 ' 台数によるコメント下段積み上げ処理
                 If Cnt1 > 0 Then
                     If Cnt1 <= int_AllC Then
-                        x_Value0 = CDbl(Cnt1 / 60 * tTime)
+                        x_Value0 = Cnt1 / 60 * tTime
 
                         Cnt1 = 0
                     ElseIf (Cnt1 > int_AllC) Then
@@ -2895,7 +2886,7 @@ Public Class FmChart_rec
                 End If
                 If Cnt2 > 0 Then
                     If Cnt2 <= int_AllC Then
-                        KmpValue3 = CDbl(Cnt2 / 60 * tTime)
+                        KmpValue3 = Cnt2 / 60 * tTime
                         Cnt2 = 0
                     ElseIf (Cnt2 > int_AllC) Then
                         Cnt2 = Cnt2 - int_AllC
@@ -3056,16 +3047,16 @@ Public Class FmChart_rec
                 '--------------------------------------------
 
                 If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-                    tTime = CDbl(Col / (CDbl(CmbTime.Text) / 10))
+                    tTime = Col / (CDbl(CmbTime.Text) / 10)
 
                 Else
-                    tTime = CDbl(Col / CInt(CDbl(CmbTime.Text) / 10))
+                    tTime = Col / CInt(CDbl(CmbTime.Text) / 10)
 
                 End If
                 ' 台数によるコメント下段積み上げ処理
                 If Cnt1 > 0 Then
                     If Cnt1 <= int_AllC Then
-                        x_Value0 = CDbl(Cnt1 / 60 * tTime)
+                        x_Value0 = Cnt1 / 60 * tTime
 
                         Cnt1 = 0
                     ElseIf (Cnt1 > int_AllC) Then
@@ -3076,7 +3067,7 @@ Public Class FmChart_rec
                 End If
                 If Cnt2 > 0 Then
                     If Cnt2 <= int_AllC Then
-                        KmpValue3 = CDbl(Cnt2 / 60 * tTime)
+                        KmpValue3 = Cnt2 / 60 * tTime
                         Cnt2 = 0
                     ElseIf (Cnt2 > int_AllC) Then
                         Cnt2 = Cnt2 - int_AllC
