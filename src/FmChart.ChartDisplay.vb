@@ -763,7 +763,7 @@ Partial Public Class FmChart
                     TxD_cmdData = "ATQ"
 
                     ' The frame is STX, command, ETX, CR LF. bComandFlag is set before the write.
-                    TxD_cmdData = ChrW(2) & TxD_cmdData & ChrW(3) & vbCrLf   '00/03/17
+                    TxD_cmdData = ChrW(cSTX) & TxD_cmdData & ChrW(cETX) & vbCrLf   '00/03/17
                     MDI_hostForm.MsPort.Write(TxD_cmdData)
 
 
@@ -776,7 +776,7 @@ Partial Public Class FmChart
                     bComandFlag = eCmandFlag.bATS_flag
                     TxD_cmdData = "ATS"
 
-                    TxD_cmdData = ChrW(2) & TxD_cmdData & ChrW(3) & vbCrLf   '00/03/17
+                    TxD_cmdData = ChrW(cSTX) & TxD_cmdData & ChrW(cETX) & vbCrLf   '00/03/17
                     MDI_hostForm.MsPort.Write(TxD_cmdData)
 
                 End If
@@ -809,7 +809,7 @@ Partial Public Class FmChart
                 bComandFlag = eCmandFlag.bPAS_flag
                 TxD_cmdData = "PAS"
 
-                TxD_cmdData = ChrW(2) & TxD_cmdData & ChrW(3) & vbCrLf   '00/03/17
+                TxD_cmdData = ChrW(cSTX) & TxD_cmdData & ChrW(cETX) & vbCrLf   '00/03/17
                 MDI_hostForm.MsPort.Write(TxD_cmdData)
 
             End If

@@ -49,14 +49,14 @@ Partial Public Class FmChart
         gbShowForm = False          'showform mode flg add(2010.4.13)
 
         '[Add](2010.5.19)
-        ReDim GraphicModule.gPVTemp(7198800)
+        ReDim GraphicModule.gPVTemp(MAX_MEMORY)
         ' ReDim without Preserve replaces these shared buffers, so building a new chart window
         ' discards whatever they held. Each has upper bound 7198800, giving one more element than
         ' that.
-        ReDim GraphicModule.gPVTime(7198800)
-        ReDim GraphicModule.gGraphYVaccum(7198800)
+        ReDim GraphicModule.gPVTime(MAX_MEMORY)
+        ReDim GraphicModule.gGraphYVaccum(MAX_MEMORY)
         ' Second dimension 0..5 gives six event slots per sample.
-        ReDim GraphicModule.goEvent(7198800, 5)
+        ReDim GraphicModule.goEvent(MAX_MEMORY, 5)
         ReDim GraphicModule.stEventData(200, 6)
         ReDim TempDataGraph(3)
         Dim c As Integer

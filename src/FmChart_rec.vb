@@ -216,7 +216,7 @@ Public Class FmChart_rec
         gbShowForm = False
         ' recEvent has 7198801 rows by KINDMAX + 1 = 6 event kinds. At 5 s per row, 7198800 rows
         ' cover 35994000 s, the bound TimSB and Scr_kan test against.
-        ReDim recEvent(7198800, KINDMAX)
+        ReDim recEvent(MAX_MEMORY, KINDMAX)
         ReDim stEventData(200, 6)
         ReDim recTempData(3)
 
@@ -1927,21 +1927,21 @@ Public Class FmChart_rec
     '---------------------------------------------------------------------------------------
     '	RecMainDataのグラフ表示実行
     '---------------------------------------------------------------------------------------
-    Dim RtmpPo(719880) As Double
-    Dim RtimPo(719880) As Double
+    Dim RtmpPo(RecRowMax) As Double
+    Dim RtimPo(RecRowMax) As Double
 
-    Private RVacOn(719880) As Single
-    Private RVacOff(719880) As Single
-    Private RRelOn(719880) As Single
-    Private RRelOff(719880) As Single
-    Private RGs1On(719880) As Single
-    Private RGs1Off(719880) As Single
-    Private RGs2On(719880) As Single
-    Private RGs2Off(719880) As Single
-    Private REv1On(719880) As Single
-    Private REv1Off(719880) As Single
-    Private REv2On(719880) As Single
-    Private REv2Off(719880) As Single
+    Private RVacOn(RecRowMax) As Single
+    Private RVacOff(RecRowMax) As Single
+    Private RRelOn(RecRowMax) As Single
+    Private RRelOff(RecRowMax) As Single
+    Private RGs1On(RecRowMax) As Single
+    Private RGs1Off(RecRowMax) As Single
+    Private RGs2On(RecRowMax) As Single
+    Private RGs2Off(RecRowMax) As Single
+    Private REv1On(RecRowMax) As Single
+    Private REv1Off(RecRowMax) As Single
+    Private REv2On(RecRowMax) As Single
+    Private REv2Off(RecRowMax) As Single
 
     ''' <summary>
     ''' Draws the recorded trace from RecmainData column 1 through recTempData(1). Each recorded row
@@ -2001,7 +2001,7 @@ Public Class FmChart_rec
 
         End Try
     End Sub
-    Dim RVtemPo(719880) As Integer
+    Dim RVtemPo(RecRowMax) As Integer
 
     ''' <summary>
     ''' Draws the recorded vacuum from RecmainData column 10 through recTempData(2), reusing the x

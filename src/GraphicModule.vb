@@ -56,7 +56,7 @@ Module GraphicModule
     ''' <summary>
     ''' Indexes 0 to 719880, so a recording can hold at most 719881 rows.
     ''' </summary>
-    Public RtmpPo(719880) As Double    '温度アレイポインタ
+    Public RtmpPo(RecRowMax) As Double    '温度アレイポインタ
     Public sEventstep(6) As Integer       '全部終端ステップイベント立ち上がり記憶
     Public bGraphFlag As Boolean        'グラフ処理の正常終了ー実行フラグ
     Public gEachStepSecond(segMax) As Long             ' 各セグメントの所要秒数
@@ -65,8 +65,8 @@ Module GraphicModule
     Public SS_DEG(segMax) As Integer
     Public BUZ_DEG(segMax) As Integer
     Public gTIM(segMax) As String
-    Public RStepSecond(719880) As Long
-    Public RVac(719880) As String
+    Public RStepSecond(RecRowMax) As Long
+    Public RVac(RecRowMax) As String
 
     Public Const DEFAULT_MAGIN2 As Integer = 30 * 30
     Public Const DEFAULT_MIN_MARGIN2 As Integer = 30 * 30
@@ -182,7 +182,7 @@ Module GraphicModule
         Return True
     End Function
     Function rec_cumu_Time() As Boolean
-        Dim maxVac As String = 5000
+        Dim minVac As String = 5000
         ' 有効セグメントの数を求める
         Dim i As Integer = 0
         Do Until mainData(i, 0) = "-"
@@ -227,8 +227,6 @@ Module GraphicModule
         Dim mSecs, hSecs As Integer
         Dim seg As String
         Dim period As Integer
-
-        Dim maxT As Integer = 0
 
         Dim pvSt() As Date
         ReDim pvSt(gValidRows)
@@ -328,13 +326,13 @@ Module GraphicModule
 
             ' 真空領域の最小値
             RVac(i) = RecmainData(i, 10)
-            If CDbl(RVac(i)) < CDbl(maxVac) Then
-                maxVac = RVac(i)
+            If CDbl(RVac(i)) < CDbl(minVac) Then
+                minVac = RVac(i)
             End If
         Next
 
-        ' CInt needs maxVac to hold a number, either the 5000 start value or a recorded value.
-        ssVac = CInt(maxVac) & "Pa"
+        ' CInt needs minVac to hold a number, either the 5000 start value or a recorded value.
+        ssVac = CInt(minVac) & "Pa"
 
         Return True
 

@@ -93,8 +93,6 @@ Partial Public Class MDI_hostForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     Private Sub cFormChild1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
-        Dim mfm As Form
-        mfm = sender
         ' While recording, the trend window cannot close, so the host state below is kept.
         If RecordFlg = True Then
             e.Cancel = True
@@ -137,8 +135,6 @@ Partial Public Class MDI_hostForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     Private Sub gFormTime_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
-        Dim mfm As Form
-        mfm = sender
         ' Same rule as the trend window: no close while recording.
         If RecordFlg = True Then
             e.Cancel = True

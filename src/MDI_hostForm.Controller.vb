@@ -82,7 +82,7 @@ Partial Public Class MDI_hostForm
 
         Dim getcom As String = "END"
         ' Every command is framed as STX, the command text, ETX, then CR LF.
-        getcom = Chr(2) + getcom + Chr(3) + vbCr + vbLf
+        getcom = Chr(cSTX) + getcom + Chr(cETX) + vbCr + vbLf
 
         Try
             MsPort.Write(getcom)
@@ -147,26 +147,26 @@ Partial Public Class MDI_hostForm
         MsPort.Open()
         bComandFlag = eCmandFlag.bCOM_En_flag
         writestr = "MAQ"
-        writestr = Chr(2) + writestr + Chr(3) + vbCr + vbLf
+        writestr = Chr(cSTX) + writestr + Chr(cETX) + vbCr + vbLf
         MsPort.Write(writestr)
         pTaskNo = etaskNo.eTaskComEnable
         Exit Sub
     End Sub
     Private Sub AutoComGetNo()
-        Dim writestr() As String
+        Dim portNames() As String
 
         Try
-            writestr = SerialPort.GetPortNames  '利用可能なシリアルポート名の配列を取得する
+            portNames = SerialPort.GetPortNames  '利用可能なシリアルポート名の配列を取得する
             Dim sposs As Integer
             'USBポートの数 (起動時に buhinZENTEDEX-65 にUSBが挿入されていれば)
-            sposs = UBound(writestr)
+            sposs = UBound(portNames)
             MsPort_init()  'ポート設定値
             '接続されていなくてもシステムポートが1個あるので2以上
             If sposs > firstN Then
                 'USB 挿入数
                 If sposs - firstN = 1 Then  '後にシステムポート＋１挿入
                     MsPort.Close()
-                    MsPort.PortName = writestr(sposs)
+                    MsPort.PortName = portNames(sposs)
                     decN = sposs
                     MsPort.Open()
                     MsPort_name_File(decN)
@@ -200,7 +200,7 @@ Partial Public Class MDI_hostForm
                 If MsPort.IsOpen = True Then
                     Dim writestr1 As String
                     writestr1 = "MAQ"
-                    writestr1 = Chr(2) + writestr1 + Chr(3) + vbCr + vbLf
+                    writestr1 = Chr(cSTX) + writestr1 + Chr(cETX) + vbCr + vbLf
                     MsPort.Write(writestr1)
                 Else
                 End If
@@ -215,8 +215,6 @@ Partial Public Class MDI_hostForm
 
     Private Sub ComOpenTaskProc()
         Dim i As Integer = 0
-        Dim s As Object = Nothing
-        Dim e As EventArgs = Nothing
         Try
             'Start
             Debug.WriteLine("★★ComOpenTaskProc Start:" & Now())
@@ -425,7 +423,7 @@ Partial Public Class MDI_hostForm
     Public Sub Reset_data()
         ' 0 To 7198800 is 7,198,801 entries, so every array must be at least that long. goEvent
         ' also needs a second dimension of 0 to 5.
-        For r As Long = 0 To 7198800
+        For r As Long = 0 To MAX_MEMORY
             gPVTemp(r) = 0.0
             gPVTime(r) = 0
             gGraphYVaccum(r) = 0.0
@@ -446,9 +444,9 @@ Partial Public Class MDI_hostForm
         Try
             With MsPort
                 'ボーレート:1秒間に送受信可能なbit数です。
-                .BaudRate = 19200
+                .BaudRate = PBR
                 'データビット：一度に送受信するデータのbit数です。
-                .DataBits = 8
+                .DataBits = PDB
 
                 .StopBits = StopBits.One
                 ' DataReceived can fire as soon as a single byte is waiting.
@@ -496,8 +494,6 @@ Partial Public Class MDI_hostForm
             Dim Req As String
             Dim strDispStr As String = Path.Combine(AppPath, "ZENTEDEX-75Plus通信ｿﾌﾄHelp", HelpFilePath)
 
-            Dim bStart As Boolean
-
             ToolStripStatusLabelMsg.Text = ""
             ' A non-empty Arguments means an earlier launch, so that help window is closed before
             ' a new one opens.
@@ -520,7 +516,7 @@ Partial Public Class MDI_hostForm
             Helpproc.EnableRaisingEvents = True
 
             ' Startメソッドを使えば拡張子に関連付けられたアプリケーションを開くことも出来る
-            bStart = Helpproc.Start
+            Helpproc.Start()
 
         Catch ex As Exception
             MessageBox.Show("既存の場所にKDF-75Plus通信ｿﾌﾄHelpフォルダーがありません。" + vbCrLf + _
@@ -546,7 +542,7 @@ Partial Public Class MDI_hostForm
 
                 bComandFlag = eCmandFlag.bCOM_En_flag
                 writestr = "MAQ"
-                writestr = Chr(2) + writestr + Chr(3) + vbCr + vbLf
+                writestr = Chr(cSTX) + writestr + Chr(cETX) + vbCr + vbLf
                 Try
                     MsPort.Write(writestr)
                     OnCheckTimer.Enabled = True
@@ -630,7 +626,7 @@ Partial Public Class MDI_hostForm
                 End If
                 Req = "RUN," & PROG_NO
 
-                Req = Chr(2) & Req & Chr(3) + vbCr + vbLf
+                Req = Chr(cSTX) & Req & Chr(cETX) + vbCr + vbLf
                 MsPort.Write(Req)
             ElseIf bComandFlag = eCmandFlag.bRDP_flag Then    'データ読込み（Read)
                 ' The edit form is rebuilt from scratch for each read, and its FormClosing handler
@@ -655,17 +651,11 @@ Partial Public Class MDI_hostForm
                 編集EToolStripMenuItem.Visible = True
 
                 gSrcRow = 0
-                q = gSrcRow
-                Dim sRow As Int32
-
-                sRow = q                             '2011/05/07
 
                 USFlg = True  '2011/05/07
                 csvFlg = False                       '2011/04/17
                 runFlg = False
 
-                Dim num As Integer = 0
-                Dim snum As String = num.ToString("00")
                 cFormChild1.SettingTable_doFormat()
 
                 Me.Cursor = Cursors.WaitCursor  'マウスポインタを砂時計に変更
@@ -673,7 +663,7 @@ Partial Public Class MDI_hostForm
                 ' method it is re-enabled only when an exception occurs.
                 cFormChild1.Enabled = False
                 Req = "RDP," & PROG_NO
-                Req = Chr(2) & Req & Chr(3) + vbCr + vbLf
+                Req = Chr(cSTX) & Req & Chr(cETX) + vbCr + vbLf
 
                 MsPort.Write(Req)
 
@@ -681,7 +671,6 @@ Partial Public Class MDI_hostForm
 
                 gwriteSeg = 0
                 gSrcRow = 0
-                q = gSrcRow
                 Dim datasegment As String
                 Me.Cursor = Cursors.WaitCursor  'マウスポインタを砂時計に変更
                 cFormChild1.Enabled = False
@@ -693,7 +682,7 @@ Partial Public Class MDI_hostForm
                     Req = "WDP," & PROG_NO & "," & datasegment
                 End If
 
-                Req = Chr(2) & Req & Chr(3) + vbCr + vbLf
+                Req = Chr(cSTX) & Req & Chr(cETX) + vbCr + vbLf
 
                 ' The exact frame sent is also left on the clipboard.
                 Clipboard.SetText(Req)
@@ -803,7 +792,7 @@ Partial Public Class MDI_hostForm
             Req = Req & "," & srcData(nums)
         Next
 
-        Req = Chr(2) & Req & Chr(3) + vbCr + vbLf
+        Req = Chr(cSTX) & Req & Chr(cETX) + vbCr + vbLf
 
         Clipboard.SetText(Req)
 
@@ -954,7 +943,7 @@ Partial Public Class MDI_hostForm
             gFormTime.ToolStatusRun.BackColor = System.Drawing.SystemColors.Control
 
             Dim getcom As String = "RES"
-            getcom = Chr(2) + getcom + Chr(3) + vbCr + vbLf
+            getcom = Chr(cSTX) + getcom + Chr(cETX) + vbCr + vbLf
             MsPort.Write(getcom)
         Else
             MessageBox.Show("機器との通信接続が出来ていません。" + vbCrLf + "メニューの電気炉(P)をクリックして、サブメニューの中から接続をクリックしてください。", "お願い", MessageBoxButtons.OK, _

@@ -11,7 +11,6 @@ Partial Public Class MDI_hostForm
 
     '子フォーム終了時
     Private Sub gFormSegment_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
-        Dim tempform As Form = CType(sender, Form)
         ' The reference and flag are cleared only when the close is not cancelled, so a cancelled
         ' close keeps the form registered.
         If e.Cancel = False Then
@@ -29,7 +28,6 @@ Partial Public Class MDI_hostForm
 
     '子フォーム終了時
     Private Sub gFrmRecTime_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
-        Dim tempform As Form = CType(sender, Form)
         If e.Cancel = False Then
             gFrmRecTime = Nothing
             '子フォームが既に開いている場合はフラグを識別に使う
@@ -394,9 +392,9 @@ Partial Public Class MDI_hostForm
         '--------------------
         g_ptx = 0
         pCntLine = 0
-        ReDim gFileData(12)
+        ReDim gFileData(cLineMax)
         ' ReDim takes an upper bound, so this array has 7,198,801 elements and gFileData has 13.
-        ReDim gReadLineData(7198800)
+        ReDim gReadLineData(MAX_MEMORY)
 
         Dim NunFolder As String
 
@@ -673,7 +671,7 @@ Partial Public Class MDI_hostForm
                     bComandFlag = eCmandFlag.bTMP_flag
                     Dim strCmd As String = "TMP"
                     ' The command is framed as STX, "TMP", ETX and CR LF.
-                    strCmd = ChrW(2) & strCmd & ChrW(3) & vbCrLf
+                    strCmd = ChrW(cSTX) & strCmd & ChrW(cETX) & vbCrLf
                     MsPort.Write(strCmd)
                     Return
                 End If
@@ -712,7 +710,7 @@ Partial Public Class MDI_hostForm
         ElseIf MsPort.IsOpen And bSTS_StateFlag = False Then          '通信中
             TempsetFlg = 2
             bComandFlag = eCmandFlag.bTMP_flag
-            MsPort.Write(ChrW(2) & "TMP" & ChrW(3) & vbCrLf)
+            MsPort.Write(ChrW(cSTX) & "TMP" & ChrW(cETX) & vbCrLf)
         Else
             SGForm()
         End If

@@ -3,8 +3,6 @@ Imports System.IO.Ports
 Partial Public Class MDI_hostForm
     Inherits System.Windows.Forms.Form
 
-    Private q As Integer
-
 #Region "メニュー状態"
     '通信リンク確立・切断
     Public Sub Tuusin_setuzoku()

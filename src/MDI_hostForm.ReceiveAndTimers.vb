@@ -57,11 +57,9 @@ Partial Public Class MDI_hostForm
                 Dim Added As System.DateTime = System.DateTime.Now
                 '日付　時刻
                 Dim defaultFileName As String = "運転記録パターン" + PROG_NO + "_" & Added.Year & "年" & Added.Month & "月" & Added.Day & "日" & Added.Hour & "時" & Added.Minute & "分" & Added.Second & "秒" & ".run"
-                Dim filesUnten As New ArrayList
                 ' GetFiles throws if FolderUnten does not exist. The outer Catch then shows the
                 ' message and recording stays off.
                 Dim ArrayFileSch() As String = System.IO.Directory.GetFiles(FolderUnten, "*.run")
-                filesUnten.AddRange(CType(ArrayFileSch, ICollection))
 
                 dlgSaveFile = New SaveFileDialog() With {
                     .FileName = Path.GetFileName(defaultFileName),

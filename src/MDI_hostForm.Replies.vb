@@ -15,7 +15,6 @@ Partial Public Class MDI_hostForm
 		'受信データから制御文字を取り出し
 		Dim i As Integer, j As Integer
 		Dim Graph_lin As Long
-		Dim Index As Integer
 		Dim Stepnum As Integer
 		Dim RckDataStr As String
 		' Static, so strFlag keeps its value between replies until a stop-type reply clears it.
@@ -28,7 +27,6 @@ Partial Public Class MDI_hostForm
 		Dim strCmd As String
 
 		pLineData = Split(strLineData, ",")
-		Index = UBound(pLineData)
 
 		'******************************************************
 		'リピートドメインミスマッチエラーの暫定対応
@@ -75,12 +73,12 @@ Partial Public Class MDI_hostForm
 					gPVTime(Graph_lin) = (pvtime.Hour * 60 * 60) + (pvtime.Minute * 60)
 					Hour_st = pvtime.Hour
 					Minits_st = pvtime.Minute
-					gChartLabText(0) = CStr(Hour_st.ToString("00")) & "時間" & CStr(Minits_st.ToString("00")) & "分"
+					gChartLabText(0) = Hour_st.ToString("00") & "時間" & Minits_st.ToString("00") & "分"
 					pvtime = Date.Parse(pLineData(3))
 					gChartLabText(3) = pvtime.Hour.ToString("00") & "時間" & pvtime.Minute.ToString("00") & "分"
 					Stepnum = CInt(pLineData(7))
 					str_Step = Stepnum
-					gChartLabText(2) = CStr(Stepnum.ToString("00"))
+					gChartLabText(2) = Stepnum.ToString("00")
 					gChartLabText(6) = pLineData(5)
 					' The step number from field 7 indexes gPID_CLASS, so it must lie within that
 					' array's bounds.
@@ -226,7 +224,7 @@ Partial Public Class MDI_hostForm
 						bComandFlag = eCmandFlag.bEND_flag
 						strCmd = "END"
 						' Frame is STX, the command, ETX, then CR LF.
-						strCmd = Chr(2) & strCmd & Chr(3) & vbCrLf
+						strCmd = Chr(cSTX) & strCmd & Chr(cETX) & vbCrLf
 						MsPort.Write(strCmd)
 						FiFlg = False
 					End If
@@ -236,7 +234,6 @@ Partial Public Class MDI_hostForm
 		End If
 
 		If bComandFlag = eCmandFlag.bRDP_flag Then
-			Static RowCnt As Integer = 0
 			' The first RDP reply (SCo = 0) carries the pattern name in field 1. Later replies
 			' carry the row number in field 1 and columns from field 2 on.
 			If SCo = 0 Then
@@ -270,11 +267,10 @@ Partial Public Class MDI_hostForm
 						' The table grows by one row once gSrcRow reaches gTablRows.
 						If gSrcRow > gTablRows - 1 Then
 							InsertRowLast()
-							RowCnt = gTablRows
 						End If
 						RckDataStr = i.ToString()
 					End If
-					If RowNo = 99 And ColNo = 16 Then
+					If RowNo = SegMax And ColNo = 16 Then
 						cFormChild1.Text = "パターン " & PROG_NO
 						gPattNo = PROG_NO
 						cFormChild1.Show()
@@ -290,7 +286,6 @@ Partial Public Class MDI_hostForm
 			End If
 			If SCo > 0 Then
 				cFormChild1.settingTable_row_update(RowNo)
-				RowCnt += 1
 				gSrcRow += 1
 				gValidRows = gSrcRow
 			Else
@@ -304,7 +299,7 @@ Partial Public Class MDI_hostForm
 			' PROG_NO & ",07".
 			If gSrcRow < 100 Then
 				strCmd = "RDP," & PROG_NO & "," & gSrcRow.ToString("00")
-				strCmd = Chr(2) & strCmd & Chr(3) & vbCrLf
+				strCmd = Chr(cSTX) & strCmd & Chr(cETX) & vbCrLf
 				MsPort.Write(strCmd)
 			Else
 				Progres_reset()

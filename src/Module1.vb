@@ -100,7 +100,7 @@ Module Module1
     ''' Same bounds as RecRowMax and RecColMax: 719,881 × 12 = 8,638,572 string references,
     ''' allocated on first use of the module even while empty.
     ''' </summary>
-    Public RecmainData(719880, 11) As String
+    Public RecmainData(RecRowMax, RecColMax) As String
     ''' <summary>
     ''' 21 entries. Index 8 holds the data-state label shown on the trend chart.
     ''' </summary>
