@@ -301,20 +301,20 @@ Public Class EventClass
             If ong = 0 Then
                 If ofg = t Then
                     '点灯時間0でずーっと点灯が指示された場合
-                    g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                    g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                     offlg = True
                 ElseIf ofg = ong Then
                     'スタートした時(i=0)にオフ指示があった場合
-                    g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                    g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                     offlg = True
                 ElseIf ofg = CSng(100 * k) Then
                     '100%を最終ポイントとする場合、オフの時間は無い
-                    g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                    g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                     onflg = True
                 Else
                     '通常のぱたーん（点灯時間０）
-                    g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
-                    g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                    g.DrawLine(P5, iii + ong, CSng(n), iii + ofg, CSng(n))
+                    g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                     offlg = True
                 End If
             ElseIf ong = t Then '最初に点灯を指示された場合
@@ -329,17 +329,17 @@ Public Class EventClass
             ElseIf ong < ofg Then
                 '通常のぱたーん（点灯時間あり）
                 If ofg = t Then
-                    g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                    g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                    g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                    g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                     offlg = True
                 ElseIf ofg = CSng(100 * k) Then
-                    g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                    g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                    g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                    g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                     onflg = True
                 Else
-                    g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                    g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
-                    g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                    g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                    g.DrawLine(P5, iii + ong, CSng(n), iii + ofg, CSng(n))
+                    g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                     offlg = True
                 End If
             Else
@@ -350,8 +350,8 @@ Public Class EventClass
                     g.DrawLine(P5, iii, CSng(f), iii + CSng(t), CSng(f))
                     offlg = True
                 Else
-                    g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                    g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                    g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                    g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                     onflg = True
                 End If
             End If
@@ -366,8 +366,8 @@ Public Class EventClass
                         offlg = True
                         onflg = False
                     ElseIf ofg > 0 And ofg < CSng(100 * k) Then
-                        g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
-                        g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                        g.DrawLine(P5, iii, CSng(n), iii + ofg, CSng(n))
+                        g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                         offlg = True
                         onflg = False
                     ElseIf ofg = t Then
@@ -379,8 +379,8 @@ Public Class EventClass
                         ' they are, so the next call also starts from the on state.
                         g.DrawLine(P5, iii, CSng(n), iii + CSng(t), CSng(n))
                     Else
-                        g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
-                        g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                        g.DrawLine(P5, iii, CSng(n), iii + ofg, CSng(n))
+                        g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                         offlg = True
                         onflg = False
                     End If
@@ -399,8 +399,8 @@ Public Class EventClass
                         offlg = True
                         onflg = False
                     ElseIf b > ofg Then
-                        g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
-                        g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                        g.DrawLine(P5, iii, CSng(n), iii + ofg, CSng(n))
+                        g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                         offlg = True
                         onflg = False
                     ElseIf ofg = CSng(100 * k) Then
@@ -415,8 +415,8 @@ Public Class EventClass
                         End If
 
                     Else
-                        g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
-                        g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                        g.DrawLine(P5, iii, CSng(n), iii + ofg, CSng(n))
+                        g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                         offlg = True
                         onflg = False
                     End If
@@ -433,14 +433,14 @@ Public Class EventClass
                         If b <= a And a <= ofg And ofg <= ong Then
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
                             g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(a), CSng(f))
-                            g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                            g.DrawLine(P5, iii + CSng(a), CSng(n), iii + ofg, CSng(n))
+                            g.DrawLine(P5, iii + ofg, CSng(f), iii + ong, CSng(f))
+                            g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                         ElseIf a <= b And b <= ong And ong <= ofg Then
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
-                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + ong, CSng(f))
+                            g.DrawLine(P5, iii + ong, CSng(n), iii + ofg, CSng(n))
+                            g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                             offlg = True
                             onflg = False
                         ElseIf ong <= b Then
@@ -463,43 +463,43 @@ Public Class EventClass
                         onflg = False
                     ElseIf b > ofg Then
                         If ofg <= a And a <= b And b <= ong Then
-                            g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(a), CSng(f))
+                            g.DrawLine(P5, iii, CSng(n), iii + ofg, CSng(n))
+                            g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(a), CSng(f))
                             g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(b), CSng(n))
-                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + ong, CSng(f))
+                            g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                         ElseIf a <= ofg And ofg <= ong And ong <= b Then
-                            g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(b), CSng(n))
+                            g.DrawLine(P5, iii, CSng(n), iii + ofg, CSng(n))
+                            g.DrawLine(P5, iii + ofg, CSng(f), iii + ong, CSng(f))
+                            g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(b), CSng(n))
                             g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(t), CSng(f))
                             offlg = True
                             onflg = False
                         ElseIf ong <= ofg Then
-                            g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                            g.DrawLine(P5, iii, CSng(n), iii + ofg, CSng(n))
+                            g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                             offlg = True
                             onflg = False
                         ElseIf b <= a Then
-                            g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(a), CSng(f))
+                            g.DrawLine(P5, iii, CSng(n), iii + ofg, CSng(n))
+                            g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(a), CSng(f))
                             g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))
                         Else
                             onflg = True
                         End If
                     Else
                         If a > ofg Then
-                            g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(a), CSng(f))
+                            g.DrawLine(P5, iii, CSng(n), iii + ofg, CSng(n))
+                            g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(a), CSng(f))
                             g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))
                         ElseIf ofg > a And ofg < CSng(100 * k) Then
                             If ong > ofg Then
-                                g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
-                                g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(ong), CSng(f))
-                                g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                                g.DrawLine(P5, iii, CSng(n), iii + ofg, CSng(n))
+                                g.DrawLine(P5, iii + ofg, CSng(f), iii + ong, CSng(f))
+                                g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                             ElseIf ofg > ong Then
-                                g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
-                                g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                                g.DrawLine(P5, iii, CSng(n), iii + ofg, CSng(n))
+                                g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                                 offlg = True
                                 onflg = False
                             Else
@@ -511,8 +511,8 @@ Public Class EventClass
                             If a > 0 And b > 0 Then
                                 If b < ong Then
                                     g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
-                                    g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
-                                    g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                                    g.DrawLine(P5, iii + CSng(b), CSng(f), iii + ong, CSng(f))
+                                    g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                                 ElseIf b > ong Then
                                     ' A b equal to ong matches neither test and draws nothing.
                                     g.DrawLine(P5, iii, CSng(n), iii + CSng(t), CSng(n))
@@ -552,8 +552,8 @@ Public Class EventClass
                         If a > 0 And b > 0 Then
                             If b < ong Then
                                 g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
-                                g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
-                                g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                                g.DrawLine(P5, iii + CSng(b), CSng(f), iii + ong, CSng(f))
+                                g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                             ElseIf b > ong Then
                                 g.DrawLine(P5, iii, CSng(n), iii + CSng(t), CSng(n))
                             End If
@@ -564,19 +564,19 @@ Public Class EventClass
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(t), CSng(n))
                         End If
                     Else
-                        g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
-                        g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                        g.DrawLine(P5, iii, CSng(n), iii + ofg, CSng(n))
+                        g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                     End If
                 ElseIf ong < a Then
                     If ofg = 0 Then
-                        g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                        g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                        g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                        g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                     ElseIf b <= ofg And b > 0 Then
                         If b <= ong And ong <= ofg And ofg <= a Then
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
-                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(a), CSng(f))
+                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + ong, CSng(f))
+                            g.DrawLine(P5, iii + ong, CSng(n), iii + ofg, CSng(n))
+                            g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(a), CSng(f))
                             g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))
                         ElseIf ong <= b And ofg <= a Then
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
@@ -589,8 +589,8 @@ Public Class EventClass
                             onflg = False
                         ElseIf ofg <= ong Then
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
-                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + ong, CSng(f))
+                            g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                         Else
                             onflg = True
                         End If
@@ -600,42 +600,42 @@ Public Class EventClass
                         onflg = False
                     ElseIf b > ofg Then
                         If ofg <= ong And ong <= b And b <= a Then
-                            g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(b), CSng(n))
+                            g.DrawLine(P5, iii, CSng(n), iii + ofg, CSng(n))
+                            g.DrawLine(P5, iii + ofg, CSng(f), iii + ong, CSng(f))
+                            g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(b), CSng(n))
                             g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(a), CSng(f))
                             g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))
                         ElseIf ong <= ofg And ofg <= a And a <= b Then
-                            g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(a), CSng(f))
+                            g.DrawLine(P5, iii, CSng(n), iii + ofg, CSng(n))
+                            g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(a), CSng(f))
                             g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(b), CSng(n))
                             g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(t), CSng(f))
                             offlg = True
                             onflg = False
                         ElseIf ong <= ofg Then
-                            g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                            g.DrawLine(P5, iii, CSng(n), iii + ofg, CSng(n))
+                            g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                             offlg = True
                             onflg = False
                         ElseIf b <= a Then
-                            g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(a), CSng(f))
+                            g.DrawLine(P5, iii, CSng(n), iii + ofg, CSng(n))
+                            g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(a), CSng(f))
                             g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))
                         Else
                             onflg = True
                         End If
                     ElseIf ong > ofg Then
-                        g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
-                        g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(ong), CSng(f))
-                        g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                        g.DrawLine(P5, iii, CSng(n), iii + ofg, CSng(n))
+                        g.DrawLine(P5, iii + ofg, CSng(f), iii + ong, CSng(f))
+                        g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                     ElseIf ofg > ong And ofg < CSng(100 * k) Then
                         If a > ofg Then
-                            g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(a), CSng(f))
+                            g.DrawLine(P5, iii, CSng(n), iii + ofg, CSng(n))
+                            g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(a), CSng(f))
                             g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))
                         ElseIf ofg > a Then
-                            g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                            g.DrawLine(P5, iii, CSng(n), iii + ofg, CSng(n))
+                            g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                             offlg = True
                             onflg = False
                         Else
@@ -645,16 +645,16 @@ Public Class EventClass
                         If a > 0 And b > 0 Then
                             If b < ong Then
                                 g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
-                                g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
-                                g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                                g.DrawLine(P5, iii + CSng(b), CSng(f), iii + ong, CSng(f))
+                                g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                             ElseIf b > ong Then
                                 g.DrawLine(P5, iii, CSng(n), iii + CSng(t), CSng(n))
                             End If
                         ElseIf b > 0 Then
                             If b < ong Then
                                 g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
-                                g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
-                                g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                                g.DrawLine(P5, iii + CSng(b), CSng(f), iii + ong, CSng(f))
+                                g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                             ElseIf b > ong Then
                                 g.DrawLine(P5, iii, CSng(n), iii + CSng(t), CSng(n))
                             End If
@@ -667,8 +667,8 @@ Public Class EventClass
                     End If
                 ElseIf ong > 0 And ong < t Then
                     If ofg = 0 Then
-                        g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                        g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                        g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                        g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                     ElseIf b < ofg And b > 0 Then
                         If ong < b Then
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
@@ -677,44 +677,44 @@ Public Class EventClass
                             onflg = False
                         ElseIf ofg = t Then
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
-                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + ong, CSng(f))
+                            g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                             offlg = True
                             onflg = False
                         ElseIf ong < ofg And ofg < CSng(100 * k) Then
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
-                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + ong, CSng(f))
+                            g.DrawLine(P5, iii + ong, CSng(n), iii + ofg, CSng(n))
+                            g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                             offlg = True
                             onflg = False
                         Else
                             g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
-                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + ong, CSng(f))
+                            g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                         End If
                     ElseIf ofg = t Then
                         g.DrawLine(P5, iii, CSng(n), iii + CSng(t), CSng(n))
                         offlg = True
                         onflg = False
                     ElseIf ong > ofg Then
-                        g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
-                        g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(ong), CSng(f))
-                        g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                        g.DrawLine(P5, iii, CSng(n), iii + ofg, CSng(n))
+                        g.DrawLine(P5, iii + ofg, CSng(f), iii + ong, CSng(f))
+                        g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                     ElseIf ofg = CSng(100 * k) Then
                         If a > 0 And b > 0 Then
                             If b < ong Then
                                 g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
-                                g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
-                                g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                                g.DrawLine(P5, iii + CSng(b), CSng(f), iii + ong, CSng(f))
+                                g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                             ElseIf b > ong Then
                                 g.DrawLine(P5, iii, CSng(n), iii + CSng(t), CSng(n))
                             End If
                         ElseIf b > 0 Then
                             If b < ong Then
                                 g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
-                                g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
-                                g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                                g.DrawLine(P5, iii + CSng(b), CSng(f), iii + ong, CSng(f))
+                                g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                             ElseIf b > ong Then
                                 g.DrawLine(P5, iii, CSng(n), iii + CSng(t), CSng(n))
                             End If
@@ -723,8 +723,8 @@ Public Class EventClass
                         End If
 
                     Else
-                        g.DrawLine(P5, iii, CSng(n), iii + CSng(ofg), CSng(n))
-                        g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                        g.DrawLine(P5, iii, CSng(n), iii + ofg, CSng(n))
+                        g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                         offlg = True
                         onflg = False
                     End If
@@ -735,17 +735,17 @@ Public Class EventClass
                     If ofg = 0 Then
                         g.DrawLine(P5, iii, CSng(f), iii + CSng(t), CSng(f))
                     ElseIf ofg = CSng(100 * k) Then
-                        g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                        g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                         onflg = True
                         offlg = False
                     ElseIf b <= ofg And b > 0 Then
                         g.DrawLine(P5, iii, CSng(n), iii + CSng(b), CSng(n))
                         g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(t), CSng(f))
                     ElseIf ofg = t Then
-                        g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                        g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                     Else
-                        g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
-                        g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                        g.DrawLine(P5, iii + ong, CSng(n), iii + ofg, CSng(n))
+                        g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                     End If
                 ElseIf ong >= a And a > 0 Then
                     If ofg = 0 Then
@@ -762,14 +762,14 @@ Public Class EventClass
                         If a <= b And b <= ong And ong <= ofg Then
                             g.DrawLine(P5, iii, CSng(f), iii + CSng(a), CSng(f))
                             g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(b), CSng(n))
-                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + ong, CSng(f))
+                            g.DrawLine(P5, iii + ong, CSng(n), iii + ofg, CSng(n))
+                            g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                         ElseIf b <= a And a <= ofg And ofg <= ong Then
                             g.DrawLine(P5, iii, CSng(f), iii + CSng(a), CSng(f))
-                            g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                            g.DrawLine(P5, iii + CSng(a), CSng(n), iii + ofg, CSng(n))
+                            g.DrawLine(P5, iii + ofg, CSng(f), iii + ong, CSng(f))
+                            g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                             onflg = True
                             offlg = False
                         ElseIf ong <= b Then
@@ -791,20 +791,20 @@ Public Class EventClass
                         If ofg <= a And a <= b And b <= ong Then
                             g.DrawLine(P5, iii, CSng(f), iii + CSng(a), CSng(f))
                             g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(b), CSng(n))
-                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                            g.DrawLine(P5, iii + CSng(b), CSng(f), iii + ong, CSng(f))
+                            g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                             onflg = True
                             offlg = False
                         ElseIf a <= ofg And ofg <= ong And ong <= b Then
                             g.DrawLine(P5, iii, CSng(f), iii + CSng(a), CSng(f))
-                            g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(b), CSng(n))
+                            g.DrawLine(P5, iii + CSng(a), CSng(n), iii + ofg, CSng(n))
+                            g.DrawLine(P5, iii + ofg, CSng(f), iii + ong, CSng(f))
+                            g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(b), CSng(n))
                             g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(t), CSng(f))
                         ElseIf ong <= ofg Then
                             g.DrawLine(P5, iii, CSng(f), iii + CSng(a), CSng(f))
-                            g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                            g.DrawLine(P5, iii + CSng(a), CSng(n), iii + ofg, CSng(n))
+                            g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                         ElseIf b <= a Then
                             g.DrawLine(P5, iii, CSng(f), iii + CSng(a), CSng(f))
                             g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))
@@ -821,14 +821,14 @@ Public Class EventClass
                             offlg = False
                         ElseIf ong > b Then
                             If ong > ofg Then
-                                g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                                g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                                g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                                g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                                 onflg = True
                                 offlg = False
                             ElseIf ofg > ong Then
-                                g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                                g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
-                                g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                                g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                                g.DrawLine(P5, iii + ong, CSng(n), iii + ofg, CSng(n))
+                                g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                             Else
                                 offlg = True
                             End If
@@ -868,21 +868,21 @@ Public Class EventClass
                         End If
                     ElseIf ong < a Then
                         If ofg = 0 Then
-                            g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                            g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                            g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                             onflg = True
                             offlg = False
                         ElseIf b <= ofg And b > 0 Then
                             If b <= ong And ong <= ofg And ofg <= a Then
-                                g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                                g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
-                                g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(a), CSng(f))
+                                g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                                g.DrawLine(P5, iii + ong, CSng(n), iii + ofg, CSng(n))
+                                g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(a), CSng(f))
                                 g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))
                                 onflg = True
                                 offlg = False
                             ElseIf ong <= b And ofg <= a Then
-                                g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                                g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(b), CSng(n))
+                                g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                                g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(b), CSng(n))
                                 g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(a), CSng(f))
                                 g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))
                                 onflg = True
@@ -892,34 +892,34 @@ Public Class EventClass
                                 g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(b), CSng(n))
                                 g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(t), CSng(f))
                             ElseIf ofg <= ong Then
-                                g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                                g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                                g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                                g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                                 onflg = True
                                 offlg = False
                             Else
                                 offlg = True
                             End If
                         ElseIf ofg = t Then
-                            g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                            g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                            g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                         ElseIf b > ofg Then
                             If ofg <= ong And ong <= b And b <= a Then
-                                g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                                g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(b), CSng(n))
+                                g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                                g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(b), CSng(n))
                                 g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(a), CSng(f))
                                 g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))
                                 onflg = True
                                 offlg = False
                             ElseIf ong <= ofg And ofg <= a And a <= b Then
-                                g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                                g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
-                                g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(a), CSng(f))
+                                g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                                g.DrawLine(P5, iii + ong, CSng(n), iii + ofg, CSng(n))
+                                g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(a), CSng(f))
                                 g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(b), CSng(n))
                                 g.DrawLine(P5, iii + CSng(b), CSng(f), iii + CSng(t), CSng(f))
                             ElseIf ong <= ofg Then
-                                g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                                g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
-                                g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                                g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                                g.DrawLine(P5, iii + ong, CSng(n), iii + ofg, CSng(n))
+                                g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                             ElseIf b <= a Then
                                 g.DrawLine(P5, iii, CSng(f), iii + CSng(a), CSng(f))
                                 g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(t), CSng(n))
@@ -930,8 +930,8 @@ Public Class EventClass
                             End If
                         Else
                             If ong > ofg Then
-                                g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                                g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                                g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                                g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                                 onflg = True
                                 offlg = False
                             ElseIf ofg > ong And ofg < CSng(100 * k) Then
@@ -942,14 +942,14 @@ Public Class EventClass
                                     offlg = False
                                 ElseIf ofg > a Then
                                     g.DrawLine(P5, iii, CSng(f), iii + CSng(a), CSng(f))
-                                    g.DrawLine(P5, iii + CSng(a), CSng(n), iii + CSng(ofg), CSng(n))
-                                    g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                                    g.DrawLine(P5, iii + CSng(a), CSng(n), iii + ofg, CSng(n))
+                                    g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                                 Else
                                     offlg = True
                                 End If
                             ElseIf ofg = CSng(100 * k) Then
-                                g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                                g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                                g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                                g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                                 onflg = True
                                 offlg = False
                             Else
@@ -958,41 +958,41 @@ Public Class EventClass
                         End If
                     ElseIf ong > 0 And ong < t Then
                         If ofg = 0 Then
-                            g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                            g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                            g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                             onflg = True
                             offlg = False
                         ElseIf b < ofg And b > 0 Then
                             If ofg = t Then
-                                g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                                g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                                g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                                g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                             ElseIf ong < ofg Then
-                                g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                                g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
-                                g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                                g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                                g.DrawLine(P5, iii + ong, CSng(n), iii + ofg, CSng(n))
+                                g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                             Else
-                                g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                                g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                                g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                                g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                                 onflg = True
                                 offlg = False
                             End If
                         ElseIf ofg = t Then
-                            g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                            g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                            g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                         ElseIf ong > ofg Then
-                            g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                            g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                            g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                             onflg = True
                             offlg = False
                         ElseIf ofg = CSng(100 * k) Then
-                            g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(t), CSng(n))
+                            g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                            g.DrawLine(P5, iii + ong, CSng(n), iii + CSng(t), CSng(n))
                             onflg = True
                             offlg = False
                         Else
-                            g.DrawLine(P5, iii, CSng(f), iii + CSng(ong), CSng(f))
-                            g.DrawLine(P5, iii + CSng(ong), CSng(n), iii + CSng(ofg), CSng(n))
-                            g.DrawLine(P5, iii + CSng(ofg), CSng(f), iii + CSng(t), CSng(f))
+                            g.DrawLine(P5, iii, CSng(f), iii + ong, CSng(f))
+                            g.DrawLine(P5, iii + ong, CSng(n), iii + ofg, CSng(n))
+                            g.DrawLine(P5, iii + ofg, CSng(f), iii + CSng(t), CSng(f))
                         End If
                     ElseIf ong = CSng(100 * k) Then
                         g.DrawLine(P5, iii, CSng(f), iii + CSng(t), CSng(f))
@@ -1015,12 +1015,8 @@ Public Class EventClass
 
         Dim P5 As New System.Drawing.Pen(Color.Red, 1)
         P5.DashStyle = Drawing2D.DashStyle.Solid
-        Dim Max As Integer
-        Max = 33000
         Dim Min As Integer
         Min = 0
-        Dim TD As Integer
-        TD = 32999
         Dim dalay As Integer
         ' Every recorded span is shifted by this much relative to the programmed chart drawn from
         ' the same iii.
@@ -1028,11 +1024,11 @@ Public Class EventClass
         ' Min is 0, so only an exact zero takes the off-only branch.
         If ong = Min Then
             'OnTimeがゼロＯｆｆタイムのみ
-            g.DrawLine(P5, iii + dalay, CSng(f), iii + dalay + CSng(cof), CSng(f))
+            g.DrawLine(P5, iii + dalay, CSng(f), iii + dalay + cof, CSng(f))
 
         Else
             '通常の点灯消灯
-            g.DrawLine(P5, iii + dalay, CSng(n), iii + dalay + CSng(ong), CSng(n))
+            g.DrawLine(P5, iii + dalay, CSng(n), iii + dalay + ong, CSng(n))
         End If
         m_pic.Image = bmp
         P5.Dispose()

@@ -50,14 +50,14 @@ Partial Public Class FmChart
         If cbar <= 5 And CmbNo = 5 Then                             'ＣｂａｒがＭＡＸ（５）での設定データは5時間（0.5分/1区切り)固定
 
             If CmbTime.Text = "5" Then
-                ChartRight = CInt(cbar * 66 + (30))
+                ChartRight = CInt(cbar * Col + (30))
                 ' A result under 660, fewer than ten 66-pixel ticks, is replaced by P2.
-                If ChartRight < 660 Then
+                If ChartRight < Page Then
                     ChartRight = P2
                 End If
             Else
-                ChartRight = CInt(cbar * 66 / CSng(CmbNo / 10) + (30))        '最後の線     （追加）
-                If ChartRight < 660 Then
+                ChartRight = CInt(cbar * Col / CSng(CmbNo / 10) + (30))        '最後の線     （追加）
+                If ChartRight < Page Then
                     ChartRight = P2
                 End If
             End If
@@ -67,23 +67,23 @@ Partial Public Class FmChart
             ' Scales 5, 2 and 1 multiply by 2, 5 and 10 instead of dividing by 0.5, 0.2 and 0.1.
             ' The result is the same as the general formula.
             If CmbTime.Text = "5" Then
-                ChartRight = totalh * 2 * 66 + (30)
-                If ChartRight < 660 Then
+                ChartRight = totalh * 2 * Col + (30)
+                If ChartRight < Page Then
                     ChartRight = P2
                 End If
             ElseIf CmbTime.Text = "2" Then
-                ChartRight = totalh * 5 * 66 + (30)
-                If ChartRight < 660 Then
+                ChartRight = totalh * 5 * Col + (30)
+                If ChartRight < Page Then
                     ChartRight = P2
                 End If
             ElseIf CmbTime.Text = "1" Then
-                ChartRight = totalh * 10 * 66 + (30)
-                If ChartRight < 660 Then
+                ChartRight = totalh * 10 * Col + (30)
+                If ChartRight < Page Then
                     ChartRight = P2
                 End If
             Else
-                ChartRight = CInt(totalh * 66 / CSng(CmbNo / 10) + (30))   '最後の線     （追加）
-                If ChartRight < 660 Then
+                ChartRight = CInt(totalh * Col / CSng(CmbNo / 10) + (30))   '最後の線     （追加）
+                If ChartRight < Page Then
                     ChartRight = P2
                 End If
             End If
@@ -133,9 +133,9 @@ Partial Public Class FmChart
 
                     moji = kei2.Length
                     If moji > 1 Then
-                        op = (66 * cnt1) + (18 + 5) '次の目盛時間　１００分が９９より左側にずらす
+                        op = (Col * cnt1) + (18 + 5) '次の目盛時間　１００分が９９より左側にずらす
                     Else
-                        op = (66 * cnt1) + (22 + 4)
+                        op = (Col * cnt1) + (22 + 4)
                     End If
 
                 ElseIf kei < 100 Then   '100分以上になったら
@@ -143,18 +143,18 @@ Partial Public Class FmChart
 
                     moji = kei2.Length
                     If moji > 2 Then
-                        op = (66 * cnt1) + (14 + 5) '次の目盛時間　１００分が９９より左側にずらす  00/02/06追加
+                        op = (Col * cnt1) + (14 + 5) '次の目盛時間　１００分が９９より左側にずらす  00/02/06追加
                     Else
-                        op = (66 * cnt1) + (18 + 5)  '次の目盛時間　０分が１０分より左側にずらす 00/02/06追加
+                        op = (Col * cnt1) + (18 + 5)  '次の目盛時間　０分が１０分より左側にずらす 00/02/06追加
                     End If
 
                 ElseIf kei < 1000 Then   '１０００分（16時間半）以上になったら
                     kei2 = CStr(CSng((cnt1 * CmbNo) / 10))
                     moji = kei2.Length
                     If moji > 3 Then
-                        op = (66 * cnt1) + (11 + 5) '次の目盛時間　１０００分が９９より左側にずらす 00/02/06追加
+                        op = (Col * cnt1) + (11 + 5) '次の目盛時間　１０００分が９９より左側にずらす 00/02/06追加
                     Else
-                        op = (66 * cnt1) + (15 + 5) '次の目盛時間　０分が１０分より左側にずらす 00/02/06追加
+                        op = (Col * cnt1) + (15 + 5) '次の目盛時間　０分が１０分より左側にずらす 00/02/06追加
                     End If
 
                 End If
@@ -175,22 +175,22 @@ Partial Public Class FmChart
 
                     moji = kei2.Length
                     If moji > 1 Then
-                        op = (66 * cnt1) + (18 + 5) '次の目盛時間　１００分が９９より左側にずらす
+                        op = (Col * cnt1) + (18 + 5) '次の目盛時間　１００分が９９より左側にずらす
                     Else
-                        op = (66 * cnt1) + (22 + 4)
+                        op = (Col * cnt1) + (22 + 4)
                     End If
 
                 ElseIf kei < 100 Then   '100分以上になったら
                     kei2 = CStr(CSng((cnt1 * CmbNo) / 10))
                     moji = kei2.Length
                     If moji > 2 Then
-                        op = (66 * cnt1) + (14 + 5) '次の目盛時間　１００分が９９より左側にずらす
+                        op = (Col * cnt1) + (14 + 5) '次の目盛時間　１００分が９９より左側にずらす
                     Else
-                        op = (66 * cnt1) + (18 + 5) '次の目盛時間　０分が１０分より左側にずらす
+                        op = (Col * cnt1) + (18 + 5) '次の目盛時間　０分が１０分より左側にずらす
                     End If
 
                 ElseIf kei < 1000 Then   '１０００分（16時間半）以上になったら
-                    op = (66 * cnt1) + (17 + 3)
+                    op = (Col * cnt1) + (17 + 3)
                 End If
                 mGrp.DrawString(CSng((cnt1 * CmbNo) / 10), fnt, brs, op, 6)  '20020722
                 cnt1 = cnt1 + 1
@@ -209,22 +209,22 @@ Partial Public Class FmChart
                         kei2 = CStr(CSng((cnt1 * CmbNo) / 10))
                         moji = kei2.Length
                         If moji > 1 Then
-                            op = (66 * cnt1) + (18 + 5) '次の目盛時間　１００分が９９より左側にずらす
+                            op = (Col * cnt1) + (18 + 5) '次の目盛時間　１００分が９９より左側にずらす
                         Else
-                            op = (66 * cnt1) + (22 + 4)
+                            op = (Col * cnt1) + (22 + 4)
                         End If
 
                     ElseIf kei < 100 Then   '100分以上になったら
                         kei2 = CStr(CSng((cnt1 * CmbNo) / 10))
                         moji = kei2.Length
                         If moji > 2 Then
-                            op = (66 * cnt1) + (14 + 5) '次の目盛時間　１００分が９９より左側にずらす
+                            op = (Col * cnt1) + (14 + 5) '次の目盛時間　１００分が９９より左側にずらす
                         Else
-                            op = (66 * cnt1) + (18 + 5) '次の目盛時間　０分が１０分より左側にずらす
+                            op = (Col * cnt1) + (18 + 5) '次の目盛時間　０分が１０分より左側にずらす
                         End If
 
                     ElseIf kei < 1000 Then
-                        op = (66 * cnt1) + (17 + 3)
+                        op = (Col * cnt1) + (17 + 3)
                     End If
                     mGrp.DrawString(CSng((cnt1 * CmbNo) / 10), fnt, brs, op, 6)
                 Next
@@ -238,22 +238,22 @@ Partial Public Class FmChart
                         kei2 = CStr(CSng((cnt1 * CmbNo) / 10))
                         moji = kei2.Length
                         If moji > 1 Then
-                            op = (66 * cnt1) + (18 + 5) '次の目盛時間　１００分が９９より左側にずらす
+                            op = (Col * cnt1) + (18 + 5) '次の目盛時間　１００分が９９より左側にずらす
                         Else
-                            op = (66 * cnt1) + (22 + 4)
+                            op = (Col * cnt1) + (22 + 4)
                         End If
 
                     ElseIf kei < 100 Then   '100分以上になったら
                         kei2 = CStr(CSng((cnt1 * CmbNo) / 10))
                         moji = kei2.Length
                         If moji > 2 Then
-                            op = (66 * cnt1) + (14 + 5) '次の目盛時間　１００分が９９より左側にずらす
+                            op = (Col * cnt1) + (14 + 5) '次の目盛時間　１００分が９９より左側にずらす
                         Else
-                            op = (66 * cnt1) + (18 + 5) '次の目盛時間　０分が１０分より左側にずらす
+                            op = (Col * cnt1) + (18 + 5) '次の目盛時間　０分が１０分より左側にずらす
                         End If
 
                     ElseIf kei < 1000 Then
-                        op = (66 * cnt1) + (17 + 3)
+                        op = (Col * cnt1) + (17 + 3)
                     End If
                     mGrp.DrawString(CSng((cnt1 * CmbNo) / 10), fnt, brs, op, 6)
                     cnt1 = cnt1 + 1
@@ -272,21 +272,21 @@ Partial Public Class FmChart
                     kei2 = CStr(CSng((cnt1 * CmbNo) / 10))
                     moji = kei2.Length
                     If moji > 1 Then
-                        op = (66 * cnt1) + (18 + 5)
+                        op = (Col * cnt1) + (18 + 5)
                     Else
-                        op = (66 * cnt1) + (22 + 4)
+                        op = (Col * cnt1) + (22 + 4)
                     End If
                 ElseIf kei < 100 Then
-                    op = (66 * cnt1) + (19 + 4)
+                    op = (Col * cnt1) + (19 + 4)
 
                 ElseIf kei < 1000 Then
-                    op = (66 * cnt1) + (18 + 2)
+                    op = (Col * cnt1) + (18 + 2)
 
                 ElseIf kei < 10000 Then
-                    op = (66 * cnt1) + (18 + 0)
+                    op = (Col * cnt1) + (18 + 0)
 
                 Else
-                    op = (66 * cnt1) + (15 + 0)  '10000
+                    op = (Col * cnt1) + (15 + 0)  '10000
                 End If
 
                 mGrp.DrawString(CSng((cnt1 * CmbNo) / 10), fnt, brs, op, 6)
@@ -505,7 +505,6 @@ Partial Public Class FmChart
     End Sub
     Private Sub cumu_data()
 
-        Dim cnt As Integer = 0
 
         ' reRefGraph, chkData and a left click all clear gCommInitFlag first, so from them this
         ' block always runs.
@@ -720,14 +719,14 @@ Partial Public Class FmChart
             With TempDataGraph(0)
 
                 .cls_pic(0)
-                .reInitial(30, 13, ChartRight, 66, CInt(cbar + amari), 11, CmbTime.Text)
+                .reInitial(ChartLeft, ChartHeight, ChartRight, Col, CInt(cbar + amari), 11, CmbTime.Text)
 
             End With
 
             With EventGraph(0)
                 .cls_pic(0)
 
-                .reInitial(30, 13, ChartRight, 66, CInt(cbar + amari), 5, CmbTime.Text)
+                .reInitial(ChartLeft, ChartHeight, ChartRight, Col, CInt(cbar + amari), 5, CmbTime.Text)
 
             End With
 
@@ -844,7 +843,7 @@ Partial Public Class FmChart
         Dim strTime() As String = {"0", "0"}
         Dim xke As Double, xtime As Integer, xjim As Integer, xjik As Integer
 
-        Dim m_xs As Double = 30
+        Dim m_xs As Double = ChartLeft
         Dim m_x As Single = CSng(m_xs)
         ' Y is 373 minus value times TmpDrPo, so 0 plots at 373 and 1000 at 73. Larger values move
         ' up the picture.
@@ -872,10 +871,10 @@ Partial Public Class FmChart
                     ' whole. Example: scale 100 gives xke = 66 / 10 = 6.6 pixels per unit.
                     If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
 
-                        xke = 66 / (CmbTime.Text / 10)
+                        xke = Col / (CmbTime.Text / 10)
 
                     Else
-                        xke = 66 / CInt(CmbTime.Text / 10)
+                        xke = Col / CInt(CmbTime.Text / 10)
                     End If
 
                     TimPo(xjim) = (xjik / 60) * xke
@@ -903,7 +902,7 @@ Partial Public Class FmChart
 
         Dim xke As Double
 
-        Dim m_xs As Integer = 30
+        Dim m_xs As Integer = ChartLeft
         Dim m_x, m_y As Single
 
 
@@ -920,11 +919,11 @@ Partial Public Class FmChart
 
         If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
 
-            xke = 66 / (CmbTime.Text / 10)
+            xke = Col / (CmbTime.Text / 10)
 
         Else
 
-            xke = 66 / CInt(CmbTime.Text / 10)
+            xke = Col / CInt(CmbTime.Text / 10)
         End If
 
         ' x is 30 plus (gPVTime + CountTi) / 3600 ticks of xke pixels. Example: gPVTime 7200,
@@ -945,7 +944,7 @@ Partial Public Class FmChart
         Dim m_x, m_y As Single
 
 
-        Dim m_xs As Integer = 30
+        Dim m_xs As Integer = ChartLeft
         Dim kztemp As Short
 
         kztemp = 0
@@ -968,11 +967,11 @@ Partial Public Class FmChart
 
             If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
 
-                xke = 66 / (CmbTime.Text / 10)
+                xke = Col / (CmbTime.Text / 10)
 
             Else
 
-                xke = 66 / CInt(CmbTime.Text / 10)
+                xke = Col / CInt(CmbTime.Text / 10)
             End If
 
             m_x = m_xs + (((gPVTime(glCount) + kztemp) / 60 / 60) * xke)

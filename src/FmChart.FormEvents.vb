@@ -14,27 +14,27 @@ Partial Public Class FmChart
 
     'Graph上の数字
 
-    Private TmpPo(100) As Single
+    Private TmpPo(RowMax) As Single
 
-    Public TimPo(100) As Double
+    Public TimPo(RowMax) As Double
 
-    Private VacOn(100) As Single
-    Private VacOff(100) As Single
+    Private VacOn(RowMax) As Single
+    Private VacOff(RowMax) As Single
 
-    Private RelOn(100) As Single
-    Private RelOff(100) As Single
+    Private RelOn(RowMax) As Single
+    Private RelOff(RowMax) As Single
 
-    Private Gs1On(100) As Single
-    Private Gs1Off(100) As Single
+    Private Gs1On(RowMax) As Single
+    Private Gs1Off(RowMax) As Single
 
-    Private Gs2On(100) As Single
-    Private Gs2Off(100) As Single
+    Private Gs2On(RowMax) As Single
+    Private Gs2Off(RowMax) As Single
 
-    Private Ev1On(100) As Single
-    Private Ev1Off(100) As Single
+    Private Ev1On(RowMax) As Single
+    Private Ev1Off(RowMax) As Single
 
-    Private Ev2On(100) As Single
-    Private Ev2Off(100) As Single
+    Private Ev2On(RowMax) As Single
+    Private Ev2Off(RowMax) As Single
 
     'graph Time
 
@@ -56,7 +56,7 @@ Partial Public Class FmChart
         ReDim GraphicModule.gPVTime(MAX_MEMORY)
         ReDim GraphicModule.gGraphYVaccum(MAX_MEMORY)
         ' Second dimension 0..5 gives six event slots per sample.
-        ReDim GraphicModule.goEvent(MAX_MEMORY, 5)
+        ReDim GraphicModule.goEvent(MAX_MEMORY, KINDMAX)
         ReDim GraphicModule.stEventData(200, 6)
         ReDim TempDataGraph(3)
         Dim c As Integer
@@ -64,7 +64,7 @@ Partial Public Class FmChart
         Call cumu_data()
         Dim timvs As Long
         ' Integer division truncates to whole minutes, e.g. 5000 seconds gives 83.
-        timvs = CLng(GraphicModule.gTotalSecond \ 60)
+        timvs = GraphicModule.gTotalSecond \ 60
         Call CmbT_Item(timvs)
         ' TimSB must run before the graph loops, because initial_set reads CmbTime.Text.
         Call TimSB()    'タイムスクロールバー大きさ設定
@@ -74,7 +74,7 @@ Partial Public Class FmChart
             TempDataGraph(c) = New ChartClass
             TempDataGraph(c).initialize(upPic)  'グラフの背景設定
             ' Indices 0 to 2 are then tagged set temperature, process temperature and vacuum.
-            TempDataGraph(c).initial_set(30, 13, ChartRight, 66, totalh, 11, CmbTime.Text)
+            TempDataGraph(c).initial_set(ChartLeft, ChartHeight, ChartRight, Col, totalh, 11, CmbTime.Text)
         Next
         TempDataGraph(0).pChartKinds = ChartClass.eGraphKinds.e設定温度
         TempDataGraph(1).pChartKinds = ChartClass.eGraphKinds.eプロセス温度
@@ -82,13 +82,13 @@ Partial Public Class FmChart
 
 
         '-------------------------------------------------------------------------------
-        ReDim EventGraph(6)
+        ReDim EventGraph(ENDOCLASS)
         ' Seven event graphs are drawn on LowPic, with 5 in the slot where the temperature graphs
         ' pass 11.
-        For c = 0 To 6
+        For c = 0 To ENDOCLASS
             EventGraph(c) = New EventClass
             EventGraph(c).initialize(LowPic)  'グラフの背景設定
-            EventGraph(c).initial_set(30, 13, ChartRight, 66, totalh, 5, CmbTime.Text)
+            EventGraph(c).initial_set(ChartLeft, ChartHeight, ChartRight, Col, totalh, 5, CmbTime.Text)
         Next
 
         If Module1.SSTflg = False Then
@@ -113,7 +113,7 @@ Partial Public Class FmChart
 
         cmbBoxNoFoucus()
 
-        ' mFlag is set on every activation and is not cleared in the code shown.
+        ' mFlag is set on every activation; FmChart_Closing clears it when the form closes.
         mFlag = True
 
         ' While the chart is active, the graph file and furnace menus replace the file, edit,
@@ -329,7 +329,7 @@ Partial Public Class FmChart
         Dim timvs As Long
         ' Same order as in the constructor: load the data, then size the time combo from its
         ' length in minutes.
-        timvs = CLng(GraphicModule.gTotalSecond \ 60)
+        timvs = GraphicModule.gTotalSecond \ 60
         Call CmbT_Item(timvs)
 
 

@@ -29,7 +29,7 @@ Partial Public Class FmChart
 		Dim preOffFlg As Boolean = False
 		
 		Dim stPosX As Double '描画位置スタート
-		stPosX = 30
+		stPosX = ChartLeft
 		Dim PVcount4ns As Integer = 0
 		Dim Gcount4ns As Integer = 0
 		
@@ -68,9 +68,9 @@ Partial Public Class FmChart
 					' Scales 5, 2 and 1 need real division: CInt(5 / 10) is 0, and 66 / 0 would
 					' give Infinity. Scale "5" gives 132. Other scales round the quotient first,
 					' so "30" gives 66 / 3 = 22. Non-numeric text throws here.
-					time4m = 66 / (CmbTime.Text / 10)
+					time4m = Col / (CmbTime.Text / 10)
 				Else
-					time4m = 66 / CInt(CmbTime.Text / 10)
+					time4m = Col / CInt(CmbTime.Text / 10)
 				End If
 				
 				' Consume a carry from an earlier row before this row can set a new one. The carry
@@ -123,8 +123,8 @@ Partial Public Class FmChart
 				
 				' Minutes / 60 * time4m gives dots. The 6000 sentinel lands past the row, so no
 				' edge shows.
-				Gs2On(i) = CDbl(iTmingS2 / 60 * time4m)
-				Gs2Off(i) = CDbl(iTmingG2 / 60 * time4m)
+				Gs2On(i) = iTmingS2 / 60 * time4m
+				Gs2Off(i) = iTmingG2 / 60 * time4m
 				
 				If preOnFlg = True Then
 					If iTmingG2 > 0 Then
@@ -144,7 +144,7 @@ Partial Public Class FmChart
 				
 				' All On/Off bars go through EventGraph(0). Each event has its own lane: 111-125
 				' here, 141-155 for E1 and 171-185 for E2.
-				EventGraph(0).ChartOnPic(i, stPosX, Gs2On(i), Gs2Off(i), 111, 125, _
+				EventGraph(0).ChartOnPic(i, stPosX, Gs2On(i), Gs2Off(i), Gs2N, Gs2F, _
 				CSng(TimPo(i)), timingP4ns, timingG4ns, preOnFlg, preOffFlg, time4m) 'Levelより2分前との値より取得
 				' Rows sit side by side from x = 30, each TimPo(i) wide. The offsets are cleared
 				' so a carried edge affects one row only.
@@ -161,23 +161,23 @@ Partial Public Class FmChart
 	Public Sub Graph_G2Onten2()
 		
 		Dim time4m As Double '4分で何ドット
-		Dim us As Integer = 30
+		Dim us As Integer = ChartLeft
 		Dim stposy4 As Single
 		Try
 			'ｶﾚﾝﾄﾄｷのｺｲﾝNo.４
 			If goEvent(g_ptx, 3) = 0 Then
 				' With g_ptx = 0 an extra point is drawn at the chart's left edge, x = us = 30.
-				If g_ptx = 0 Then EventGraph(4).DrawLogicLine(us, 125, Color.Red, 4)
-				stposy4 = 125
+				If g_ptx = 0 Then EventGraph(4).DrawLogicLine(us, Gs2F, Color.Red, 4)
+				stposy4 = Gs2F
 			ElseIf goEvent(g_ptx, 3) = 1 Then
-				If g_ptx = 0 Then EventGraph(4).DrawLogicLine(us, 111, Color.Red, 4)
-				stposy4 = 111
+				If g_ptx = 0 Then EventGraph(4).DrawLogicLine(us, Gs2N, Color.Red, 4)
+				stposy4 = Gs2N
 			End If
 			
 			If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-				time4m = 66 / (CmbTime.Text / 10)
+				time4m = Col / (CmbTime.Text / 10)
 			Else
-				time4m = 66 / CInt(CmbTime.Text / 10)
+				time4m = Col / CInt(CmbTime.Text / 10)
 			End If
 			
 			' Time plus CountEv is divided by 3600 and then scaled by time4m.
@@ -191,7 +191,7 @@ Partial Public Class FmChart
 		
 		Dim time4m As Double '4分で何ドット
 		Dim i As Long
-		Dim us As Integer = 30
+		Dim us As Integer = ChartLeft
 		Dim itenm As Short
 		Dim stposy4 As Single
 		Try
@@ -207,17 +207,17 @@ Partial Public Class FmChart
 				If goEvent(i, 3) = 0 Then
 					' Any goEvent value other than 0 or 1 keeps the lane y from the previous
 					' point.
-					If i = 0 Then EventGraph(4).DrawLogicLine2(us, 125, Color.Red, 4)
-					stposy4 = 125
+					If i = 0 Then EventGraph(4).DrawLogicLine2(us, Gs2F, Color.Red, 4)
+					stposy4 = Gs2F
 				ElseIf goEvent(i, 3) = 1 Then
-					If i = 0 Then EventGraph(4).DrawLogicLine2(us, 111, Color.Red, 4)
-					stposy4 = 111
+					If i = 0 Then EventGraph(4).DrawLogicLine2(us, Gs2N, Color.Red, 4)
+					stposy4 = Gs2N
 				End If
 				
 				If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-					time4m = 66 / (CmbTime.Text / 10)
+					time4m = Col / (CmbTime.Text / 10)
 				Else
-					time4m = 66 / CInt(CmbTime.Text / 10)
+					time4m = Col / CInt(CmbTime.Text / 10)
 				End If
 				
 				EventGraph(4).DrawLogicLine2(us + ((gPVTime(i) + itenm) / 60 / 60 * time4m), stposy4, Color.Red, 4)
@@ -243,7 +243,7 @@ Partial Public Class FmChart
 		Dim preOffFlg As Boolean = False
 		
 		Dim stPosX As Double '描画位置スタート
-		stPosX = 30
+		stPosX = ChartLeft
 		Dim PVcount4ns As Integer = 0
 		Dim Gcount4ns As Integer = 0
 		
@@ -276,9 +276,9 @@ Partial Public Class FmChart
 				End If
 				
 				If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-					time4m = 66 / (CmbTime.Text / 10)
+					time4m = Col / (CmbTime.Text / 10)
 				Else
-					time4m = 66 / CInt(CmbTime.Text / 10)
+					time4m = Col / CInt(CmbTime.Text / 10)
 				End If
 				
 				
@@ -325,8 +325,8 @@ Partial Public Class FmChart
 					End If
 				End If
 				
-				Ev1On(i) = CDbl(iTmingS2 / 60 * time4m)
-				Ev1Off(i) = CDbl(iTmingG2 / 60 * time4m)
+				Ev1On(i) = iTmingS2 / 60 * time4m
+				Ev1Off(i) = iTmingG2 / 60 * time4m
 				
 				If preOnFlg = True Then
 					If iTmingG2 > 0 Then
@@ -344,7 +344,7 @@ Partial Public Class FmChart
 					End If
 				End If
 				
-				EventGraph(0).ChartOnPic(i, stPosX, Ev1On(i), Ev1Off(i), 141, 155, _
+				EventGraph(0).ChartOnPic(i, stPosX, Ev1On(i), Ev1Off(i), Ev1N, Ev1F, _
 				CSng(TimPo(i)), timingP4ns, timingG4ns, preOnFlg, preOffFlg, time4m) 'Levelより2分前との値より取得
 				stPosX = stPosX + CSng(TimPo(i))
 				timingP4ns = 0
@@ -359,22 +359,22 @@ Partial Public Class FmChart
 	Public Sub Graph_E1Onten2()
 		
 		Dim time4m As Double '4分で何ドット
-		Dim us As Integer = 30
+		Dim us As Integer = ChartLeft
 		Dim stposy4 As Single
 		Try
 			'ｶﾚﾝﾄﾄｷのｺｲﾝNo.5-1
 			If goEvent(g_ptx, 4) = 0 Then
-				If g_ptx = 0 Then EventGraph(5).DrawLogicLine(us, 155, Color.Red, 5)
-				stposy4 = 155
+				If g_ptx = 0 Then EventGraph(5).DrawLogicLine(us, Ev1F, Color.Red, 5)
+				stposy4 = Ev1F
 			ElseIf goEvent(g_ptx, 4) = 1 Then
-				If g_ptx = 0 Then EventGraph(5).DrawLogicLine(us, 141, Color.Red, 5)
-				stposy4 = 141
+				If g_ptx = 0 Then EventGraph(5).DrawLogicLine(us, Ev1N, Color.Red, 5)
+				stposy4 = Ev1N
 			End If
 			
 			If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-				time4m = 66 / (CmbTime.Text / 10)
+				time4m = Col / (CmbTime.Text / 10)
 			Else
-				time4m = 66 / CInt(CmbTime.Text / 10)
+				time4m = Col / CInt(CmbTime.Text / 10)
 			End If
 			
 			EventGraph(5).DrawLogicLine(us + ((gPVTime(g_ptx) + CountEv) / 60 / 60 * time4m), stposy4, Color.Red, 5)
@@ -387,7 +387,7 @@ Partial Public Class FmChart
 		
 		Dim time4m As Double '4分で何ドット
 		Dim i As Long
-		Dim us As Integer = 30
+		Dim us As Integer = ChartLeft
 		Dim itenm As Short
 		Dim stposy4 As Single
 		Try
@@ -400,17 +400,17 @@ Partial Public Class FmChart
 				End If
 				'ｶﾚﾝﾄﾄｷのｺｲﾝNo.4-1
 				If goEvent(i, 4) = 0 Then
-					If i = 0 Then EventGraph(5).DrawLogicLine2(us, 155, Color.Red, 5)
-					stposy4 = 155
+					If i = 0 Then EventGraph(5).DrawLogicLine2(us, Ev1F, Color.Red, 5)
+					stposy4 = Ev1F
 				ElseIf goEvent(i, 4) = 1 Then
-					If i = 0 Then EventGraph(5).DrawLogicLine2(us, 141, Color.Red, 5)
-					stposy4 = 141
+					If i = 0 Then EventGraph(5).DrawLogicLine2(us, Ev1N, Color.Red, 5)
+					stposy4 = Ev1N
 				End If
 				
 				If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-					time4m = 66 / (CmbTime.Text / 10)
+					time4m = Col / (CmbTime.Text / 10)
 				Else
-					time4m = 66 / CInt(CmbTime.Text / 10)
+					time4m = Col / CInt(CmbTime.Text / 10)
 				End If
 				
 				EventGraph(5).DrawLogicLine2(us + ((gPVTime(i) + itenm) / 60 / 60 * time4m), stposy4, Color.Red, 5)
@@ -437,7 +437,7 @@ Partial Public Class FmChart
 		Dim preOffFlg As Boolean = False
 		
 		Dim stPosX As Double '描画位置スタート
-		stPosX = 30
+		stPosX = ChartLeft
 		Dim PVcount4ns As Integer = 0
 		Dim Gcount4ns As Integer = 0
 		
@@ -470,9 +470,9 @@ Partial Public Class FmChart
 				End If
 				
 				If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-					time4m = 66 / (CmbTime.Text / 10)
+					time4m = Col / (CmbTime.Text / 10)
 				Else
-					time4m = 66 / CInt(CmbTime.Text / 10)
+					time4m = Col / CInt(CmbTime.Text / 10)
 				End If
 				
 				
@@ -518,8 +518,8 @@ Partial Public Class FmChart
 					End If
 				End If
 				
-				Ev2On(i) = CDbl(iTmingS2 / 60 * time4m)
-				Ev2Off(i) = CDbl(iTmingG2 / 60 * time4m)
+				Ev2On(i) = iTmingS2 / 60 * time4m
+				Ev2Off(i) = iTmingG2 / 60 * time4m
 				
 				If preOnFlg = True Then
 					If iTmingG2 > 0 Then
@@ -537,7 +537,7 @@ Partial Public Class FmChart
 					End If
 				End If
 				
-				EventGraph(0).ChartOnPic(i, stPosX, Ev2On(i), Ev2Off(i), 171, 185, _
+				EventGraph(0).ChartOnPic(i, stPosX, Ev2On(i), Ev2Off(i), Ev2N, Ev2F, _
 				CSng(TimPo(i)), timingP4ns, timingG4ns, preOnFlg, preOffFlg, time4m) 'Levelより2分前との値より取得
 				stPosX = stPosX + CSng(TimPo(i))
 				timingP4ns = 0
@@ -552,22 +552,22 @@ Partial Public Class FmChart
 	Public Sub Graph_E2Onten2()
 		
 		Dim time4m As Double '4分で何ドット
-		Dim us As Integer = 30
+		Dim us As Integer = ChartLeft
 		Dim stposy4 As Single
 		Try
 			'ｶﾚﾝﾄﾄｷのｺｲﾝNo.5-2
 			If goEvent(g_ptx, 5) = 0 Then
-				If g_ptx = 0 Then EventGraph(6).DrawLogicLine(us, 185, Color.Red, 6)
-				stposy4 = 185
+				If g_ptx = 0 Then EventGraph(6).DrawLogicLine(us, Ev2F, Color.Red, 6)
+				stposy4 = Ev2F
 			ElseIf goEvent(g_ptx, 5) = 1 Then
-				If g_ptx = 0 Then EventGraph(6).DrawLogicLine(us, 171, Color.Red, 6)
-				stposy4 = 171
+				If g_ptx = 0 Then EventGraph(6).DrawLogicLine(us, Ev2N, Color.Red, 6)
+				stposy4 = Ev2N
 			End If
 			
 			If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-				time4m = 66 / (CmbTime.Text / 10)
+				time4m = Col / (CmbTime.Text / 10)
 			Else
-				time4m = 66 / CInt(CmbTime.Text / 10)
+				time4m = Col / CInt(CmbTime.Text / 10)
 			End If
 			
 			EventGraph(6).DrawLogicLine(us + ((gPVTime(g_ptx) + CountEv) / 60 / 60 * time4m), stposy4, Color.Red, 6)
@@ -580,7 +580,7 @@ Partial Public Class FmChart
 		
 		Dim time4m As Double '4分で何ドット
 		Dim i As Long
-		Dim us As Integer = 30
+		Dim us As Integer = ChartLeft
 		Dim itenm As Short
 		Dim stposy4 As Single
 		Try
@@ -592,17 +592,17 @@ Partial Public Class FmChart
 				End If
 				'ｶﾚﾝﾄﾄｷのｺｲﾝNo.5-2
 				If goEvent(i, 5) = 0 Then
-					If i = 0 Then EventGraph(6).DrawLogicLine2(us, 185, Color.Red, 6)
-					stposy4 = 185
+					If i = 0 Then EventGraph(6).DrawLogicLine2(us, Ev2F, Color.Red, 6)
+					stposy4 = Ev2F
 				ElseIf goEvent(i, 5) = 1 Then
-					If i = 0 Then EventGraph(6).DrawLogicLine2(us, 171, Color.Red, 6)
-					stposy4 = 171
+					If i = 0 Then EventGraph(6).DrawLogicLine2(us, Ev2N, Color.Red, 6)
+					stposy4 = Ev2N
 				End If
 				
 				If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-					time4m = 66 / (CmbTime.Text / 10)
+					time4m = Col / (CmbTime.Text / 10)
 				Else
-					time4m = 66 / CInt(CmbTime.Text / 10)
+					time4m = Col / CInt(CmbTime.Text / 10)
 				End If
 				
 				EventGraph(6).DrawLogicLine2(us + ((gPVTime(i) + itenm) / 60 / 60 * time4m), stposy4, Color.Red, 6)
@@ -617,14 +617,14 @@ Partial Public Class FmChart
 		' loops in Graph_Reset.
 		Dim i As Integer
 		For i = 0 To 2
-			TempDataGraph(i).reInitial(30, 13, ChartRight, 66, totalh, 11, CmbTime.Text)
+			TempDataGraph(i).reInitial(ChartLeft, ChartHeight, ChartRight, Col, totalh, 11, CmbTime.Text)
 		Next
 	End Sub
 	
 	Private Sub Low_reScale()
 		Dim i As Integer
-		For i = 0 To 6
-			EventGraph(i).reInitial(30, 13, ChartRight, 66, totalh, 5, CmbTime.Text)
+		For i = 0 To ENDOCLASS
+			EventGraph(i).reInitial(ChartLeft, ChartHeight, ChartRight, Col, totalh, 5, CmbTime.Text)
 		Next
 	End Sub
 	
@@ -647,12 +647,12 @@ Partial Public Class FmChart
 			
 			For i = 0 To 2
 				TempDataGraph(i).initialize(upPic)
-				TempDataGraph(i).initial_set(30, 13, ChartRight, 66, totalh, 11, CmbTime.Text)
+				TempDataGraph(i).initial_set(ChartLeft, ChartHeight, ChartRight, Col, totalh, 11, CmbTime.Text)
 			Next
 			
-			For i = 0 To 6
+			For i = 0 To ENDOCLASS
 				EventGraph(i).initialize(LowPic)
-				EventGraph(i).initial_set(30, 13, ChartRight, 66, totalh, 5, CmbTime.Text)
+				EventGraph(i).initial_set(ChartLeft, ChartHeight, ChartRight, Col, totalh, 5, CmbTime.Text)
 			Next
 			
 		End If

@@ -817,11 +817,11 @@ Partial Public Class FmChart
         ' This is totalh / chartMode whole steps at 660 pixels each, plus 55. For scale 10 and 40
         ' h: 40 × 66 / 1 + 55 = 2,695. CSng makes the division floating-point, and CInt rounds the
         ' result to a whole pixel.
-        t = CInt(totalh * 66 / CSng(chartMode / 10) + 55)
+        t = CInt(totalh * Col / CSng(chartMode / 10) + So)
 
         ' Below 660 pixels all three panels take P1 instead, so the three panels always share one
         ' width.
-        If t < 660 Then
+        If t < Page Then
             upPic.Width = P1
             PicMid.Width = P1
             LowPic.Width = P1
@@ -832,9 +832,9 @@ Partial Public Class FmChart
         End If
         ' The plotting area ends 25 pixels before the panel edge (30 instead of 55). Below 660, P2
         ' applies instead.
-        t = CInt(totalh * 66 / CSng(chartMode / 10) + 30)
+        t = CInt(totalh * Col / CSng(chartMode / 10) + 30)
 
-        If t < 660 Then
+        If t < Page Then
             ChartRight = P2
         Else
             ChartRight = t

@@ -9,7 +9,7 @@ Partial Public Class FmChart
     ''' </summary>
     Sub Graph_ten3()
         Dim x As Double
-        Dim xBase As Integer = 30
+        Dim xBase As Integer = ChartLeft
         Dim G1 As Single
         Dim G2 As Single
 
@@ -25,12 +25,12 @@ Partial Public Class FmChart
         ' which would make the divisor zero. The result is pixels per hour: "1" gives 660, "2"
         ' gives 330, "5" gives 132 and "10" gives 66.
         If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-            x = 66 / (CmbTime.Text / 10)
+            x = Col / (CmbTime.Text / 10)
 
         Else
             ' For longer ranges the tenth is rounded to a whole number first, so "24" uses 2 and
             ' gives 33 pixels per hour, the same as "20".
-            x = 66 / CInt(CmbTime.Text / 10)
+            x = Col / CInt(CmbTime.Text / 10)
         End If
         ' gPVTime plus the 0 to 55 offset is in seconds, and dividing by 3600 gives hours. Example
         ' at range "10": 1800 s plus 0 gives x = 30 + 0.5 * 66 = 63.
@@ -50,7 +50,7 @@ Partial Public Class FmChart
     ''' </summary>
     Sub Graph_ten3_2()
         Dim x As Double
-        Dim xBase As Integer = 30
+        Dim xBase As Integer = ChartLeft
         Dim G1 As Single
         Dim G2 As Single
         Dim CountTime As Short = 0
@@ -68,10 +68,10 @@ Partial Public Class FmChart
             End If
 
             If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-                x = 66 / (CmbTime.Text / 10)
+                x = Col / (CmbTime.Text / 10)
 
             Else
-                x = 66 / CInt(CmbTime.Text / 10)
+                x = Col / CInt(CmbTime.Text / 10)
             End If
             G1 = xBase + ((gPVTime(I) + CountTime) / 60 / 60) * x
             If gGraphYVaccum(I) < 3001 Then
@@ -109,7 +109,7 @@ Partial Public Class FmChart
         Dim isOnLadd As Boolean = False
         Dim isOnread As Boolean = False
 
-        xBase = 30
+        xBase = ChartLeft
         xVDurOn = 0
         xVDurOff = 0
         ' An exception ends the loop with no message, and the rows after the failing one stay
@@ -146,9 +146,9 @@ Partial Public Class FmChart
                 End If
 
                 If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-                    VPe = 66 / (CmbTime.Text / 10)
+                    VPe = Col / (CmbTime.Text / 10)
                 Else
-                    VPe = 66 / CInt(CmbTime.Text / 10)
+                    VPe = Col / CInt(CmbTime.Text / 10)
                 End If
 
                 ' A time that ran past an earlier row is carried here. It is reduced by each
@@ -233,7 +233,7 @@ Partial Public Class FmChart
                 End If
                 ' 21 and 35 are the on and off levels of the vacuum band. The relay uses 51/65 and
                 ' gas uses 81/95.
-                EventGraph(0).ChartOnPic(I, xBase, VacOn(I), VacOff(I), 21, 35, TimPo(I), vTimPrint, vTimPrint2, isOnLadd, isOnread, VPe)
+                EventGraph(0).ChartOnPic(I, xBase, VacOn(I), VacOff(I), VacN, VacF, TimPo(I), vTimPrint, vTimPrint2, isOnLadd, isOnread, VPe)
                 ' Rows sit end to end, so the next row starts where this one ends.
                 xBase = xBase + CSng(TimPo(I))
                 ' Carried offsets apply only to the row that used them.
@@ -255,7 +255,7 @@ Partial Public Class FmChart
     Sub Graph_VOnten2()
 
         Dim x As Double
-        Dim xBase As Integer = 30
+        Dim xBase As Integer = ChartLeft
         Dim G1 As Single
         Dim G2 As Single
 
@@ -263,24 +263,24 @@ Partial Public Class FmChart
             If goEvent(g_ptx, 0) = 0 Then
                 If g_ptx = 0 Then
                     G1 = xBase
-                    G2 = 35
+                    G2 = VacF
                     EventGraph(1).DrawLogicLine(G1, G2, Color.Red, 1)
                 End If
-                G2 = 35
+                G2 = VacF
 
             ElseIf goEvent(g_ptx, 0) = 1 Then
                 If g_ptx = 0 Then
                     G1 = xBase
-                    G2 = 21
+                    G2 = VacN
                     EventGraph(1).DrawLogicLine(G1, G2, Color.Red, 1)
                 End If
-                G2 = 21
+                G2 = VacN
             End If
             If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-                x = 66 / (CmbTime.Text / 10)
+                x = Col / (CmbTime.Text / 10)
 
             Else
-                x = 66 / CInt(CmbTime.Text / 10)
+                x = Col / CInt(CmbTime.Text / 10)
             End If
             G1 = xBase + ((gPVTime(g_ptx) + CountEv) / 60 / 60) * x
             EventGraph(1).DrawLogicLine(G1, G2, Color.Red, 1)
@@ -296,7 +296,7 @@ Partial Public Class FmChart
     Sub Graph_VOnten2_2()
 
         Dim x As Double
-        Dim xBase As Integer = 30
+        Dim xBase As Integer = ChartLeft
         Dim G1 As Single
         Dim G2 As Single
         Dim CountTime As Short
@@ -311,24 +311,24 @@ Partial Public Class FmChart
                 If goEvent(I, 0) = 0 Then
                     If I = 0 Then
                         G1 = xBase
-                        G2 = 35
+                        G2 = VacF
                         EventGraph(1).DrawLogicLine2(G1, G2, Color.Red, 1)
                     End If
-                    G2 = 35
+                    G2 = VacF
 
                 ElseIf goEvent(I, 0) = 1 Then
                     If I = 0 Then
                         G1 = xBase
-                        G2 = 21
+                        G2 = VacN
                         EventGraph(1).DrawLogicLine2(G1, G2, Color.Red, 1)
                     End If
-                    G2 = 21
+                    G2 = VacN
                 End If
                 If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-                    x = 66 / (CmbTime.Text / 10)
+                    x = Col / (CmbTime.Text / 10)
 
                 Else
-                    x = 66 / CInt(CmbTime.Text / 10)
+                    x = Col / CInt(CmbTime.Text / 10)
                 End If
                 G1 = xBase + ((gPVTime(I) + CountTime) / 60 / 60) * x
                 EventGraph(1).DrawLogicLine2(G1, G2, Color.Red, 1)
@@ -379,7 +379,7 @@ Partial Public Class FmChart
         Dim isOnLadd As Boolean = False
         Dim isOnread As Boolean = False
 
-        xBase = 30
+        xBase = ChartLeft
         xVDurOn = 0
         xVDurOff = 0
         Try
@@ -411,9 +411,9 @@ Partial Public Class FmChart
                 End If
 
                 If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-                    VPe = 66 / (CmbTime.Text / 10)
+                    VPe = Col / (CmbTime.Text / 10)
                 Else
-                    VPe = 66 / CInt(CmbTime.Text / 10)
+                    VPe = Col / CInt(CmbTime.Text / 10)
                 End If
 
                 If xVDurOn > 0 Then
@@ -486,7 +486,7 @@ Partial Public Class FmChart
                 Else
 
                 End If
-                EventGraph(0).ChartOnPic(I, xBase, RelOn(I), RelOff(I), 51, 65, TimPo(I), vTimPrint, vTimPrint2, isOnLadd, isOnread, VPe)
+                EventGraph(0).ChartOnPic(I, xBase, RelOn(I), RelOff(I), RelN, RelF, TimPo(I), vTimPrint, vTimPrint2, isOnLadd, isOnread, VPe)
                 xBase = xBase + CSng(TimPo(I))
                 vTimPrint = 0
                 vTimPrint2 = 0
@@ -507,7 +507,7 @@ Partial Public Class FmChart
     Sub Graph_ROnten2()
 
         Dim x As Double
-        Dim xBase As Integer = 30
+        Dim xBase As Integer = ChartLeft
         Dim G1 As Single
         Dim G2 As Single
 
@@ -515,32 +515,32 @@ Partial Public Class FmChart
             If goEvent(g_ptx, 1) = 0 Then
                 If g_ptx = 0 Then
                     G1 = xBase
-                    G2 = 65
+                    G2 = RelF
                     EventGraph(2).DrawLogicLine(G1, G2, Color.Red, 2)
                 End If
                 If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-                    x = 66 / (CmbTime.Text / 10)
+                    x = Col / (CmbTime.Text / 10)
 
                 Else
-                    x = 66 / CInt(CmbTime.Text / 10)
+                    x = Col / CInt(CmbTime.Text / 10)
                 End If
                 G1 = xBase + ((gPVTime(g_ptx) + CountEv) / 60 / 60) * x
-                G2 = 65
+                G2 = RelF
 
             ElseIf goEvent(g_ptx, 1) = 1 Then
                 If g_ptx = 0 Then
                     G1 = xBase
-                    G2 = 51
+                    G2 = RelN
                     EventGraph(2).DrawLogicLine(G1, G2, Color.Red, 2)
                 End If
                 If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-                    x = 66 / (CmbTime.Text / 10)
+                    x = Col / (CmbTime.Text / 10)
 
                 Else
-                    x = 66 / CInt(CmbTime.Text / 10)
+                    x = Col / CInt(CmbTime.Text / 10)
                 End If
                 G1 = xBase + ((gPVTime(g_ptx) + CountEv) / 60 / 60) * x
-                G2 = 51
+                G2 = RelN
             End If
 
             EventGraph(2).DrawLogicLine(G1, G2, Color.Red, 2)
@@ -553,7 +553,7 @@ Partial Public Class FmChart
     Sub Graph_ROnten2_2()
 
         Dim x As Double
-        Dim xBase As Integer = 30
+        Dim xBase As Integer = ChartLeft
         Dim G1 As Single
         Dim G2 As Single
         Dim CountTime As Short
@@ -568,24 +568,24 @@ Partial Public Class FmChart
                 If goEvent(I, 1) = 0 Then
                     If I = 0 Then
                         G1 = xBase
-                        G2 = 65
+                        G2 = RelF
                         EventGraph(2).DrawLogicLine2(G1, G2, Color.Red, 2)
                     End If
-                    G2 = 65
+                    G2 = RelF
 
                 ElseIf goEvent(I, 1) = 1 Then
                     If I = 0 Then
                         G1 = xBase
-                        G2 = 51
+                        G2 = RelN
                         EventGraph(2).DrawLogicLine2(G1, G2, Color.Red, 2)
                     End If
-                    G2 = 51
+                    G2 = RelN
                 End If
                 If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-                    x = 66 / (CmbTime.Text / 10)
+                    x = Col / (CmbTime.Text / 10)
 
                 Else
-                    x = 66 / CInt(CmbTime.Text / 10)
+                    x = Col / CInt(CmbTime.Text / 10)
                 End If
                 G1 = xBase + ((gPVTime(I) + CountTime) / 60 / 60) * x
                 EventGraph(2).DrawLogicLine2(G1, G2, Color.Red, 2)
@@ -617,7 +617,7 @@ Partial Public Class FmChart
         Dim isOnLadd As Boolean = False
         Dim isOnread As Boolean = False
 
-        xBase = 30
+        xBase = ChartLeft
         xVDurOn = 0
         xVDurOff = 0
         Try
@@ -648,9 +648,9 @@ Partial Public Class FmChart
                 End If
 
                 If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-                    VPe = 66 / (CmbTime.Text / 10)
+                    VPe = Col / (CmbTime.Text / 10)
                 Else
-                    VPe = 66 / CInt(CmbTime.Text / 10)
+                    VPe = Col / CInt(CmbTime.Text / 10)
                 End If
 
                 If xVDurOn > 0 Then
@@ -724,7 +724,7 @@ Partial Public Class FmChart
                 Else
 
                 End If
-                EventGraph(0).ChartOnPic(I, xBase, Gs1On(I), Gs1Off(I), 81, 95, TimPo(I), vTimPrint, vTimPrint2, isOnLadd, isOnread, VPe)
+                EventGraph(0).ChartOnPic(I, xBase, Gs1On(I), Gs1Off(I), Gs1N, Gs1F, TimPo(I), vTimPrint, vTimPrint2, isOnLadd, isOnread, VPe)
                 xBase = xBase + CSng(TimPo(I))
                 vTimPrint = 0
                 vTimPrint2 = 0
@@ -741,7 +741,7 @@ Partial Public Class FmChart
     Sub Graph_G1Onten2()
 
         Dim x As Double
-        Dim xBase As Integer = 30
+        Dim xBase As Integer = ChartLeft
         Dim G1 As Single
         Dim G2 As Single
 
@@ -749,26 +749,26 @@ Partial Public Class FmChart
             If goEvent(g_ptx, 2) = 0 Then
                 If g_ptx = 0 Then
                     G1 = xBase
-                    G2 = 95
+                    G2 = Gs1F
                     EventGraph(3).DrawLogicLine(G1, G2, Color.Red, 3)
                 End If
 
-                G2 = 95
+                G2 = Gs1F
 
             ElseIf goEvent(g_ptx, 2) = 1 Then
                 If g_ptx = 0 Then
                     G1 = xBase
-                    G2 = 81
+                    G2 = Gs1N
                     EventGraph(3).DrawLogicLine(G1, G2, Color.Red, 3)
                 End If
 
-                G2 = 81
+                G2 = Gs1N
             End If
             If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-                x = 66 / (CmbTime.Text / 10)
+                x = Col / (CmbTime.Text / 10)
 
             Else
-                x = 66 / CInt(CmbTime.Text / 10)
+                x = Col / CInt(CmbTime.Text / 10)
             End If
             G1 = xBase + ((gPVTime(g_ptx) + CountEv) / 60 / 60) * x
             EventGraph(3).DrawLogicLine(G1, G2, Color.Red, 3)
@@ -781,7 +781,7 @@ Partial Public Class FmChart
     Sub Graph_G1Onten2_2()
 
         Dim x As Double
-        Dim xBase As Integer = 30
+        Dim xBase As Integer = ChartLeft
         Dim G1 As Single
         Dim G2 As Single
         Dim CountTime As Short
@@ -796,26 +796,26 @@ Partial Public Class FmChart
                 If goEvent(I, 2) = 0 Then
                     If I = 0 Then
                         G1 = xBase
-                        G2 = 95
+                        G2 = Gs1F
                         EventGraph(3).DrawLogicLine2(G1, G2, Color.Red, 3)
                     End If
 
-                    G2 = 95
+                    G2 = Gs1F
 
                 ElseIf goEvent(I, 2) = 1 Then
                     If I = 0 Then
                         G1 = xBase
-                        G2 = 81
+                        G2 = Gs1N
                         EventGraph(3).DrawLogicLine2(G1, G2, Color.Red, 3)
                     End If
 
-                    G2 = 81
+                    G2 = Gs1N
                 End If
                 If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-                    x = 66 / (CmbTime.Text / 10)
+                    x = Col / (CmbTime.Text / 10)
 
                 Else
-                    x = 66 / CInt(CmbTime.Text / 10)
+                    x = Col / CInt(CmbTime.Text / 10)
                 End If
                 G1 = xBase + ((gPVTime(I) + CountTime) / 60 / 60) * x
                 EventGraph(3).DrawLogicLine2(G1, G2, Color.Red, 3)

@@ -73,24 +73,24 @@ Public Class FmChart_rec
     '------------------------------------------------------
     ' 温度点用配列変数
     '------------------------------------------------------
-    Private TmpPo(100) As Single
-    Private TimPo(100) As Double
+    Private TmpPo(RowMax) As Single
+    Private TimPo(RowMax) As Double
 
     '------------------------------------------------------
     ' ロータリーED用配列変数
     '------------------------------------------------------
-    Private VacOn(100) As Single    '圧力制御の真空
-    Private VacOff(100) As Single    '圧力制御の真空
-    Private RelOn(100) As Single
-    Private RelOff(100) As Single
-    Private Gs1On(100) As Single    '圧力制御のガス１
-    Private Gs1Off(100) As Single
-    Private Gs2On(100) As Single
-    Private Gs2Off(100) As Single
-    Private Ev1On(100) As Single
-    Private Ev1Off(100) As Single
-    Private Ev2On(100) As Single
-    Private Ev2Off(100) As Single
+    Private VacOn(RowMax) As Single    '圧力制御の真空
+    Private VacOff(RowMax) As Single    '圧力制御の真空
+    Private RelOn(RowMax) As Single
+    Private RelOff(RowMax) As Single
+    Private Gs1On(RowMax) As Single    '圧力制御のガス１
+    Private Gs1Off(RowMax) As Single
+    Private Gs2On(RowMax) As Single
+    Private Gs2Off(RowMax) As Single
+    Private Ev1On(RowMax) As Single
+    Private Ev1Off(RowMax) As Single
+    Private Ev2On(RowMax) As Single
+    Private Ev2Off(RowMax) As Single
 
     Public totalh As Integer            '温度・区分編集画面が５桁以下対応
 
