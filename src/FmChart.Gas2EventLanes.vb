@@ -15,27 +15,27 @@ Partial Public Class FmChart
 	''' </summary>
 	Public Sub Graph_G2Out()
 		Dim sGet() As String = {"0", "0"}
-		Dim sAes() As String = {"0", "0"}
-		Dim sAec() As String = {"0", "0"}
+		Dim offParts() As String = {"0", "0"}
+		Dim onParts() As String = {"0", "0"}
 		Dim tmingP As Integer '位置
-		Dim iTmingS2 As Integer
+		Dim onTime As Integer
 		
-		Dim iTmingG2 As Integer
+		Dim offTime As Integer
 		
-		Dim timingP4ns As Double = 0 'チャートスタート時
-		Dim timingG4ns As Double = 0
+		Dim carryOnDots As Double = 0 'チャートスタート時
+		Dim carryOffDots As Double = 0
 		Dim maxTime As Integer = 6000
 		Dim preOnFlg As Boolean = False
 		Dim preOffFlg As Boolean = False
 		
 		Dim stPosX As Double '描画位置スタート
 		stPosX = ChartLeft
-		Dim PVcount4ns As Integer = 0
-		Dim Gcount4ns As Integer = 0
+		Dim carryOn As Integer = 0
+		Dim carryOff As Integer = 0
 		
 		'イベントｶﾚﾝﾄﾞﾗ取得
 		Dim i As Integer
-		Dim time4m As Double '4分で何ドット
+		Dim dotsPerHour As Double '1時間で何ドット
 		
 		Try
 			'調整値変更作成
@@ -49,94 +49,94 @@ Partial Public Class FmChart
 				tmingP = CDbl(sGet(1)) + tmingP
 				
 				If mainData(i, 8) = "-" Then
-					iTmingS2 = maxTime
+					onTime = maxTime
 				Else
-					sAec = Split(mainData(i, 8), ":")
-					iTmingS2 = CInt(sAec(0)) * 60 
-					iTmingS2 = CInt(sAec(1)) + iTmingS2
+					onParts = Split(mainData(i, 8), ":")
+					onTime = CInt(onParts(0)) * 60 
+					onTime = CInt(onParts(1)) + onTime
 				End If
 				
 				If mainData(i, 9) = "-" Then
-					iTmingG2 = maxTime
+					offTime = maxTime
 				Else
-					sAes = Split(mainData(i, 9), ":")
-					iTmingG2 = CInt(sAes(0)) * 60
-					iTmingG2 = CInt(sAes(1)) + iTmingG2
+					offParts = Split(mainData(i, 9), ":")
+					offTime = CInt(offParts(0)) * 60
+					offTime = CInt(offParts(1)) + offTime
 				End If
 				
 				If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
 					' Scales 5, 2 and 1 need real division: CInt(5 / 10) is 0, and 66 / 0 would
 					' give Infinity. Scale "5" gives 132. Other scales round the quotient first,
 					' so "30" gives 66 / 3 = 22. Non-numeric text throws here.
-					time4m = Col / (CmbTime.Text / 10)
+					dotsPerHour = Col / (CmbTime.Text / 10)
 				Else
-					time4m = Col / CInt(CmbTime.Text / 10)
+					dotsPerHour = Col / CInt(CmbTime.Text / 10)
 				End If
 				
 				' Consume a carry from an earlier row before this row can set a new one. The carry
 				' shrinks by each row's tmingP until it fits, then becomes a dot offset for one
 				' row. Example: a carry of 15 with rows of 10 leaves 5, then the next row gets 5 /
-				' 60 * time4m.
-				If PVcount4ns > 0 Then
-					If PVcount4ns <= tmingP Then
-						timingP4ns = PVcount4ns / 60 * time4m
-						PVcount4ns = 0
-					ElseIf PVcount4ns > tmingP Then
-						PVcount4ns = PVcount4ns - tmingP
+				' 60 * dotsPerHour.
+				If carryOn > 0 Then
+					If carryOn <= tmingP Then
+						carryOnDots = carryOn / 60 * dotsPerHour
+						carryOn = 0
+					ElseIf carryOn > tmingP Then
+						carryOn = carryOn - tmingP
 					Else
-						PVcount4ns = 0
+						carryOn = 0
 					End If
 				End If
 				
-				If Gcount4ns > 0 Then
-					If Gcount4ns <= tmingP Then
+				If carryOff > 0 Then
+					If carryOff <= tmingP Then
 						
-						timingG4ns = Gcount4ns / 60 * time4m
-						Gcount4ns = 0
-					ElseIf Gcount4ns > tmingP Then
-						Gcount4ns = Gcount4ns - tmingP
+						carryOffDots = carryOff / 60 * dotsPerHour
+						carryOff = 0
+					ElseIf carryOff > tmingP Then
+						carryOff = carryOff - tmingP
 					Else
-						Gcount4ns = 0
+						carryOff = 0
 					End If
 				End If
 				
 				' An On time beyond this row's tmingP is not drawn in this row. The remaining
 				' minutes carry forward and the edge is pushed to maxTime. Example: tmingP 10 and
 				' On at 0:25 carry 15.
-				If tmingP < iTmingS2 Then
-					If iTmingS2 <= 5999 Then
-						PVcount4ns = iTmingS2 - tmingP
-						iTmingS2 = maxTime
+				If tmingP < onTime Then
+					If onTime <= 5999 Then
+						carryOn = onTime - tmingP
+						onTime = maxTime
 					Else
 						
 					End If
 				End If
 				
-				If tmingP < iTmingG2 Then
-					If iTmingG2 <= 5999 Then
-						Gcount4ns = iTmingG2 - tmingP
-						iTmingG2 = maxTime
+				If tmingP < offTime Then
+					If offTime <= 5999 Then
+						carryOff = offTime - tmingP
+						offTime = maxTime
 					Else
 						
 					End If
 				End If
 				
-				' Minutes / 60 * time4m gives dots. The 6000 sentinel lands past the row, so no
+				' Minutes / 60 * dotsPerHour gives dots. The 6000 sentinel lands past the row, so no
 				' edge shows.
-				Gs2On(i) = iTmingS2 / 60 * time4m
-				Gs2Off(i) = iTmingG2 / 60 * time4m
+				Gs2On(i) = onTime / 60 * dotsPerHour
+				Gs2Off(i) = offTime / 60 * dotsPerHour
 				
 				If preOnFlg = True Then
-					If iTmingG2 > 0 Then
-						If iTmingS2 > 5999 Then
+					If offTime > 0 Then
+						If onTime > 5999 Then
 						Else
 						End If
 					End If
 				End If
 				
 				If preOffFlg = True Then
-					If iTmingS2 > 0 Then
-						If iTmingG2 > 5999 Then
+					If onTime > 0 Then
+						If offTime > 5999 Then
 						Else
 						End If
 					End If
@@ -145,12 +145,12 @@ Partial Public Class FmChart
 				' All On/Off bars go through EventGraph(0). Each event has its own lane: 111-125
 				' here, 141-155 for E1 and 171-185 for E2.
 				EventGraph(0).ChartOnPic(i, stPosX, Gs2On(i), Gs2Off(i), Gs2N, Gs2F, _
-				CSng(TimPo(i)), timingP4ns, timingG4ns, preOnFlg, preOffFlg, time4m) 'Levelより2分前との値より取得
+				CSng(TimPo(i)), carryOnDots, carryOffDots, preOnFlg, preOffFlg, dotsPerHour) 'Levelより2分前との値より取得
 				' Rows sit side by side from x = 30, each TimPo(i) wide. The offsets are cleared
 				' so a carried edge affects one row only.
 				stPosX = stPosX + CSng(TimPo(i))
-				timingP4ns = 0
-				timingG4ns = 0
+				carryOnDots = 0
+				carryOffDots = 0
 			Next i
 		Catch ex As Exception
 		End Try
@@ -160,28 +160,28 @@ Partial Public Class FmChart
 	'現在から見たｷｬﾗｸﾀｰ44
 	Public Sub Graph_G2Onten2()
 		
-		Dim time4m As Double '4分で何ドット
-		Dim us As Integer = ChartLeft
-		Dim stposy4 As Single
+		Dim dotsPerHour As Double '1時間で何ドット
+		Dim xStart As Integer = ChartLeft
+		Dim laneY As Single
 		Try
 			'ｶﾚﾝﾄﾄｷのｺｲﾝNo.４
 			If goEvent(g_ptx, 3) = 0 Then
-				' With g_ptx = 0 an extra point is drawn at the chart's left edge, x = us = 30.
-				If g_ptx = 0 Then EventGraph(4).DrawLogicLine(us, Gs2F, Color.Red, 4)
-				stposy4 = Gs2F
+				' With g_ptx = 0 an extra point is drawn at the chart's left edge, x = xStart = ChartLeft.
+				If g_ptx = 0 Then EventGraph(4).DrawLogicLine(xStart, Gs2F, Color.Red, 4)
+				laneY = Gs2F
 			ElseIf goEvent(g_ptx, 3) = 1 Then
-				If g_ptx = 0 Then EventGraph(4).DrawLogicLine(us, Gs2N, Color.Red, 4)
-				stposy4 = Gs2N
+				If g_ptx = 0 Then EventGraph(4).DrawLogicLine(xStart, Gs2N, Color.Red, 4)
+				laneY = Gs2N
 			End If
 			
 			If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-				time4m = Col / (CmbTime.Text / 10)
+				dotsPerHour = Col / (CmbTime.Text / 10)
 			Else
-				time4m = Col / CInt(CmbTime.Text / 10)
+				dotsPerHour = Col / CInt(CmbTime.Text / 10)
 			End If
 			
-			' Time plus CountEv is divided by 3600 and then scaled by time4m.
-			EventGraph(4).DrawLogicLine(us + ((gPVTime(g_ptx) + CountEv) / 60 / 60 * time4m), stposy4, Color.Red, 4)
+			' Time plus CountEv is divided by 3600 and then scaled by dotsPerHour.
+			EventGraph(4).DrawLogicLine(xStart + ((gPVTime(g_ptx) + CountEv) / 60 / 60 * dotsPerHour), laneY, Color.Red, 4)
 			
 		Catch ex As Exception
 		End Try
@@ -189,38 +189,38 @@ Partial Public Class FmChart
 	
 	Public Sub Graph_G2Onten2_2()
 		
-		Dim time4m As Double '4分で何ドット
+		Dim dotsPerHour As Double '1時間で何ドット
 		Dim i As Long
-		Dim us As Integer = ChartLeft
-		Dim itenm As Short
-		Dim stposy4 As Single
+		Dim xStart As Integer = ChartLeft
+		Dim secOffset As Short
+		Dim laneY As Single
 		Try
 			For i = 0 To g_ptx - 1
-				' itenm runs 5, 10, …, 55, 0, 5, …, so point i is shifted by 0 to 55 before
+				' secOffset runs 5, 10, …, 55, 0, 5, …, so point i is shifted by 0 to 55 before
 				' scaling. Point 0 gets 5 and point 11 gets 0.
-				If itenm = 55 Then
-					itenm = 0
+				If secOffset = 55 Then
+					secOffset = 0
 				Else
-					itenm = itenm + 5
+					secOffset = secOffset + 5
 				End If
 				'ｶﾚﾝﾄﾄｷのｺｲﾝNo.４
 				If goEvent(i, 3) = 0 Then
 					' Any goEvent value other than 0 or 1 keeps the lane y from the previous
 					' point.
-					If i = 0 Then EventGraph(4).DrawLogicLine2(us, Gs2F, Color.Red, 4)
-					stposy4 = Gs2F
+					If i = 0 Then EventGraph(4).DrawLogicLine2(xStart, Gs2F, Color.Red, 4)
+					laneY = Gs2F
 				ElseIf goEvent(i, 3) = 1 Then
-					If i = 0 Then EventGraph(4).DrawLogicLine2(us, Gs2N, Color.Red, 4)
-					stposy4 = Gs2N
+					If i = 0 Then EventGraph(4).DrawLogicLine2(xStart, Gs2N, Color.Red, 4)
+					laneY = Gs2N
 				End If
 				
 				If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-					time4m = Col / (CmbTime.Text / 10)
+					dotsPerHour = Col / (CmbTime.Text / 10)
 				Else
-					time4m = Col / CInt(CmbTime.Text / 10)
+					dotsPerHour = Col / CInt(CmbTime.Text / 10)
 				End If
 				
-				EventGraph(4).DrawLogicLine2(us + ((gPVTime(i) + itenm) / 60 / 60 * time4m), stposy4, Color.Red, 4)
+				EventGraph(4).DrawLogicLine2(xStart + ((gPVTime(i) + secOffset) / 60 / 60 * dotsPerHour), laneY, Color.Red, 4)
 			Next
 		Catch ex As Exception
 		End Try
@@ -229,27 +229,27 @@ Partial Public Class FmChart
 	'Electronic0 [Sv-pv]分没　→　ｾﾝｻｰｱｯﾌﾟ有→　
 	Public Sub Graph_E1Out()
 		Dim sGet() As String = {"0", "0"}
-		Dim sAes() As String = {"0", "0"}
-		Dim sAec() As String = {"0", "0"}
+		Dim offParts() As String = {"0", "0"}
+		Dim onParts() As String = {"0", "0"}
 		Dim tmingP As Integer '位置
-		Dim iTmingS2 As Integer
+		Dim onTime As Integer
 		
-		Dim iTmingG2 As Integer
+		Dim offTime As Integer
 		
-		Dim timingP4ns As Double = 0 'チャートスタート時
-		Dim timingG4ns As Double = 0
+		Dim carryOnDots As Double = 0 'チャートスタート時
+		Dim carryOffDots As Double = 0
 		Dim maxTime As Integer = 6000
 		Dim preOnFlg As Boolean = False
 		Dim preOffFlg As Boolean = False
 		
 		Dim stPosX As Double '描画位置スタート
 		stPosX = ChartLeft
-		Dim PVcount4ns As Integer = 0
-		Dim Gcount4ns As Integer = 0
+		Dim carryOn As Integer = 0
+		Dim carryOff As Integer = 0
 		
 		'イベントｶﾚﾝﾄﾞﾗ取得
 		Dim i As Integer
-		Dim time4m As Double '4分で何ドット
+		Dim dotsPerHour As Double '1時間で何ドット
 		
 		Try
 			'調整値変更作成
@@ -260,95 +260,95 @@ Partial Public Class FmChart
 				tmingP = CDbl(sGet(1)) + tmingP
 				
 				If mainData(i, 10) = "-" Then
-					iTmingS2 = maxTime
+					onTime = maxTime
 				Else
-					sAec = Split(mainData(i, 10), ":")
-					iTmingS2 = CInt(sAec(0)) * 60 
-					iTmingS2 = CInt(sAec(1)) + iTmingS2
+					onParts = Split(mainData(i, 10), ":")
+					onTime = CInt(onParts(0)) * 60 
+					onTime = CInt(onParts(1)) + onTime
 				End If
 				
 				If mainData(i, 11) = "-" Then
-					iTmingG2 = maxTime
+					offTime = maxTime
 				Else
-					sAes = Split(mainData(i, 11), ":")
-					iTmingG2 = CInt(sAes(0)) * 60
-					iTmingG2 = CInt(sAes(1)) + iTmingG2
+					offParts = Split(mainData(i, 11), ":")
+					offTime = CInt(offParts(0)) * 60
+					offTime = CInt(offParts(1)) + offTime
 				End If
 				
 				If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-					time4m = Col / (CmbTime.Text / 10)
+					dotsPerHour = Col / (CmbTime.Text / 10)
 				Else
-					time4m = Col / CInt(CmbTime.Text / 10)
+					dotsPerHour = Col / CInt(CmbTime.Text / 10)
 				End If
 				
 				
-				If PVcount4ns > 0 Then
-					If PVcount4ns <= tmingP Then
-						timingP4ns = PVcount4ns / 60 * time4m
-						PVcount4ns = 0
-					ElseIf PVcount4ns > tmingP Then
-						PVcount4ns = PVcount4ns - tmingP
+				If carryOn > 0 Then
+					If carryOn <= tmingP Then
+						carryOnDots = carryOn / 60 * dotsPerHour
+						carryOn = 0
+					ElseIf carryOn > tmingP Then
+						carryOn = carryOn - tmingP
 					Else
-						PVcount4ns = 0
+						carryOn = 0
 					End If
 				End If
 				
 				
-				If Gcount4ns > 0 Then
-					If Gcount4ns <= tmingP Then
+				If carryOff > 0 Then
+					If carryOff <= tmingP Then
 						
-						timingG4ns = Gcount4ns / 60 * time4m
-						Gcount4ns = 0
-					ElseIf Gcount4ns > tmingP Then
-						Gcount4ns = Gcount4ns - tmingP
+						carryOffDots = carryOff / 60 * dotsPerHour
+						carryOff = 0
+					ElseIf carryOff > tmingP Then
+						carryOff = carryOff - tmingP
 					Else
-						Gcount4ns = 0
+						carryOff = 0
 					End If
 				End If
 				
 				
-				If tmingP < iTmingS2 Then
-					If iTmingS2 <= 5999 Then
-						PVcount4ns = iTmingS2 - tmingP
-						iTmingS2 = maxTime
-					Else
-						
-					End If
-				End If
-				
-				If tmingP < iTmingG2  Then
-					If iTmingG2 <= 5999 Then
-						Gcount4ns = iTmingG2 - tmingP
-						iTmingG2 = maxTime
+				If tmingP < onTime Then
+					If onTime <= 5999 Then
+						carryOn = onTime - tmingP
+						onTime = maxTime
 					Else
 						
 					End If
 				End If
 				
-				Ev1On(i) = iTmingS2 / 60 * time4m
-				Ev1Off(i) = iTmingG2 / 60 * time4m
+				If tmingP < offTime  Then
+					If offTime <= 5999 Then
+						carryOff = offTime - tmingP
+						offTime = maxTime
+					Else
+						
+					End If
+				End If
+				
+				Ev1On(i) = onTime / 60 * dotsPerHour
+				Ev1Off(i) = offTime / 60 * dotsPerHour
 				
 				If preOnFlg = True Then
-					If iTmingG2 > 0 Then
-						If iTmingS2 > 5999 Then
+					If offTime > 0 Then
+						If onTime > 5999 Then
 						Else
 						End If
 					End If
 				End If
 				
 				If preOffFlg = True Then
-					If iTmingS2 > 0 Then
-						If iTmingG2 > 5999 Then
+					If onTime > 0 Then
+						If offTime > 5999 Then
 						Else
 						End If
 					End If
 				End If
 				
 				EventGraph(0).ChartOnPic(i, stPosX, Ev1On(i), Ev1Off(i), Ev1N, Ev1F, _
-				CSng(TimPo(i)), timingP4ns, timingG4ns, preOnFlg, preOffFlg, time4m) 'Levelより2分前との値より取得
+				CSng(TimPo(i)), carryOnDots, carryOffDots, preOnFlg, preOffFlg, dotsPerHour) 'Levelより2分前との値より取得
 				stPosX = stPosX + CSng(TimPo(i))
-				timingP4ns = 0
-				timingG4ns = 0
+				carryOnDots = 0
+				carryOffDots = 0
 			Next i
 		Catch ex As Exception
 		End Try
@@ -358,26 +358,26 @@ Partial Public Class FmChart
 	'現在から見たｷｬﾗｸﾀｰ444
 	Public Sub Graph_E1Onten2()
 		
-		Dim time4m As Double '4分で何ドット
-		Dim us As Integer = ChartLeft
-		Dim stposy4 As Single
+		Dim dotsPerHour As Double '1時間で何ドット
+		Dim xStart As Integer = ChartLeft
+		Dim laneY As Single
 		Try
 			'ｶﾚﾝﾄﾄｷのｺｲﾝNo.5-1
 			If goEvent(g_ptx, 4) = 0 Then
-				If g_ptx = 0 Then EventGraph(5).DrawLogicLine(us, Ev1F, Color.Red, 5)
-				stposy4 = Ev1F
+				If g_ptx = 0 Then EventGraph(5).DrawLogicLine(xStart, Ev1F, Color.Red, 5)
+				laneY = Ev1F
 			ElseIf goEvent(g_ptx, 4) = 1 Then
-				If g_ptx = 0 Then EventGraph(5).DrawLogicLine(us, Ev1N, Color.Red, 5)
-				stposy4 = Ev1N
+				If g_ptx = 0 Then EventGraph(5).DrawLogicLine(xStart, Ev1N, Color.Red, 5)
+				laneY = Ev1N
 			End If
 			
 			If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-				time4m = Col / (CmbTime.Text / 10)
+				dotsPerHour = Col / (CmbTime.Text / 10)
 			Else
-				time4m = Col / CInt(CmbTime.Text / 10)
+				dotsPerHour = Col / CInt(CmbTime.Text / 10)
 			End If
 			
-			EventGraph(5).DrawLogicLine(us + ((gPVTime(g_ptx) + CountEv) / 60 / 60 * time4m), stposy4, Color.Red, 5)
+			EventGraph(5).DrawLogicLine(xStart + ((gPVTime(g_ptx) + CountEv) / 60 / 60 * dotsPerHour), laneY, Color.Red, 5)
 			
 		Catch ex As Exception
 		End Try
@@ -385,35 +385,35 @@ Partial Public Class FmChart
 	
 	Public Sub Graph_E1Onten2_2()
 		
-		Dim time4m As Double '4分で何ドット
+		Dim dotsPerHour As Double '1時間で何ドット
 		Dim i As Long
-		Dim us As Integer = ChartLeft
-		Dim itenm As Short
-		Dim stposy4 As Single
+		Dim xStart As Integer = ChartLeft
+		Dim secOffset As Short
+		Dim laneY As Single
 		Try
 			'UP_Gageno処理へ
 			For i = 0 To g_ptx - 1
-				If itenm = 55 Then
-					itenm = 0
+				If secOffset = 55 Then
+					secOffset = 0
 				Else
-					itenm = itenm + 5
+					secOffset = secOffset + 5
 				End If
 				'ｶﾚﾝﾄﾄｷのｺｲﾝNo.4-1
 				If goEvent(i, 4) = 0 Then
-					If i = 0 Then EventGraph(5).DrawLogicLine2(us, Ev1F, Color.Red, 5)
-					stposy4 = Ev1F
+					If i = 0 Then EventGraph(5).DrawLogicLine2(xStart, Ev1F, Color.Red, 5)
+					laneY = Ev1F
 				ElseIf goEvent(i, 4) = 1 Then
-					If i = 0 Then EventGraph(5).DrawLogicLine2(us, Ev1N, Color.Red, 5)
-					stposy4 = Ev1N
+					If i = 0 Then EventGraph(5).DrawLogicLine2(xStart, Ev1N, Color.Red, 5)
+					laneY = Ev1N
 				End If
 				
 				If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-					time4m = Col / (CmbTime.Text / 10)
+					dotsPerHour = Col / (CmbTime.Text / 10)
 				Else
-					time4m = Col / CInt(CmbTime.Text / 10)
+					dotsPerHour = Col / CInt(CmbTime.Text / 10)
 				End If
 				
-				EventGraph(5).DrawLogicLine2(us + ((gPVTime(i) + itenm) / 60 / 60 * time4m), stposy4, Color.Red, 5)
+				EventGraph(5).DrawLogicLine2(xStart + ((gPVTime(i) + secOffset) / 60 / 60 * dotsPerHour), laneY, Color.Red, 5)
 			Next
 		Catch ex As Exception
 		End Try
@@ -423,27 +423,27 @@ Partial Public Class FmChart
 	Public Sub Graph_E2Out()
 		'  On 0:00 - On No.1 - On [ga] Off - On [Ga] Off
 		Dim sGet() As String = {"0", "0"}
-		Dim sAes() As String = {"0", "0"}
-		Dim sAec() As String = {"0", "0"}
+		Dim offParts() As String = {"0", "0"}
+		Dim onParts() As String = {"0", "0"}
 		Dim tmingP As Integer '位置
-		Dim iTmingS2 As Integer
+		Dim onTime As Integer
 		
-		Dim iTmingG2 As Integer
+		Dim offTime As Integer
 		
-		Dim timingP4ns As Double = 0 'チャートスタート時
-		Dim timingG4ns As Double = 0
+		Dim carryOnDots As Double = 0 'チャートスタート時
+		Dim carryOffDots As Double = 0
 		Dim maxTime As Integer = 6000
 		Dim preOnFlg As Boolean = False
 		Dim preOffFlg As Boolean = False
 		
 		Dim stPosX As Double '描画位置スタート
 		stPosX = ChartLeft
-		Dim PVcount4ns As Integer = 0
-		Dim Gcount4ns As Integer = 0
+		Dim carryOn As Integer = 0
+		Dim carryOff As Integer = 0
 		
 		'イベントｶﾚﾝﾄﾞﾗ取得
 		Dim i As Integer
-		Dim time4m As Double '4分で何ドット
+		Dim dotsPerHour As Double '1時間で何ドット
 		
 		Try
 			'調整値変更作成
@@ -454,94 +454,94 @@ Partial Public Class FmChart
 				tmingP = CDbl(sGet(1)) + tmingP
 				
 				If mainData(i, 12) = "-" Then
-					iTmingS2 = maxTime
+					onTime = maxTime
 				Else
-					sAec = Split(mainData(i, 12), ":")
-					iTmingS2 = CInt(sAec(0)) * 60 
-					iTmingS2 = CInt(sAec(1)) + iTmingS2
+					onParts = Split(mainData(i, 12), ":")
+					onTime = CInt(onParts(0)) * 60 
+					onTime = CInt(onParts(1)) + onTime
 				End If
 				
 				If mainData(i, 13) = "-" Then
-					iTmingG2 = maxTime
+					offTime = maxTime
 				Else
-					sAes = Split(mainData(i, 13), ":")
-					iTmingG2 = CInt(sAes(0)) * 60
-					iTmingG2 = CInt(sAes(1)) + iTmingG2
+					offParts = Split(mainData(i, 13), ":")
+					offTime = CInt(offParts(0)) * 60
+					offTime = CInt(offParts(1)) + offTime
 				End If
 				
 				If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-					time4m = Col / (CmbTime.Text / 10)
+					dotsPerHour = Col / (CmbTime.Text / 10)
 				Else
-					time4m = Col / CInt(CmbTime.Text / 10)
+					dotsPerHour = Col / CInt(CmbTime.Text / 10)
 				End If
 				
 				
-				If PVcount4ns > 0 Then
-					If PVcount4ns <= tmingP Then
-						timingP4ns = PVcount4ns / 60 * time4m
-						PVcount4ns = 0
-					ElseIf PVcount4ns > tmingP Then
-						PVcount4ns = PVcount4ns - tmingP
+				If carryOn > 0 Then
+					If carryOn <= tmingP Then
+						carryOnDots = carryOn / 60 * dotsPerHour
+						carryOn = 0
+					ElseIf carryOn > tmingP Then
+						carryOn = carryOn - tmingP
 					Else
-						PVcount4ns = 0
+						carryOn = 0
 					End If
 				End If
 				
 				
-				If Gcount4ns > 0 Then
-					If Gcount4ns <= tmingP Then
+				If carryOff > 0 Then
+					If carryOff <= tmingP Then
 						
-						timingG4ns = Gcount4ns / 60 * time4m
-						Gcount4ns = 0
-					ElseIf Gcount4ns > tmingP Then
-						Gcount4ns = Gcount4ns - tmingP
+						carryOffDots = carryOff / 60 * dotsPerHour
+						carryOff = 0
+					ElseIf carryOff > tmingP Then
+						carryOff = carryOff - tmingP
 					Else
-						Gcount4ns = 0
+						carryOff = 0
 					End If
 				End If
 				
-				If tmingP < iTmingS2 Then
-					If iTmingS2 <= 5999 Then
-						PVcount4ns = iTmingS2 - tmingP
-						iTmingS2 = maxTime
-					Else
-						
-					End If
-				End If
-				
-				If tmingP < iTmingG2 Then
-					If iTmingG2 <= 5999 Then
-						Gcount4ns = iTmingG2 - tmingP
-						iTmingG2 = maxTime
+				If tmingP < onTime Then
+					If onTime <= 5999 Then
+						carryOn = onTime - tmingP
+						onTime = maxTime
 					Else
 						
 					End If
 				End If
 				
-				Ev2On(i) = iTmingS2 / 60 * time4m
-				Ev2Off(i) = iTmingG2 / 60 * time4m
+				If tmingP < offTime Then
+					If offTime <= 5999 Then
+						carryOff = offTime - tmingP
+						offTime = maxTime
+					Else
+						
+					End If
+				End If
+				
+				Ev2On(i) = onTime / 60 * dotsPerHour
+				Ev2Off(i) = offTime / 60 * dotsPerHour
 				
 				If preOnFlg = True Then
-					If iTmingG2 > 0 Then
-						If iTmingS2 > 5999 Then
+					If offTime > 0 Then
+						If onTime > 5999 Then
 						Else
 						End If
 					End If
 				End If
 				
 				If preOffFlg = True Then
-					If iTmingS2 > 0 Then
-						If iTmingG2 > 5999 Then
+					If onTime > 0 Then
+						If offTime > 5999 Then
 						Else
 						End If
 					End If
 				End If
 				
 				EventGraph(0).ChartOnPic(i, stPosX, Ev2On(i), Ev2Off(i), Ev2N, Ev2F, _
-				CSng(TimPo(i)), timingP4ns, timingG4ns, preOnFlg, preOffFlg, time4m) 'Levelより2分前との値より取得
+				CSng(TimPo(i)), carryOnDots, carryOffDots, preOnFlg, preOffFlg, dotsPerHour) 'Levelより2分前との値より取得
 				stPosX = stPosX + CSng(TimPo(i))
-				timingP4ns = 0
-				timingG4ns = 0
+				carryOnDots = 0
+				carryOffDots = 0
 			Next i
 		Catch ex As Exception
 		End Try
@@ -551,26 +551,26 @@ Partial Public Class FmChart
 	'現在から見たｷｬﾗｸﾀｰ444
 	Public Sub Graph_E2Onten2()
 		
-		Dim time4m As Double '4分で何ドット
-		Dim us As Integer = ChartLeft
-		Dim stposy4 As Single
+		Dim dotsPerHour As Double '1時間で何ドット
+		Dim xStart As Integer = ChartLeft
+		Dim laneY As Single
 		Try
 			'ｶﾚﾝﾄﾄｷのｺｲﾝNo.5-2
 			If goEvent(g_ptx, 5) = 0 Then
-				If g_ptx = 0 Then EventGraph(6).DrawLogicLine(us, Ev2F, Color.Red, 6)
-				stposy4 = Ev2F
+				If g_ptx = 0 Then EventGraph(6).DrawLogicLine(xStart, Ev2F, Color.Red, 6)
+				laneY = Ev2F
 			ElseIf goEvent(g_ptx, 5) = 1 Then
-				If g_ptx = 0 Then EventGraph(6).DrawLogicLine(us, Ev2N, Color.Red, 6)
-				stposy4 = Ev2N
+				If g_ptx = 0 Then EventGraph(6).DrawLogicLine(xStart, Ev2N, Color.Red, 6)
+				laneY = Ev2N
 			End If
 			
 			If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-				time4m = Col / (CmbTime.Text / 10)
+				dotsPerHour = Col / (CmbTime.Text / 10)
 			Else
-				time4m = Col / CInt(CmbTime.Text / 10)
+				dotsPerHour = Col / CInt(CmbTime.Text / 10)
 			End If
 			
-			EventGraph(6).DrawLogicLine(us + ((gPVTime(g_ptx) + CountEv) / 60 / 60 * time4m), stposy4, Color.Red, 6)
+			EventGraph(6).DrawLogicLine(xStart + ((gPVTime(g_ptx) + CountEv) / 60 / 60 * dotsPerHour), laneY, Color.Red, 6)
 			
 		Catch ex As Exception
 		End Try
@@ -578,34 +578,34 @@ Partial Public Class FmChart
 	
 	Public Sub Graph_E2Onten2_2()
 		
-		Dim time4m As Double '4分で何ドット
+		Dim dotsPerHour As Double '1時間で何ドット
 		Dim i As Long
-		Dim us As Integer = ChartLeft
-		Dim itenm As Short
-		Dim stposy4 As Single
+		Dim xStart As Integer = ChartLeft
+		Dim secOffset As Short
+		Dim laneY As Single
 		Try
 			For i = 0 To g_ptx - 1
-				If itenm = 55 Then
-					itenm = 0
+				If secOffset = 55 Then
+					secOffset = 0
 				Else
-					itenm = itenm + 5
+					secOffset = secOffset + 5
 				End If
 				'ｶﾚﾝﾄﾄｷのｺｲﾝNo.5-2
 				If goEvent(i, 5) = 0 Then
-					If i = 0 Then EventGraph(6).DrawLogicLine2(us, Ev2F, Color.Red, 6)
-					stposy4 = Ev2F
+					If i = 0 Then EventGraph(6).DrawLogicLine2(xStart, Ev2F, Color.Red, 6)
+					laneY = Ev2F
 				ElseIf goEvent(i, 5) = 1 Then
-					If i = 0 Then EventGraph(6).DrawLogicLine2(us, Ev2N, Color.Red, 6)
-					stposy4 = Ev2N
+					If i = 0 Then EventGraph(6).DrawLogicLine2(xStart, Ev2N, Color.Red, 6)
+					laneY = Ev2N
 				End If
 				
 				If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
-					time4m = Col / (CmbTime.Text / 10)
+					dotsPerHour = Col / (CmbTime.Text / 10)
 				Else
-					time4m = Col / CInt(CmbTime.Text / 10)
+					dotsPerHour = Col / CInt(CmbTime.Text / 10)
 				End If
 				
-				EventGraph(6).DrawLogicLine2(us + ((gPVTime(i) + itenm) / 60 / 60 * time4m), stposy4, Color.Red, 6)
+				EventGraph(6).DrawLogicLine2(xStart + ((gPVTime(i) + secOffset) / 60 / 60 * dotsPerHour), laneY, Color.Red, 6)
 			Next
 		Catch ex As Exception
 		End Try

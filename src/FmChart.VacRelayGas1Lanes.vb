@@ -97,7 +97,7 @@ Partial Public Class FmChart
         Dim VPe As Double
         Dim VFrTim As Integer
         Dim VToTim As Integer
-        Dim VOnTim As Integer
+        Dim VOffTim As Integer
         Dim xBase As Double
         Dim xVDurOn As Integer
         Dim xVDurOff As Integer
@@ -106,8 +106,8 @@ Partial Public Class FmChart
         ' 6000 marks a column holding "-". Any value above 5999 is taken as that mark and not as a
         ' time inside the row.
         Dim cForOn As Integer = 6000
-        Dim isOnLadd As Boolean = False
-        Dim isOnread As Boolean = False
+        Dim preOnFlg As Boolean = False
+        Dim preOffFlg As Boolean = False
 
         xBase = ChartLeft
         xVDurOn = 0
@@ -138,11 +138,11 @@ Partial Public Class FmChart
                 End If
 
                 If mainData(I, 3) = "-" Then
-                    VOnTim = cForOn
+                    VOffTim = cForOn
                 Else
                     kTime = Split(mainData(I, 3), ":")
-                    VOnTim = CInt(kTime(0)) * 60
-                    VOnTim = CInt(kTime(1)) + VOnTim
+                    VOffTim = CInt(kTime(0)) * 60
+                    VOffTim = CInt(kTime(1)) + VOffTim
                 End If
 
                 If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
@@ -192,11 +192,11 @@ Partial Public Class FmChart
 
                 End If
 
-                If VFrTim < VOnTim Then
-                    If VOnTim > 5999 Then
+                If VFrTim < VOffTim Then
+                    If VOffTim > 5999 Then
                     Else
-                        xVDurOff = VOnTim - VFrTim
-                        VOnTim = cForOn
+                        xVDurOff = VOffTim - VFrTim
+                        VOffTim = cForOn
 
                     End If
                 Else
@@ -206,9 +206,9 @@ Partial Public Class FmChart
                 ' The 6000 mark scales like any time: at range "10" it becomes 100 * 66 = 6600
                 ' pixels, past any row width.
                 VacOn(I) = VToTim / 60 * VPe
-                VacOff(I) = VOnTim / 60 * VPe
-                If isOnLadd = True Then
-                    If VOnTim > 0 Then
+                VacOff(I) = VOffTim / 60 * VPe
+                If preOnFlg = True Then
+                    If VOffTim > 0 Then
                         If VToTim > 5999 Then
                         Else
                         End If
@@ -219,9 +219,9 @@ Partial Public Class FmChart
 
 
                 End If
-                If isOnread = True Then
+                If preOffFlg = True Then
                     If VToTim > 0 Then
-                        If VOnTim > 5999 Then
+                        If VOffTim > 5999 Then
                         Else
                         End If
                     Else
@@ -233,7 +233,7 @@ Partial Public Class FmChart
                 End If
                 ' 21 and 35 are the on and off levels of the vacuum band. The relay uses 51/65 and
                 ' gas uses 81/95.
-                EventGraph(0).ChartOnPic(I, xBase, VacOn(I), VacOff(I), VacN, VacF, TimPo(I), vTimPrint, vTimPrint2, isOnLadd, isOnread, VPe)
+                EventGraph(0).ChartOnPic(I, xBase, VacOn(I), VacOff(I), VacN, VacF, TimPo(I), vTimPrint, vTimPrint2, preOnFlg, preOffFlg, VPe)
                 ' Rows sit end to end, so the next row starts where this one ends.
                 xBase = xBase + CSng(TimPo(I))
                 ' Carried offsets apply only to the row that used them.
@@ -368,7 +368,7 @@ Partial Public Class FmChart
         Dim VPe As Double
         Dim VFrTim As Integer
         Dim VToTim As Integer
-        Dim VOnTim As Integer
+        Dim VOffTim As Integer
         Dim xBase As Double
         Dim xVDurOn As Integer
         Dim xVDurOff As Integer
@@ -376,8 +376,8 @@ Partial Public Class FmChart
         Dim vTimPrint2 As Double = 0
         Dim cForOn As Integer = 6000
 
-        Dim isOnLadd As Boolean = False
-        Dim isOnread As Boolean = False
+        Dim preOnFlg As Boolean = False
+        Dim preOffFlg As Boolean = False
 
         xBase = ChartLeft
         xVDurOn = 0
@@ -403,11 +403,11 @@ Partial Public Class FmChart
                 End If
 
                 If mainData(I, 5) = "-" Then
-                    VOnTim = cForOn
+                    VOffTim = cForOn
                 Else
                     kTime = Split(mainData(I, 5), ":")
-                    VOnTim = CInt(kTime(0)) * 60
-                    VOnTim = CInt(kTime(1)) + VOnTim
+                    VOffTim = CInt(kTime(0)) * 60
+                    VOffTim = CInt(kTime(1)) + VOffTim
                 End If
 
                 If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
@@ -450,11 +450,11 @@ Partial Public Class FmChart
 
                 End If
 
-                If VFrTim < VOnTim Then
-                    If VOnTim > 5999 Then
+                If VFrTim < VOffTim Then
+                    If VOffTim > 5999 Then
                     Else
-                        xVDurOff = VOnTim - VFrTim
-                        VOnTim = cForOn
+                        xVDurOff = VOffTim - VFrTim
+                        VOffTim = cForOn
 
                     End If
                 Else
@@ -462,9 +462,9 @@ Partial Public Class FmChart
                 End If
 
                 RelOn(I) = VToTim / 60 * VPe
-                RelOff(I) = VOnTim / 60 * VPe
-                If isOnLadd = True Then
-                    If VOnTim > 0 Then
+                RelOff(I) = VOffTim / 60 * VPe
+                If preOnFlg = True Then
+                    If VOffTim > 0 Then
                         If VToTim > 5999 Then
                         Else
                         End If
@@ -475,9 +475,9 @@ Partial Public Class FmChart
 
 
                 End If
-                If isOnread = True Then
+                If preOffFlg = True Then
                     If VToTim > 0 Then
-                        If VOnTim > 5999 Then
+                        If VOffTim > 5999 Then
                         Else
                         End If
                     Else
@@ -486,7 +486,7 @@ Partial Public Class FmChart
                 Else
 
                 End If
-                EventGraph(0).ChartOnPic(I, xBase, RelOn(I), RelOff(I), RelN, RelF, TimPo(I), vTimPrint, vTimPrint2, isOnLadd, isOnread, VPe)
+                EventGraph(0).ChartOnPic(I, xBase, RelOn(I), RelOff(I), RelN, RelF, TimPo(I), vTimPrint, vTimPrint2, preOnFlg, preOffFlg, VPe)
                 xBase = xBase + CSng(TimPo(I))
                 vTimPrint = 0
                 vTimPrint2 = 0
@@ -607,15 +607,15 @@ Partial Public Class FmChart
         Dim VPe As Double
         Dim VFrTim As Integer
         Dim VToTim As Integer
-        Dim VOnTim As Integer
+        Dim VOffTim As Integer
         Dim xBase As Double
         Dim xVDurOn As Integer
         Dim xVDurOff As Integer
         Dim vTimPrint As Double = 0
         Dim vTimPrint2 As Double = 0
         Dim cForOn As Integer = 6000
-        Dim isOnLadd As Boolean = False
-        Dim isOnread As Boolean = False
+        Dim preOnFlg As Boolean = False
+        Dim preOffFlg As Boolean = False
 
         xBase = ChartLeft
         xVDurOn = 0
@@ -640,11 +640,11 @@ Partial Public Class FmChart
                 End If
 
                 If mainData(I, 7) = "-" Then
-                    VOnTim = cForOn
+                    VOffTim = cForOn
                 Else
                     kTime = Split(mainData(I, 7), ":")
-                    VOnTim = CInt(kTime(0)) * 60
-                    VOnTim = CInt(kTime(1)) + VOnTim
+                    VOffTim = CInt(kTime(0)) * 60
+                    VOffTim = CInt(kTime(1)) + VOffTim
                 End If
 
                 If CmbTime.Text = "5" Or CmbTime.Text = "2" Or CmbTime.Text = "1" Then
@@ -687,11 +687,11 @@ Partial Public Class FmChart
 
                 End If
 
-                If VFrTim < VOnTim Then
-                    If VOnTim > 5999 Then
+                If VFrTim < VOffTim Then
+                    If VOffTim > 5999 Then
                     Else
-                        xVDurOff = VOnTim - VFrTim
-                        VOnTim = cForOn
+                        xVDurOff = VOffTim - VFrTim
+                        VOffTim = cForOn
 
                     End If
                 Else
@@ -699,9 +699,9 @@ Partial Public Class FmChart
                 End If
 
                 Gs1On(I) = VToTim / 60 * VPe
-                Gs1Off(I) = VOnTim / 60 * VPe
-                If isOnLadd = True Then
-                    If VOnTim > 0 Then
+                Gs1Off(I) = VOffTim / 60 * VPe
+                If preOnFlg = True Then
+                    If VOffTim > 0 Then
                         If VToTim > 5999 Then
                         Else
                         End If
@@ -712,9 +712,9 @@ Partial Public Class FmChart
 
 
                 End If
-                If isOnread = True Then
+                If preOffFlg = True Then
                     If VToTim > 0 Then
-                        If VOnTim > 5999 Then
+                        If VOffTim > 5999 Then
                         Else
                         End If
                     Else
@@ -724,7 +724,7 @@ Partial Public Class FmChart
                 Else
 
                 End If
-                EventGraph(0).ChartOnPic(I, xBase, Gs1On(I), Gs1Off(I), Gs1N, Gs1F, TimPo(I), vTimPrint, vTimPrint2, isOnLadd, isOnread, VPe)
+                EventGraph(0).ChartOnPic(I, xBase, Gs1On(I), Gs1Off(I), Gs1N, Gs1F, TimPo(I), vTimPrint, vTimPrint2, preOnFlg, preOffFlg, VPe)
                 xBase = xBase + CSng(TimPo(I))
                 vTimPrint = 0
                 vTimPrint2 = 0
